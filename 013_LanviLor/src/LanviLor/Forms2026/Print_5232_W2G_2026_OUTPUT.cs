@@ -1,0 +1,183 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Collections.Generic;
+using RalriTo.Forms2026;
+using LanviLor.Forms2026;
+using WelmeTixInterfaces;
+using WelmeTixInterfaces.Forms2026;
+
+namespace LanviLor.Forms2026 {
+    /// <summary>
+    /// Prints W-2G forms two to a page on the template stored under RESOURCE_NAME, either as a
+    /// returned PDF stream or sent to a printer.
+    /// </summary>
+    [FormType("W-2G")]
+    [FormYear((short) 2026)]
+    [Print("5232-W2G-2026-OUTPUT.pdf")]
+    public class Print_5232_W2G_2026_OUTPUT : IPrint, IPhysicalPrint {
+        public const string RESOURCE_NAME = "cfbd3c32-9b39-4cf7-973f-28427726c38d";
+
+        public const int FORMS_PER_PAGE = 2;
+
+        public List<IW_2G> ExtractOperableItems(List<object> objects) {
+            Type type = typeof(IW_2G);
+            List<IW_2G> result =
+                objects.Where(q => type.IsAssignableFrom(q.GetType()))
+                    .Select(q => (IW_2G) q)
+                    .ToList();
+            return result;
+        }
+
+        public Stream PrintToPDF(List<Object> forms, PrintParameters parameters) {
+
+            List<IW_2G> w2gForms = ExtractOperableItems(forms);
+
+            // Throws when no item implements IW_2G, so an empty or wrong-typed list never yields a
+            // blank document.
+            if (w2gForms.Count == 0) {
+                throw new Exception("No printable forms found");
+            }
+
+            List<List<FieldData>> dataLists = new List<List<FieldData>>();
+
+            foreach (IW_2G form in w2gForms) {
+                // An IW_2G that is not a W_2G gives null here.
+                W_2G? w2gForm = form as W_2G;
+                var fd = w2gForm.ToFieldData();
+                dataLists.Add(fd);
+            }
+
+            dataLists = FillFormsData(
+            dataLists,
+            FORMS_PER_PAGE,
+            parameters.FormKind == PrintParameters.FormKindEnum.Recipient,
+            parameters.DefaultData);
+            
+            Assembly assembly = Assembly.GetExecutingAssembly();
+            Stream? stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            
+            Generate gen = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.IRS);
+            foreach (var pageData in dataLists) {
+                gen.ApplyDataToPage(pageData);
+            }
+            
+            // The generator writes to a path, so the result goes through a temp file and is read
+            // back fully into memory before the file is deleted.
+            string tempFileName = Path.GetTempFileName();
+            gen.Save(tempFileName);
+            var _outStream = new MemoryStream(File.ReadAllBytes(tempFileName)) {
+                Position = 0
+            };
+            File.Delete(tempFileName);
+            
+            return _outStream;
+        }
+
+        public void Print(List<object> forms, PrintParameters parameters) {
+            List<IW_2G> w2gForms = ExtractOperableItems(forms);
+
+            if (w2gForms.Count == 0) {
+                throw new Exception("No printable forms found");
+            }
+
+            List<List<FieldData>> dataLists = new List<List<FieldData>>();
+
+            foreach (IW_2G form in w2gForms) {
+                W_2G? w2gForm = form as W_2G;
+                var fd = w2gForm.ToFieldData();
+                dataLists.Add(fd);
+            }
+
+            dataLists = FillFormsData(
+            dataLists,
+            FORMS_PER_PAGE,
+            parameters.FormKind == PrintParameters.FormKindEnum.Recipient,
+            parameters.DefaultData);
+            
+            Assembly assembly = Assembly.GetExecutingAssembly();
+            Stream? stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            
+            Generate gen = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.IRS);
+            foreach (var pageData in dataLists) {
+                gen.ApplyDataToPage(pageData);
+            }
+            
+            List<string> files = gen.SaveToFiles();
+            
+            Render pr = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);            
+            pr.PrintPdf();
+        }
+
+        /// <summary>
+        /// Recipient copies put one form on every slot of its own page; otherwise forms fill slots
+        /// in order. With 3 forms and 2 per page the result is [form1 slot1, form2 slot2] and
+        /// [form3 slot1].
+        /// </summary>
+        private List<List<FieldData>> FillFormsData(List<List<FieldData>> data, int numberOfFormsPerPage, bool sameRecipientPerPage, List<FieldData> defaultData) {
+            List<List<FieldData>> result = new List<List<FieldData>>();
+            if (sameRecipientPerPage) {
+                foreach (var forms in data) {
+                    List<FieldData> pageData = new List<FieldData>();
+                    for (int i = 1; i <= numberOfFormsPerPage; i++) {
+                        foreach (FieldData fieldData in forms) {
+                            FieldData newFieldData = fieldData.Clone();
+                            // Only names holding "#" are per-slot fields; the slot number is
+                            // appended so each copy lands in its own slot, e.g. "Amount#" becomes
+                            // "Amount#2". Other names are shared by the whole page.
+                            if (newFieldData.Name.Contains("#")) {
+                                newFieldData.Name = newFieldData.Name + i.ToString();
+                            }
+                            pageData.Add(newFieldData);
+                        }
+
+                        // In this branch every default field is added once per slot, so a page
+                        // carries each default as many times as there are slots.
+                        if (defaultData.Count > 0) {
+                            pageData.AddRange(defaultData);
+                        }
+                    }
+                    result.Add(pageData);
+                }
+            } else {
+                int formNo = 1;
+                List<FieldData> pageData = new List<FieldData>();
+                foreach (var forms in data) {
+                    foreach (FieldData fieldData in forms) {
+                        FieldData newFieldData = fieldData.Clone();
+                        if (newFieldData.Name.Contains("#")) {
+                            newFieldData.Name = newFieldData.Name + formNo.ToString();
+                        }
+
+                        pageData.Add(newFieldData);
+                    }
+                    if (defaultData.Count > 0) {
+                        // Only defaults whose name ends with the current slot number are taken, so
+                        // a default meant for slot 2 is added only beside a form placed in slot 2.
+                        var dd = defaultData.Where(q=>q.Name.EndsWith(formNo.ToString())).ToList();
+                        pageData.AddRange(dd);
+                    }
+
+                    if (formNo >= numberOfFormsPerPage) {
+                        result.Add(pageData);
+                        // Reset to 0 because the increment below runs straight after, starting the
+                        // next page at slot 1.
+                        formNo = 0;
+                        pageData = new List<FieldData>();
+
+                    }
+                    formNo++;
+                    
+                }
+                
+                // A final page holding fewer forms than the per-page count is still emitted; its
+                // empty slots get no field data.
+                if (pageData.Count > 0) {
+                    result.Add(pageData);
+                }
+            }
+            return result;
+        }
+    }
+}

@@ -1,0 +1,3 @@
+Partial Public Class rpt_info1099s
+
+End Class

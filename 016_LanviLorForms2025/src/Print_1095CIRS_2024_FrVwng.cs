@@ -1,0 +1,199 @@
+using RalriTo.Data;
+using RalriTo.Forms2025;
+using WelmeTixInterfaces;
+using WelmeTixInterfaces.Forms2025;
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+
+namespace LanviLor.Forms2025
+{
+    /// <summary>
+    /// Fills the embedded template with 1095-C data. PrintToPDF and Print prepare the pages the
+    /// same way and differ only in how the result is output.
+    /// </summary>
+    [FormType("1095-C")]
+    [FormYear((short) 2025)]
+    [Print("1095CIRS-2024-FrVwng.pdf")]
+    public class Print_1095CIRS_2024_FrVwng : IPrint, IPhysicalPrint
+    {
+
+        public const string RESOURCE_NAME = "a025f8e8-cdfa-4eaf-b3ba-8721147ce9d6";
+        /// <summary>
+        /// With 1, every page holds one form in either mode, so each "#" field name ends in "1".
+        /// </summary>
+        public const int FORMS_PER_PAGE = 1;
+
+
+        public List<I_1095_C> ExtractOperableItems(List<object> objects)
+        {
+            Type t = typeof(I_1095_C);
+            // A null entry in objects throws on GetType. Items of any other type are dropped.
+            List<I_1095_C> ret = objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1095_C)q).ToList();
+            return ret;
+        }
+
+        public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
+        {
+            List<I_1095_C> formsReal = this.ExtractOperableItems(forms);
+            if (formsReal.Count == 0)
+            {
+                throw new Exception("No printable forms found");
+            }
+
+            List<List<FieldData>> formList = new List<List<FieldData>>();
+
+            foreach (var item in formsReal)
+            {
+                // Every item must be a _1095_C. Any other I_1095_C gives null here, and
+                // ToFieldData then throws.
+                var extractObj = item as _1095_C;
+                List<FieldData> ret = extractObj!.ToFieldData();
+
+                formList.Add(ret);
+            }
+
+            var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_FrVwng.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
+
+            var assembly = Assembly.GetExecutingAssembly();
+
+            // This is null when RESOURCE_NAME matches no embedded resource.
+            Stream? stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
+
+            Generate gen = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.From);
+            foreach (var item in tmp)
+            {
+                gen.ApplyDataToPage(item);
+            }
+
+			// The PDF goes through a temp file and is read back whole, so the returned stream
+			// outlives the deleted file.
+			var path = System.IO.Path.GetTempFileName();
+			gen.Save(path);
+			var retStream = new System.IO.MemoryStream(System.IO.File.ReadAllBytes(path));
+			retStream.Position = 0;
+			System.IO.File.Delete(path);
+			return retStream;
+        }
+
+        public void Print(List<object> forms, PrintParameters parameters)
+        {
+            List<I_1095_C> formsReal = this.ExtractOperableItems(forms);
+            if (formsReal.Count == 0)
+            {
+                throw new Exception("No printable forms found");
+            }
+
+            List<List<FieldData>> formList = new List<List<FieldData>>();
+
+            foreach (var item in formsReal)
+            {
+                var extractObj = item as _1095_C;
+                List<FieldData> ret = extractObj!.ToFieldData();
+
+                formList.Add(ret);
+            }
+
+            var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_FrVwng.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
+
+            var assembly = Assembly.GetExecutingAssembly();
+
+            Stream? stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
+
+            Generate gen = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.From);
+            foreach (var item in tmp)
+            {
+                gen.ApplyDataToPage(item);
+            }
+
+            var gend = gen.SaveToFiles();
+
+            Render rend = new Render(gend, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            rend.PrintPdf();
+        }
+
+        /// <summary>
+        /// Returns one field list per page, in input order.
+        /// </summary>
+        private List<List<FieldData>> FillFormsData(List<List<FieldData>> data, int numberOfFormsPerPage, bool sameRecipientPerPage, List<FieldData> defaultData)
+        {
+            List<List<FieldData>> ret = new List<List<FieldData>>();
+            if (sameRecipientPerPage)
+            {
+
+                foreach (var item in data)
+                {
+                    List<FieldData> formsPerPage = new List<FieldData>();
+                    for (int i = 1; i <= numberOfFormsPerPage; i++)
+                    {
+                        // Look for the fields that were duplicated
+                        foreach (var field in item)
+                        {
+                            // Clone the field data and add the form number to the name
+                            var newField = field.Clone();
+                            // These are the fields that are duplicated per form, they need to be updated
+                            if (newField.Name.Contains("#"))
+                            {
+                                // The copy number is appended to the clone, e.g. "A#" becomes
+                                // "A#1". The fields in item are read again for each copy, so they
+                                // are not renamed.
+                                newField.Name = newField.Name + i.ToString();
+                            }
+                            formsPerPage.Add(newField);
+                        }
+                        if (defaultData.Count > 0)
+                        {
+                            // The whole default list goes on every copy, without renaming.
+                            formsPerPage.AddRange(defaultData);
+                        }
+                    }
+                    ret.Add(formsPerPage);
+                }
+            }
+            else
+            {
+                int formNo = 1;
+                List<FieldData> singlePage = new List<FieldData>();
+                foreach (var item in data)
+                {
+                    foreach (var field in item)
+                    {
+                        var newField = field.Clone();
+                        if (newField.Name.Contains("#"))
+                        {
+                            newField.Name = newField.Name + formNo.ToString();
+                        }
+                        singlePage.Add(newField);
+                    }
+                    if (defaultData.Count > 0)
+                    {
+                        // Only defaults ending in the slot number join this form. At 3 per page
+                        // the second form takes names ending in "2", and that also matches "12".
+                        var defData = defaultData.Where(q => q.Name.EndsWith(formNo.ToString())).ToList();
+                        singlePage.AddRange(defData);
+                    }
+
+                    if (formNo >= numberOfFormsPerPage)
+                    {
+                        ret.Add(singlePage);
+                        // Reset to 0 so the increment below starts the next page at slot 1.
+                        formNo = 0;
+                        singlePage = new List<FieldData>();
+                    }
+                    formNo++;
+                }
+                // Keeps a partly filled last page. For example, 5 forms at 2 per page give pages
+                // of 2, 2 and 1.
+                if (singlePage.Count > 0)
+                {
+                    ret.Add(singlePage);
+                }
+
+            }
+            return ret;
+        }
+
+    }
+}
