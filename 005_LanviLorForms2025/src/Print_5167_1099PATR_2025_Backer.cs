@@ -3,7 +3,7 @@ using RalriTo.FormData1099;
 using RalriTo.Forms2025;
 using FireFormInterfaces;
 using FireFormInterfaces.Forms2025;
-using Render;
+using LanviLor;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -114,7 +114,7 @@ namespace LanviLor.Forms2025
             List <string> files = g.SaveToFiles();
 
             // The offsets shift the output to line up with pre-printed stock.
-            Render.Render r = new Render.Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            Render r = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
             r.PrintPdf();
         }
 

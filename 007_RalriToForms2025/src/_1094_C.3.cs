@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using LanviLor;
 
 namespace RalriTo.Forms2025 {
-	public partial class _1094_C : WelmeTixInterfaces.Forms2025.I_1094_C, WelmeTixInterfaces.IId, WelmeTixInterfaces.IFormValidation, WelmeTixInterfaces.IWelmeTixPayer {
+	public partial class _1094_C : FireFormInterfaces.Forms2025.I_1094_C, FireFormInterfaces.IId, FireFormInterfaces.IFormValidation, FireFormInterfaces.IFireFormPayer {
 		/// <summary>
 		/// Builds a new list pairing each form field name with this return's value, one entry per
 		/// field, 163 in all. Values pass through unchanged, with no null check, trimming or

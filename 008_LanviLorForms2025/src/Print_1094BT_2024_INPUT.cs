@@ -1,7 +1,7 @@
 namespace LanviLor.Forms2025
 {
     using WelmeTixClasses;
-    using WelmeTixInterfaces;
+    using FireFormInterfaces;
     using LanviLor;
     using PDFtk.Forms2025.Generator;
 
@@ -11,7 +11,7 @@ namespace LanviLor.Forms2025
     using System.Linq;
     using System.Reflection;
 
-    using WelmeTixInterfaces.Forms2025;
+    using FireFormInterfaces.Forms2025;
 
     /// <summary>
     /// Fills the 1094-B template embedded under RESOURCE_NAME. With FORMS_PER_PAGE at 1, every

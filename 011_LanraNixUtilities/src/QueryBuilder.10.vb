@@ -6,7 +6,7 @@ Partial Public Class QueryBuilder
 	''' The same splicing rule applies here. It is used only for the summed DigitalAssetNumber in
 	''' the 1099-S totals view.
 	''' </summary>
-	Private Shared ReadOnly Decimal10String As String
+	Private Shared ReadOnly Decimal10String As String = "'%.10f'"
 	''' <summary>
 	''' ModifyViewTotals1099R
 	''' </summary>

@@ -4,7 +4,7 @@ Partial Public Class QueryBuilder
     ''' This value is inserted as is into each view's printf call as the format argument, so it must
     ''' be a complete SQL expression, such as a quoted literal.
     ''' </summary>
-    Private Shared ReadOnly DecimalString As String
+    Private Shared ReadOnly DecimalString As String = "'%.2f'"
 
 
     Public Shared Function ModifyView1099BTotals() As String

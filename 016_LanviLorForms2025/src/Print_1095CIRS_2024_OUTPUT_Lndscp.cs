@@ -1,11 +1,11 @@
 using RalriTo.Data;
 using RalriTo.Forms2025;
-using WelmeTixInterfaces.Forms2025;
+using FireFormInterfaces.Forms2025;
 using System.Reflection;
 using System.Linq;
 using System;
 using System.Collections.Generic;
-using WelmeTixInterfaces;
+using FireFormInterfaces;
 using System.IO;
 
 namespace LanviLor.Forms2025

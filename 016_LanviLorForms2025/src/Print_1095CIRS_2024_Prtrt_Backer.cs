@@ -1,7 +1,7 @@
 using RalriTo.Data;
 using RalriTo.Forms2025;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2025;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2025;
 using System;
 using System.Collections.Generic;
 using System.IO;

@@ -5,8 +5,8 @@ using System.Reflection;
 using System.Collections.Generic;
 using RalriTo.Forms2026;
 using LanviLor.Forms2026;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2026;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2026;
 
 namespace LanviLor.Forms2026 {
     /// <summary>

@@ -1,6 +1,6 @@
 using RalriTo.Forms2026;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2026;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2026;
 using System;
 using System.Collections.Generic;
 using System.IO;

@@ -1,7 +1,7 @@
 using System.Data;
 using RalriTo.Forms2026;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2026;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2026;
 using System.Reflection;
 
 namespace LanviLor.Forms2026;

@@ -1,5 +1,5 @@
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2026;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2026;
 using System.Collections.Generic;
 
 /// <summary>
@@ -14,7 +14,7 @@ namespace RalriTo.Forms2026
 	[FormType("W-2C")]
 	[DataObject]
 	[DataOperationClass(typeof(W_2C_DatabaseOperations))]
-	public partial class W_2C : IW_2C, IId, IFormValidation, IWelmeTixPayer, IWelmeTixPayerContact, IWelmeTixRecipient
+	public partial class W_2C : IW_2C, IId, IFormValidation, IFireFormPayer, IFireFormPayerContact, IFireFormRecipient
 	{
 		private string _Tax_year_;
 		public List<string> StateFilingList()

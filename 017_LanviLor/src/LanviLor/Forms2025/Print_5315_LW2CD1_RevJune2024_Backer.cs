@@ -1,6 +1,6 @@
 using RalriTo.Forms2025;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2025;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2025;
 using System.Data.SqlClient;
 using System.Reflection;
 
@@ -98,9 +98,9 @@ namespace LanviLor.Forms2025
             {
                 gen.ApplyDataToPage(customSet);
             }
-            var tmp = gen.SaveToFiles();
+            var files = gen.SaveToFiles();
             // Shifts the position and size to line up with pre-printed stock.
-            Render paint = new Render(tmp, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            Render paint = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
             paint.PrintPdf();
         }
 

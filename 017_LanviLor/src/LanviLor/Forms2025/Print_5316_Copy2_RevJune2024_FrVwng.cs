@@ -1,5 +1,5 @@
-using WelmeTixInterfaces; // For IPrint, PrintParameters
-using WelmeTixInterfaces.Forms2025; // For IW_2C
+using FireFormInterfaces; // For IPrint, PrintParameters
+using FireFormInterfaces.Forms2025; // For IW_2C
 using iText.IO.Font.Constants;
 using iText.Kernel.Colors;
 using iText.Kernel.Font;
@@ -16,8 +16,8 @@ namespace LanviLor.Forms2025
 {
     // Tax Year 2025 formInterfaces for "W-2C"
 
-    [WelmeTixInterfaces.FormType("W-2C")]
-    [WelmeTixInterfaces.Print("5316-Copy2-RevJune2024-FrVwng.pdf")]
+    [FireFormInterfaces.FormType("W-2C")]
+    [FireFormInterfaces.Print("5316-Copy2-RevJune2024-FrVwng.pdf")]
     [FormYear(2025)]
 
     public class Print_5316_Copy2_RevJune2024_FrVwng : IPrint, IPhysicalPrint

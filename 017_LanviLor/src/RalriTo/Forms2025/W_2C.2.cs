@@ -21,7 +21,7 @@ namespace RalriTo.Forms2025
         /// Receives one entry for each failing field. It must exist before any check runs, because
         /// ValidateTrue adds to it without a null check.
         /// </summary>
-        private List<ValidatorResult> _formErrors;
+        private List<ValidatorResult> _formErrors = new List<ValidatorResult>();
 
         /// <summary>
         /// Checks run in a fixed order, and each check skips empty values that the required check
