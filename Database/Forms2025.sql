@@ -21,8 +21,8 @@ CREATE TABLE [Forms2025].[1099-A] (
     [LENDERS_address2_]         nvarchar(40) NULL,
     [LENDERS_city_]             nvarchar(40) NULL,
     [LENDERS_state_]            nvarchar(2) NULL,
-    [LENDERS_country_code_]     nvarchar(255) NULL,
-    [LENDERS_ZIP_code_]         nvarchar(255) NULL,
+    [LENDERS_country_code_]     nvarchar(2) NULL,
+    [LENDERS_ZIP_code_]         nvarchar(15) NULL,
     [LENDERS_telephone_number_] nvarchar(15) NULL,
     [LENDERS_TIN_]              nvarchar(11) NULL,
     [BORROWERS_TIN_]            nvarchar(11) NULL,
@@ -36,7 +36,7 @@ CREATE TABLE [Forms2025].[1099-A] (
     [LENDERS_email_]            nvarchar(250) NULL,
     [BORROWERS_email_]          nvarchar(250) NULL,
     [BORROWERS_phone_]          nvarchar(14) NULL,
-    [Calendar_year_]            nvarchar(255) NULL
+    [Calendar_year_]            nvarchar(4) NULL
 )
 GO
 
@@ -56,8 +56,8 @@ CREATE TYPE [Forms2025].[1099-A_tbl] AS TABLE (
     [LENDERS_address2_]         nvarchar(40) NULL,
     [LENDERS_city_]             nvarchar(40) NULL,
     [LENDERS_state_]            nvarchar(2) NULL,
-    [LENDERS_country_code_]     nvarchar(255) NULL,
-    [LENDERS_ZIP_code_]         nvarchar(255) NULL,
+    [LENDERS_country_code_]     nvarchar(2) NULL,
+    [LENDERS_ZIP_code_]         nvarchar(15) NULL,
     [LENDERS_telephone_number_] nvarchar(15) NULL,
     [LENDERS_TIN_]              nvarchar(11) NULL,
     [BORROWERS_TIN_]            nvarchar(11) NULL,
@@ -71,7 +71,7 @@ CREATE TYPE [Forms2025].[1099-A_tbl] AS TABLE (
     [LENDERS_email_]            nvarchar(250) NULL,
     [BORROWERS_email_]          nvarchar(250) NULL,
     [BORROWERS_phone_]          nvarchar(14) NULL,
-    [Calendar_year_]            nvarchar(255) NULL
+    [Calendar_year_]            nvarchar(4) NULL
 )
 GO
 
@@ -357,7 +357,7 @@ CREATE TABLE [Forms2025].[W-2C] (
     [Other_amt_corr_a_]              decimal(18, 2) NULL,
     [Other_amt_corr_b_]              decimal(18, 2) NULL,
     [Other_amt_corr_c_]              decimal(18, 2) NULL,
-    [Kind_of_Employer_Corrected_]    nvarchar(255) NULL,
+    [Kind_of_Employer_Corrected_]    nvarchar(25) NULL,
     [Statutory_employee_prev_]       bit NULL,
     [Retirement_plan_prev_]          bit NULL,
     [Thirdparty_sick_pay_prev_]      bit NULL,
@@ -399,11 +399,11 @@ CREATE TABLE [Forms2025].[W-2C] (
     [Employers_country_]             nvarchar(100) NULL,
     [Employees_prev_SSN_]            nvarchar(255) NULL,
     [Corrected_SSN_]                 bit NULL,
-    [Employees_prev_name_]           nvarchar(255) NULL,
-    [Prev_Initiat_]                  nvarchar(255) NULL,
-    [Employees_prev_last_]           nvarchar(255) NULL,
-    [Prev_suff_]                     nvarchar(255) NULL,
-    [Tax_year_]                      nvarchar(255) NULL,
+    [Employees_prev_name_]           nvarchar(250) NULL,
+    [Prev_Initiat_]                  nvarchar(250) NULL,
+    [Employees_prev_last_]           nvarchar(250) NULL,
+    [Prev_suff_]                     nvarchar(25) NULL,
+    [Tax_year_]                      nvarchar(4) NULL,
     [TTOC_corr_2_]                   nvarchar(13) NULL,
     [TTOC_corr_1_]                   nvarchar(13) NULL,
     [TTOC_prev_2_]                   nvarchar(13) NULL,
@@ -484,7 +484,7 @@ CREATE TYPE [Forms2025].[W-2C_tbl] AS TABLE (
     [Other_amt_corr_a_]              decimal(18, 2) NULL,
     [Other_amt_corr_b_]              decimal(18, 2) NULL,
     [Other_amt_corr_c_]              decimal(18, 2) NULL,
-    [Kind_of_Employer_Corrected_]    nvarchar(255) NULL,
+    [Kind_of_Employer_Corrected_]    nvarchar(25) NULL,
     [Statutory_employee_prev_]       bit NULL,
     [Retirement_plan_prev_]          bit NULL,
     [Thirdparty_sick_pay_prev_]      bit NULL,
@@ -526,11 +526,11 @@ CREATE TYPE [Forms2025].[W-2C_tbl] AS TABLE (
     [Employers_country_]             nvarchar(100) NULL,
     [Employees_prev_SSN_]            nvarchar(255) NULL,
     [Corrected_SSN_]                 bit NULL,
-    [Employees_prev_name_]           nvarchar(255) NULL,
-    [Prev_Initiat_]                  nvarchar(255) NULL,
-    [Employees_prev_last_]           nvarchar(255) NULL,
-    [Prev_suff_]                     nvarchar(255) NULL,
-    [Tax_year_]                      nvarchar(255) NULL,
+    [Employees_prev_name_]           nvarchar(250) NULL,
+    [Prev_Initiat_]                  nvarchar(250) NULL,
+    [Employees_prev_last_]           nvarchar(250) NULL,
+    [Prev_suff_]                     nvarchar(25) NULL,
+    [Tax_year_]                      nvarchar(4) NULL,
     [TTOC_corr_2_]                   nvarchar(13) NULL,
     [TTOC_corr_1_]                   nvarchar(13) NULL,
     [TTOC_prev_2_]                   nvarchar(13) NULL,

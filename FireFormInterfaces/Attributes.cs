@@ -49,7 +49,7 @@ namespace FireFormInterfaces
     }
 
     /// <summary>Names the class that stores a data class in the database.</summary>
-    [AttributeUsage(AttributeTargets.Class)]
+    [AttributeUsage(AttributeTargets.Class, Inherited = false)]
     public class DataOperationClassAttribute : Attribute
     {
         public DataOperationClassAttribute(Type operationsClass)

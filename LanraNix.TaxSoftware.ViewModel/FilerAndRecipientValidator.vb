@@ -6,15 +6,6 @@ Namespace ViewModel
     Public Class FilerAndRecipientValidator
 
         ''' <summary>
-        ''' The two-letter codes of the states, the District of Columbia and the territories.
-        ''' </summary>
-        Friend Shared ReadOnly StateCodes As String() = {
-            "AL", "AK", "AZ", "AR", "CA", "CO", "CT", "DE", "DC", "FL", "GA", "HI", "ID", "IL", "IN", "IA",
-            "KS", "KY", "LA", "ME", "MD", "MA", "MI", "MN", "MS", "MO", "MT", "NE", "NV", "NH", "NJ", "NM",
-            "NY", "NC", "ND", "OH", "OK", "OR", "PA", "RI", "SC", "SD", "TN", "TX", "UT", "VT", "VA", "WA",
-            "WV", "WI", "WY", "AS", "GU", "MP", "PR", "VI"}
-
-        ''' <summary>
         ''' The states a 1099-MISC can be filed with directly from here (BaseIrsFormVm.StateFilingList_MISC
         ''' shows the same list to the user).
         ''' </summary>
@@ -30,8 +21,11 @@ Namespace ViewModel
             Return Array.IndexOf(DirectFilingStatesMisc, If(stateCode, String.Empty).Trim()) >= 0
         End Function
 
+        ''' <summary>
+        ''' True for a code of lkupStateOrProvince (the states, DC and the territories).
+        ''' </summary>
         Friend Shared Function IsStateCode(stateCode As String) As Boolean
-            Return Array.IndexOf(StateCodes, If(stateCode, String.Empty).Trim().ToUpper()) >= 0
+            Return BaseVm.ExecuteScalar("SELECT 1 FROM lkupStateOrProvince WHERE StateOrProvinceCode = @Code;", "@Code", If(stateCode, String.Empty).Trim()) IsNot Nothing
         End Function
 
     End Class

@@ -116,53 +116,42 @@ Namespace ViewModel
         Public Function UpdateTaxData() As Dictionary(Of String, String)
             Dim errors As New Dictionary(Of String, String)
             Try
-                Dim parameters As New List(Of SqliteParameter) From {
-                    New SqliteParameter("@RecipientId", RecipientId),
-                    New SqliteParameter("@AccountNumber", IrsForm1099Data.TextOrNull(AccountNumber)),
-                    New SqliteParameter("@IsCorrected", IsCorrected <> 0),
-                    New SqliteParameter("@IsFATCA", IsFatcaFilingRequirement <> 0),
-                    New SqliteParameter("@IsSecondTaxIdNoted", IsSecondTaxIdNotice <> 0),
-                    New SqliteParameter("@AmtRent", IrsForm1099Data.AmountOrNull(Rents)),
-                    New SqliteParameter("@AmtRoyalties", IrsForm1099Data.AmountOrNull(Royalties)),
-                    New SqliteParameter("@AmtOtherIncome", IrsForm1099Data.AmountOrNull(OtherIncome)),
-                    New SqliteParameter("@AmtFederalIncomeTaxWithheld", IrsForm1099Data.AmountOrNull(FederalTaxWithheld)),
-                    New SqliteParameter("@AmtFishingBoatProceeds", IrsForm1099Data.AmountOrNull(FishingBoatProceeds)),
-                    New SqliteParameter("@AmtMedicalPayments", IrsForm1099Data.AmountOrNull(PmtMedicalAndHealthCare)),
-                    New SqliteParameter("@AmtFishPurchased", IrsForm1099Data.AmountOrNull(FishPurchased)),
-                    New SqliteParameter("@AmtSubstitutePayInLieuDivOrInt", IrsForm1099Data.AmountOrNull(PmtSubstituteInLieuOfDivOrInt)),
-                    New SqliteParameter("@IsSoldResaleProducts5000Plus", HasPayerMadeDirectSalesGt5000 <> 0),
-                    New SqliteParameter("@AmtCropInsuranceProceeds", IrsForm1099Data.AmountOrNull(CropInsuranceProceeds)),
-                    New SqliteParameter("@AmtGrossProceedsPaidAttorney", IrsForm1099Data.AmountOrNull(PmtGrossProceedsToAttorney)),
-                    New SqliteParameter("@AmtCashTips", IrsForm1099Data.AmountOrNull(CashTips)),
-                    New SqliteParameter("@TTOC1", IrsForm1099Data.TextOrNull(TTOC1)),
-                    New SqliteParameter("@TTOC2", IrsForm1099Data.TextOrNull(TTOC2)),
-                    New SqliteParameter("@AmtOverTime", IrsForm1099Data.AmountOrNull(Overtime)),
-                    New SqliteParameter("@AmtSection409ADeferrals", IrsForm1099Data.AmountOrNull(Section409ADeferrals)),
-                    New SqliteParameter("@AmtSection409AIncome", IrsForm1099Data.AmountOrNull(Section409AIncome)),
-                    New SqliteParameter("@AmtTaxWithheldState01", IrsForm1099Data.AmountOrNull(StateTaxWithheld1)),
-                    New SqliteParameter("@AmtTaxWithheldState02", IrsForm1099Data.AmountOrNull(StateTaxWithheld2)),
-                    New SqliteParameter("@StateCode01", IrsForm1099Data.TextOrNull(If(StateCode1, String.Empty).ToUpper())),
-                    New SqliteParameter("@StateCode02", IrsForm1099Data.TextOrNull(If(StateCode2, String.Empty).ToUpper())),
-                    New SqliteParameter("@PayerStateCode01", IrsForm1099Data.TextOrNull(StateId1)),
-                    New SqliteParameter("@PayerStateCode02", IrsForm1099Data.TextOrNull(StateId2)),
-                    New SqliteParameter("@AmtIncomeState01", IrsForm1099Data.AmountOrNull(StateIncome1)),
-                    New SqliteParameter("@AmtIncomeState02", IrsForm1099Data.AmountOrNull(StateIncome2)),
-                    New SqliteParameter("@IsStateFiling1", IsStateFiling1 <> 0),
-                    New SqliteParameter("@IsStateFiling2", IsStateFiling2 <> 0)}
-                Dim columns As String() = parameters.Select(Function(p) p.ParameterName.Substring(1)).ToArray()
-
+                Dim values As New List(Of Object) From {
+                    "AccountNumber", IrsForm1099Data.TextOrNull(AccountNumber),
+                    "IsCorrected", IsCorrected <> 0,
+                    "IsFATCA", IsFatcaFilingRequirement <> 0,
+                    "IsSecondTaxIdNoted", IsSecondTaxIdNotice <> 0,
+                    "AmtRent", IrsForm1099Data.AmountOrNull(Rents),
+                    "AmtRoyalties", IrsForm1099Data.AmountOrNull(Royalties),
+                    "AmtOtherIncome", IrsForm1099Data.AmountOrNull(OtherIncome),
+                    "AmtFederalIncomeTaxWithheld", IrsForm1099Data.AmountOrNull(FederalTaxWithheld),
+                    "AmtFishingBoatProceeds", IrsForm1099Data.AmountOrNull(FishingBoatProceeds),
+                    "AmtMedicalPayments", IrsForm1099Data.AmountOrNull(PmtMedicalAndHealthCare),
+                    "AmtFishPurchased", IrsForm1099Data.AmountOrNull(FishPurchased),
+                    "AmtSubstitutePayInLieuDivOrInt", IrsForm1099Data.AmountOrNull(PmtSubstituteInLieuOfDivOrInt),
+                    "IsSoldResaleProducts5000Plus", HasPayerMadeDirectSalesGt5000 <> 0,
+                    "AmtCropInsuranceProceeds", IrsForm1099Data.AmountOrNull(CropInsuranceProceeds),
+                    "AmtGrossProceedsPaidAttorney", IrsForm1099Data.AmountOrNull(PmtGrossProceedsToAttorney),
+                    "AmtCashTips", IrsForm1099Data.AmountOrNull(CashTips),
+                    "TTOC1", IrsForm1099Data.TextOrNull(TTOC1),
+                    "TTOC2", IrsForm1099Data.TextOrNull(TTOC2),
+                    "AmtOverTime", IrsForm1099Data.AmountOrNull(Overtime),
+                    "AmtSection409ADeferrals", IrsForm1099Data.AmountOrNull(Section409ADeferrals),
+                    "AmtSection409AIncome", IrsForm1099Data.AmountOrNull(Section409AIncome),
+                    "AmtTaxWithheldState01", IrsForm1099Data.AmountOrNull(StateTaxWithheld1),
+                    "AmtTaxWithheldState02", IrsForm1099Data.AmountOrNull(StateTaxWithheld2),
+                    "StateCode01", IrsForm1099Data.TextOrNull(If(StateCode1, String.Empty).ToUpper()),
+                    "StateCode02", IrsForm1099Data.TextOrNull(If(StateCode2, String.Empty).ToUpper()),
+                    "PayerStateCode01", IrsForm1099Data.TextOrNull(StateId1),
+                    "PayerStateCode02", IrsForm1099Data.TextOrNull(StateId2),
+                    "AmtIncomeState01", IrsForm1099Data.AmountOrNull(StateIncome1),
+                    "AmtIncomeState02", IrsForm1099Data.AmountOrNull(StateIncome2),
+                    "IsStateFiling1", IsStateFiling1 <> 0,
+                    "IsStateFiling2", IsStateFiling2 <> 0}
                 If String.IsNullOrEmpty(TransId) Then
-                    TransId = IrsForm1099Data.NextClientId(FormTable, RecipientId)
-                    parameters.Add(New SqliteParameter("@ClientId", TransId))
-                    parameters.Add(New SqliteParameter("@TaxYear", SoftwareTaxYear))
-                    IrsForm1099Data.Execute("INSERT INTO " & FormTable & " (" & String.Join(", ", columns) &
-                                            ", ClientId, TaxYear, IsVoid, IsPrinted, IsEFile, IsFinished) VALUES (@" &
-                                            String.Join(", @", columns) & ", @ClientId, @TaxYear, 0, 0, 0, 1)", parameters.ToArray())
+                    TransId = IrsForm1099Data.InsertForm(FormTable, RecipientId, values)
                 Else
-                    parameters.Add(New SqliteParameter("@ClientId", TransId))
-                    IrsForm1099Data.Execute("UPDATE " & FormTable & " SET " &
-                                            String.Join(", ", columns.Where(Function(c) c <> "RecipientId").Select(Function(c) c & " = @" & c)) &
-                                            " WHERE RecipientId = @RecipientId AND ClientId = @ClientId", parameters.ToArray())
+                    IrsForm1099Data.UpdateForm(FormTable, RecipientId, TransId, values)
                 End If
             Catch ex As Exception When TypeOf ex Is SqliteException OrElse TypeOf ex Is FormatException
                 errors.Add("Database", ex.Message)

@@ -87,38 +87,27 @@ Namespace ViewModel
         Public Function UpdateTaxData() As Dictionary(Of String, String)
             Dim errors As New Dictionary(Of String, String)
             Try
-                Dim parameters As New List(Of SqliteParameter) From {
-                    New SqliteParameter("@RecipientId", RecipientId),
-                    New SqliteParameter("@AccountNumber", IrsForm1099Data.TextOrNull(AccountNumber)),
-                    New SqliteParameter("@IsCorrected", IsCorrected <> 0),
-                    New SqliteParameter("@ClosingDate", StoredDate(ClosingDate)),
-                    New SqliteParameter("@AmtGrossProceeds", IrsForm1099Data.AmountOrNull(AmtGrossProceeds)),
-                    New SqliteParameter("@Description1", IrsForm1099Data.TextOrNull(Description1)),
-                    New SqliteParameter("@Description2", IrsForm1099Data.TextOrNull(Description2)),
-                    New SqliteParameter("@Description3", IrsForm1099Data.TextOrNull(Description3)),
-                    New SqliteParameter("@AmtRealEstateTax", IrsForm1099Data.AmountOrNull(AmtRealEstateTax)),
-                    New SqliteParameter("@IsServices", IsServices = "True"),
-                    New SqliteParameter("@IsForeigner", IsForeigner = "True"),
-                    New SqliteParameter("@AmtCashProceeds", IrsForm1099Data.AmountOrNull(AmtCashProceeds)),
-                    New SqliteParameter("@AmtDigitalProceeds", IrsForm1099Data.AmountOrNull(AmtDigitalProceeds)),
-                    New SqliteParameter("@DigitalAssetCode", IrsForm1099Data.TextOrNull(DigitalAssetCode)),
-                    New SqliteParameter("@DigitalAssetName", IrsForm1099Data.TextOrNull(DigitalAssetName)),
-                    New SqliteParameter("@DigitalAssetNumber", IrsForm1099Data.TextOrNull(DigitalAssetNumber)),
-                    New SqliteParameter("@DigitalAssetDate", StoredDate(DigitalAssetDate))}
-                Dim columns As String() = parameters.Select(Function(p) p.ParameterName.Substring(1)).ToArray()
-
+                Dim values As New List(Of Object) From {
+                    "AccountNumber", IrsForm1099Data.TextOrNull(AccountNumber),
+                    "IsCorrected", IsCorrected <> 0,
+                    "ClosingDate", StoredDate(ClosingDate),
+                    "AmtGrossProceeds", IrsForm1099Data.AmountOrNull(AmtGrossProceeds),
+                    "Description1", IrsForm1099Data.TextOrNull(Description1),
+                    "Description2", IrsForm1099Data.TextOrNull(Description2),
+                    "Description3", IrsForm1099Data.TextOrNull(Description3),
+                    "AmtRealEstateTax", IrsForm1099Data.AmountOrNull(AmtRealEstateTax),
+                    "IsServices", IsServices = "True",
+                    "IsForeigner", IsForeigner = "True",
+                    "AmtCashProceeds", IrsForm1099Data.AmountOrNull(AmtCashProceeds),
+                    "AmtDigitalProceeds", IrsForm1099Data.AmountOrNull(AmtDigitalProceeds),
+                    "DigitalAssetCode", IrsForm1099Data.TextOrNull(DigitalAssetCode),
+                    "DigitalAssetName", IrsForm1099Data.TextOrNull(DigitalAssetName),
+                    "DigitalAssetNumber", IrsForm1099Data.TextOrNull(DigitalAssetNumber),
+                    "DigitalAssetDate", StoredDate(DigitalAssetDate)}
                 If String.IsNullOrEmpty(TransId) Then
-                    TransId = IrsForm1099Data.NextClientId(FormTable, RecipientId)
-                    parameters.Add(New SqliteParameter("@ClientId", TransId))
-                    parameters.Add(New SqliteParameter("@TaxYear", SoftwareTaxYear))
-                    IrsForm1099Data.Execute("INSERT INTO " & FormTable & " (" & String.Join(", ", columns) &
-                                            ", ClientId, TaxYear, IsVoid, IsPrinted, IsEFile, IsFinished) VALUES (@" &
-                                            String.Join(", @", columns) & ", @ClientId, @TaxYear, 0, 0, 0, 1)", parameters.ToArray())
+                    TransId = IrsForm1099Data.InsertForm(FormTable, RecipientId, values)
                 Else
-                    parameters.Add(New SqliteParameter("@ClientId", TransId))
-                    IrsForm1099Data.Execute("UPDATE " & FormTable & " SET " &
-                                            String.Join(", ", columns.Where(Function(c) c <> "RecipientId").Select(Function(c) c & " = @" & c)) &
-                                            " WHERE RecipientId = @RecipientId AND ClientId = @ClientId", parameters.ToArray())
+                    IrsForm1099Data.UpdateForm(FormTable, RecipientId, TransId, values)
                 End If
             Catch ex As Exception When TypeOf ex Is SqliteException OrElse TypeOf ex Is FormatException
                 errors.Add("Database", ex.Message)
@@ -151,7 +140,7 @@ Namespace ViewModel
         ''' An MM/DD/YYYY date as the yyyy-MM-dd text the table keeps; empty becomes NULL.
         ''' </summary>
         Private Shared Function StoredDate(typed As String) As Object
-            If String.IsNullOrWhiteSpace(typed) Then Return DBNull.Value
+            If String.IsNullOrWhiteSpace(typed) Then Return Nothing
             Return Date.ParseExact(typed.Trim(), DateFormat, CultureInfo.InvariantCulture).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
         End Function
 

@@ -38,6 +38,52 @@ Namespace ViewModel
             Return filers
         End Function
 
+        ''' <summary>The countries of lkupCountry (Code, Name), ordered by name.</summary>
+        Public Function GetCountries() As DataTable
+            Return GetTable("SELECT Code, Name FROM lkupCountry ORDER BY Name;")
+        End Function
+
+        ''' <summary>
+        ''' The finished, not voided forms in formTable (a name of IrsForm1096Vm.FormTypes) of the
+        ''' filer's recipients, one row per form: RecipientId, RecipientTIN, FirstName, LastName,
+        ''' CompanyName and ClientId. findAll 0 keeps e-filed forms, 1 paper forms, others all.
+        ''' </summary>
+        Public Function GetReadyForms(filerId As Integer, formTable As String, findAll As Integer) As DataTable
+            CheckFormTable(formTable)
+            Return WithPlainTaxIds(GetTable("SELECT r.Id AS RecipientId, b.TaxId AS RecipientTIN, b.PersNameFirst AS FirstName, b.PersNameLast AS LastName,
+                                                 IFNULL(b.EntityName2, '') AS CompanyName, frm.ClientId
+                                             FROM Recipient r INNER JOIN BusinessEntity b ON b.Id = r.RecipientEntityId
+                                                 INNER JOIN " & formTable & " frm ON frm.RecipientId = r.Id
+                                             WHERE r.FilerId = @FilerId AND frm.IsVoid = 0 AND frm.IsFinished = 1 AND frm.IsEFile <> @NotFilingMethod
+                                             ORDER BY b.PersNameLast, b.EntityName2, r.Id, frm.ClientId;",
+                                            "@FilerId", filerId, "@NotFilingMethod", findAll))
+        End Function
+
+        ''' <summary>
+        ''' The filer's recipients that have no finished, not voided form in formTable: RecipientId,
+        ''' RecipientTIN, FirstName, LastName and CompanyName.
+        ''' </summary>
+        Public Function GetRecipientsWithoutForm(filerId As Integer, formTable As String) As DataTable
+            CheckFormTable(formTable)
+            Return WithPlainTaxIds(GetTable("SELECT r.Id AS RecipientId, b.TaxId AS RecipientTIN, b.PersNameFirst AS FirstName, b.PersNameLast AS LastName,
+                                                 IFNULL(b.EntityName2, '') AS CompanyName
+                                             FROM Recipient r INNER JOIN BusinessEntity b ON b.Id = r.RecipientEntityId
+                                             WHERE r.FilerId = @FilerId AND NOT EXISTS (SELECT 1 FROM " & formTable & " frm
+                                                 WHERE frm.RecipientId = r.Id AND frm.IsVoid = 0 AND frm.IsFinished = 1)
+                                             ORDER BY b.PersNameLast, b.EntityName2, r.Id;", "@FilerId", filerId))
+        End Function
+
+        Private Shared Sub CheckFormTable(formTable As String)
+            If Array.IndexOf(IrsForm1096Vm.FormTypes, formTable) < 0 Then Throw New ArgumentException("There is no form table " & formTable & ".", NameOf(formTable))
+        End Sub
+
+        Private Shared Function WithPlainTaxIds(table As DataTable) As DataTable
+            For Each row As DataRow In table.Rows
+                row("RecipientTIN") = DataEncryption.Decrypt(row("RecipientTIN").ToString())
+            Next
+            Return table
+        End Function
+
     End Class
 
 End Namespace

@@ -1,5 +1,3 @@
-Imports Mono.Data.Sqlite
-
 Namespace ViewModel
 
     ''' <summary>
@@ -13,10 +11,8 @@ Namespace ViewModel
         ''' to case or surrounding spaces.
         ''' </summary>
         Public Function GetStateByStateCode(stateCode As String, filerId As Integer) As DataTable
-            Return IrsForm1099Data.QueryTable(
-                "SELECT StateCode, StateID FROM PayerStateId WHERE FilerId = @FilerId AND UPPER(StateCode) = @StateCode ORDER BY Id",
-                New SqliteParameter("@FilerId", filerId),
-                New SqliteParameter("@StateCode", If(stateCode, String.Empty).Trim().ToUpper()))
+            Return BaseVm.GetTable("SELECT StateCode, StateID FROM PayerStateId WHERE FilerId = @FilerId AND StateCode = @StateCode ORDER BY Id;",
+                                   "@FilerId", filerId, "@StateCode", If(stateCode, String.Empty).Trim())
         End Function
 
     End Class

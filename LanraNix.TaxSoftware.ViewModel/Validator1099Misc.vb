@@ -61,16 +61,15 @@ Namespace ViewModel
         End Sub
 
         ''' <summary>
-        ''' Empty, or digits with at most one decimal point and two decimals; commas are ignored.
+        ''' Empty, or an amount ValidationList accepts (digits, one decimal point, two decimals, commas).
         ''' </summary>
         Friend Shared Function IsAmount(amount As String) As Boolean
-            Dim text As String = If(amount, String.Empty).Replace(",", String.Empty).Trim()
-            Return text = String.Empty OrElse Regex.IsMatch(text, "\A(\d{1,11}(\.\d{0,2})?|\.\d{1,2})\z")
+            Return String.IsNullOrWhiteSpace(amount) OrElse ValidationList.IsAmount(amount)
         End Function
 
         Friend Shared Function AmountValue(amount As String) As Decimal
             If Not IsAmount(amount) OrElse String.IsNullOrWhiteSpace(amount) Then Return 0D
-            Return Decimal.Parse(amount.Replace(",", String.Empty).Trim(), Globalization.CultureInfo.InvariantCulture)
+            Return Decimal.Parse(ValidationList.TrimCommaSeparator(amount).Trim(), Globalization.CultureInfo.InvariantCulture)
         End Function
 
     End Class

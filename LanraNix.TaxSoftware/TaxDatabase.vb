@@ -97,9 +97,9 @@ Public Module TaxDatabase
     ''' Applies every upgrade whose probe fails, the every-start statements and the view scripts.
     ''' </summary>
     Public Sub Upgrade(connection As SqliteConnection)
-        For Each step In Upgrades
-            If Not ProbeFails(connection, step.Probe) Then Continue For
-            For Each script As String In step.Scripts
+        For Each upgradeStep In Upgrades
+            If Not ProbeFails(connection, upgradeStep.Probe) Then Continue For
+            For Each script As String In upgradeStep.Scripts
                 RunScript(connection, script)
             Next
         Next
@@ -135,6 +135,7 @@ Public Module TaxDatabase
             Try
                 Run(connection, "ROLLBACK;")
             Catch noTransaction As SqliteException
+                ' The script failed outside a transaction of its own.
             End Try
             Throw New InvalidOperationException("The database could not be brought up to date: " & ex.Message & Environment.NewLine & script, ex)
         End Try

@@ -76,6 +76,12 @@ namespace FireFormValidations
             return value.HasValue && value.Value > Sum(others);
         }
 
+        /// <summary>Whole counts compare the same way (the 1094-C Part III columns).</summary>
+        public static bool IsGreaterThan(this int? value, params int?[] others)
+        {
+            return value.HasValue && value.Value > others.Sum(v => v ?? 0);
+        }
+
         public static bool IsLessThan(this decimal? value, params decimal?[] others)
         {
             return value.HasValue && value.Value < Sum(others);

@@ -472,6 +472,7 @@ CREATE TABLE IrsFormData1099Misc (
     AmtMedicalPayments             DECIMAL (13, 2),
     AmtSubstitutePayInLieuDivOrInt DECIMAL (13, 2),
     AmtCropInsuranceProceeds       DECIMAL (13, 2),
+    AmtExcessGoldParachutePmt      DECIMAL (13, 2),
     AmtGrossProceedsPaidAttorney   DECIMAL (13, 2),
     AmtFishPurchased               DECIMAL (13, 2),
     IsFATCA                        BIT             NOT NULL DEFAULT 0,

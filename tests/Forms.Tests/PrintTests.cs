@@ -9,13 +9,14 @@ using Xunit;
 namespace Forms.Tests
 {
     /// <summary>
-    /// The pdf and print jobs as FormHost runs them: records from Records/{form}-{year}.json (the
-    /// first record, copied and given its own value in one field) through a print layout, and
-    /// the PDF read back: page count and field values ("Page2.Box#1" is field "Box#1" of page 2).
+    /// The pdf and print jobs as FormHost runs them: records, each with its own value in one
+    /// field, through a print layout, and the PDF read back: page count and field values
+    /// ("Page2.Box#1" is field "Box#1" of page 2).
     /// </summary>
     public class PrintTests : IDisposable
     {
-        // A print type none of the layouts below takes as its final-copy flag, so fields stay readable.
+        // A print type the layouts below don't take as their final-copy flag, so their fields stay
+        // readable (Print_5171_5498_2026_OUTPUT does, and gets Normal instead).
         const string KeepFields = "MultiPages";
 
         readonly string folder = Path.Combine(Path.GetTempPath(), "print-tests-" + Guid.NewGuid().ToString("N"));
@@ -30,17 +31,13 @@ namespace Forms.Tests
             Directory.Delete(folder, true);
         }
 
-        /// <summary>Writes count records, record i having property = "V{i}", and returns the file.</summary>
-        string WriteRecords(string formType, short year, int count, string property)
+        /// <summary>Writes count records, record i holding only Id = i and property = "V{i}", and returns the file.</summary>
+        string WriteRecords(int count, string property)
         {
-            var first = (JObject)JArray.Parse(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Records", $"{formType}-{year}.json")))[0];
             var records = new JArray();
             for (int i = 1; i <= count; i++)
             {
-                var record = (JObject)first.DeepClone();
-                record["Id"] = i;
-                record[property] = "V" + i;
-                records.Add(record);
+                records.Add(new JObject { ["Id"] = i, [property] = "V" + i });
             }
             var file = Path.Combine(folder, "records.json");
             File.WriteAllText(file, records.ToString());
@@ -73,20 +70,37 @@ namespace Forms.Tests
             return text.ToString();
         }
 
+        // One layout of each family (the layouts of a part that share a body), with a FormKind that
+        // selects the packed layout and a PrintType that keeps the fields.
         [Theory]
-        [InlineData("5498", 2026, "Print_5170_5498_2026_OUTPUT", "PARTICIPANTS_TIN_", 2)]
-        [InlineData("1099-G", 2025, "Print_5157_1099G_2025_OUTPUT", "RECIPIENTS_TIN_", 3)]
-        [InlineData("1098-E", 2026, "Print_5186_1098E_2026_OUTPUT", "BORROWERS_TIN_", 3)]
-        [InlineData("W-2G", 2026, "Print_5230_W2G_2026_OUTPUT", "Winners_TIN_", 2)]
-        [InlineData("W-2C", 2026, "PrintW2C_2026_Copy1_FrVwng", "Employees_SSN_", 1)]
-        public void PdfPacksRecordsIntoSlots(string formType, short year, string layout, string property, int formsPerPage)
+        [InlineData("5498", 2025, "Print_5171_5498_2025_OUTPUT", "Recipient", KeepFields, "PARTICIPANTS_TIN_", 2)]
+        [InlineData("5498", 2026, "Print_5170_5498_2026_OUTPUT", "Original", KeepFields, "PARTICIPANTS_TIN_", 2)]
+        [InlineData("5498", 2026, "Print_5171_5498_2026_OUTPUT", "Original", "Normal", "PARTICIPANTS_TIN_", 2)]
+        [InlineData("1099-PATR", 2025, "Print_5167_1099PATR_2025_OUTPUT", "Original", KeepFields, "PAYERS_TIN_", 3)]
+        [InlineData("1099-PATR", 2025, "Print_5167_1099PATR_2025_Backer", "Original", KeepFields, "PAYERS_TIN_", 0)]
+        [InlineData("1099-G", 2025, "Print_5157_1099G_2025_OUTPUT", "Original", KeepFields, "RECIPIENTS_TIN_", 3)]
+        [InlineData("1099-G", 2025, "Print_5156_1099G_2024_OUTPUT", "Original", KeepFields, "RECIPIENTS_TIN_", 3)]
+        [InlineData("1094-B", 2025, "Print_1094BT_2024_OUTPUT", "Original", KeepFields, "Filers_name_", 1)]
+        [InlineData("1098-E", 2026, "Print_5186_1098E_2026_OUTPUT", "Original", KeepFields, "BORROWERS_TIN_", 3)]
+        [InlineData("W-2G", 2026, "Print_5230_W2G_2026_OUTPUT", "Original", KeepFields, "Winners_TIN_", 2)]
+        [InlineData("W-2G", 2026, "Print_5231_W2G_2026_OUTPUT", "Original", KeepFields, "Winners_TIN_", 2)]
+        [InlineData("W-2G", 2026, "Print_5230_W2G_2026_INPUT", "Original", KeepFields, "Winners_TIN_", 1)]
+        [InlineData("W-2C", 2026, "PrintW2C_2026_Copy1_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("W-2C", 2026, "PrintW2C_2026_CopyB_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("1095-C", 2025, "Print_1095CIRS_2024_OUTPUT_Lndscp", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("W-2C", 2025, "Print_5313_LW2CA_RevJune2024_OUTPUT", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("W-2C", 2025, "Print_5314_LW2CB_RevJune2024_OUTPUT", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("W-2C", 2025, "Print_5315_Copy1_RevJune2024_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
+        public void PdfPacksRecordsIntoSlots(string formType, short year, string layout, string kind, string printType, string property, int formsPerPage)
         {
-            var pdf = Pdf(formType, year, WriteRecords(formType, year, 3, property), layout, "--type", KeepFields);
+            var pdf = Pdf(formType, year, WriteRecords(3, property), layout, "--kind", kind, "--type", printType);
 
-            Assert.Equal((3 + formsPerPage - 1) / formsPerPage, pdf.NumberOfPages);
+            // With 0 forms per page every record still gets a page of its own, in slot 1.
+            var perPage = Math.Max(formsPerPage, 1);
+            Assert.Equal((3 + perPage - 1) / perPage, pdf.NumberOfPages);
             for (int i = 0; i < 3; i++)
             {
-                var name = $"Page{i / formsPerPage + 1}.{property}#{i % formsPerPage + 1}";
+                var name = $"Page{i / perPage + 1}.{property}#{i % perPage + 1}";
                 Assert.Equal("V" + (i + 1), pdf.AcroFields.GetField(name));
             }
         }
@@ -94,7 +108,7 @@ namespace Forms.Tests
         [Fact]
         public void SameRecipientLayoutRepeatsEachRecordOnItsOwnPage()
         {
-            var records = WriteRecords("1099-G", 2025, 2, "RECIPIENTS_TIN_");
+            var records = WriteRecords(2, "RECIPIENTS_TIN_");
 
             var pdf = Pdf("1099-G", 2025, records, "Print_5157_1099G_2025_OUTPUT", "--type", KeepFields, "--kind", "SingleRecipientPerPage");
 
@@ -111,7 +125,7 @@ namespace Forms.Tests
         [InlineData("SingleRecipientPerPage", "D1", "D2")]
         public void DefaultDataGoesToMatchingSlots(string kind, string slot1, string slot2)
         {
-            var records = WriteRecords("1099-G", 2025, 1, "RECIPIENTS_TIN_");
+            var records = WriteRecords(1, "RECIPIENTS_TIN_");
 
             var pdf = Pdf("1099-G", 2025, records, "Print_5157_1099G_2025_OUTPUT", "--type", KeepFields, "--kind", kind,
                 "--default", "Account_number_#1=D1", "--default", "Account_number_#2=D2");
@@ -123,7 +137,7 @@ namespace Forms.Tests
         [Fact]
         public void ValuesAreFormattedByKind()
         {
-            var records = WriteRecords("1099-G", 2025, 1, "RECIPIENTS_TIN_");
+            var records = WriteRecords(1, "RECIPIENTS_TIN_");
             var json = JArray.Parse(File.ReadAllText(records));
             json[0]["Unemployment_compensation_"] = 12345.6m;
             json[0]["Box2_amount_taxyear_"] = 2024;
@@ -142,7 +156,7 @@ namespace Forms.Tests
         [Fact]
         public void DraftIsMarkedOnEveryPage()
         {
-            var records = WriteRecords("1099-G", 2025, 2, "RECIPIENTS_TIN_");
+            var records = WriteRecords(2, "RECIPIENTS_TIN_");
 
             var draft = Pdf("1099-G", 2025, records, "Print_5158_1099G_2025_Copy1_Output", "--type", KeepFields, "--draft");
             Assert.Equal(2, draft.NumberOfPages);
@@ -156,7 +170,7 @@ namespace Forms.Tests
         [Fact]
         public void FinalCopyTypeFlattensTheFields()
         {
-            var records = WriteRecords("1099-G", 2025, 1, "RECIPIENTS_TIN_");
+            var records = WriteRecords(1, "RECIPIENTS_TIN_");
 
             // Print_5157_1099G_2025_OUTPUT passes PrintType == Copy as Generate's final-copy flag.
             var pdf = Pdf("1099-G", 2025, records, "Print_5157_1099G_2025_OUTPUT", "--type", "Copy");
@@ -181,7 +195,7 @@ namespace Forms.Tests
         {
             var spool = Path.Combine(folder, "spool");
             Environment.SetEnvironmentVariable(PrinterStub.Printer.SpoolFolderVariable, spool);
-            var records = WriteRecords("1099-G", 2025, 4, "RECIPIENTS_TIN_");
+            var records = WriteRecords(4, "RECIPIENTS_TIN_");
 
             var exitCode = PrintCommands.Run(new[] { "print", "1099-G", "2025", records, "--layout", "Print_5157_1099G_2025_OUTPUT",
                 "--offset", "10,20", "--size", "6,-12" });

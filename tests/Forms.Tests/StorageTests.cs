@@ -75,6 +75,9 @@ namespace Forms.Tests
         [InlineData("W-3C", 2026)]
         [InlineData("W-2G", 2026)]
         [InlineData("W-2C", 2026)]
+        [InlineData("5498", 2025)]
+        [InlineData("1099-A", 2025)]
+        [InlineData("W-2C", 2025)]
         public void RecordsAreInsertedSelectedUpdatedAndDeleted(string formType, short year)
         {
             var dataClass = DataClass(formType, year);
@@ -158,6 +161,8 @@ namespace Forms.Tests
         [InlineData("1099-G", 2025, "Forms2025", "1099-G")]
         [InlineData("1098-E", 2026, "Forms2026", "1098-E")]
         [InlineData("W-2C", 2026, "Forms2026", "W-2C")]
+        [InlineData("5498", 2025, "Forms2025", "5498")]
+        [InlineData("W-2C", 2025, "Forms2025", "W-2C")]
         public void EncryptedColumnsHoldNoClearText(string formType, short year, string schema, string table)
         {
             const string tin = "98-7654321";
@@ -167,7 +172,7 @@ namespace Forms.Tests
             var encrypted = Query(connection, null, $"SELECT * FROM [{schema}].[{table}]").Columns.Cast<DataColumn>()
                 .Select(c => c.ColumnName).Where(c => c.EndsWith("__enc")).ToList();
             Assert.NotEmpty(encrypted);
-            encrypted.ForEach(c => dataClass.GetProperty(c[..^5]).SetValue(record, tin));
+            encrypted.ForEach(c => dataClass.GetProperty(c[..^4]).SetValue(record, tin));
 
             Assert.True(DatabaseCommands.Execute("insert", dataClass, new List<object> { record }, _database).Success);
 
