@@ -81,13 +81,12 @@ namespace System.Data.SqlClient
             {
                 foreach (var parameter in Parameters)
                 {
-                    var pattern = @"(?<![\w@])" + Regex.Escape(parameter.SqlName) + @"\b";
                     if (parameter.SqlDbType == SqlDbType.Structured)
                     {
                         var table = "temp.[" + parameter.SqlName + "]";
                         tables.Add(table);
                         LoadTableParameter(table, parameter);
-                        sql = Regex.Replace(sql, pattern, table);
+                        sql = Regex.Replace(sql, @"(?<![\w@])" + Regex.Escape(parameter.SqlName) + @"\b", table);
                     }
                     else
                     {

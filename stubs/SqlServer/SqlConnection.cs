@@ -11,16 +11,12 @@ namespace System.Data.SqlClient
     {
         SqliteConnection _sqlite;
 
-        public SqlConnection()
-        {
-        }
-
         public SqlConnection(string connectionString)
         {
             ConnectionString = connectionString;
         }
 
-        public string ConnectionString { get; set; }
+        public string ConnectionString { get; }
 
         public ConnectionState State => _sqlite == null ? ConnectionState.Closed : _sqlite.State;
 

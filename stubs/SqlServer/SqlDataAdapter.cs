@@ -4,17 +4,17 @@ namespace System.Data.SqlClient
 {
     public sealed class SqlDataAdapter : IDisposable
     {
+        readonly SqlCommand _selectCommand;
+
         public SqlDataAdapter(SqlCommand selectCommand)
         {
-            SelectCommand = selectCommand;
+            _selectCommand = selectCommand;
         }
-
-        public SqlCommand SelectCommand { get; set; }
 
         /// <summary>Adds one table per result set ("Table", "Table1", …) and returns the number of rows added.</summary>
         public int Fill(DataSet dataSet)
         {
-            return SelectCommand.Execute(command =>
+            return _selectCommand.Execute(command =>
             {
                 int rows = 0;
                 using var reader = command.ExecuteReader();

@@ -3,10 +3,6 @@ namespace System.Data.SqlClient
 {
     public sealed class SqlParameter
     {
-        public SqlParameter()
-        {
-        }
-
         public SqlParameter(string parameterName, SqlDbType dbType)
         {
             ParameterName = parameterName;
@@ -32,17 +28,29 @@ namespace System.Data.SqlClient
         internal string SqlName => ParameterName.StartsWith('@') ? ParameterName : "@" + ParameterName;
     }
 
-    public sealed class SqlParameterCollection : List<SqlParameter>
+    public sealed class SqlParameterCollection : IEnumerable<SqlParameter>
     {
-        public new SqlParameter Add(SqlParameter parameter)
+        readonly List<SqlParameter> _parameters = new List<SqlParameter>();
+
+        public SqlParameter Add(SqlParameter parameter)
         {
-            base.Add(parameter);
+            _parameters.Add(parameter);
             return parameter;
         }
 
         public SqlParameter AddWithValue(string parameterName, object value)
         {
             return Add(new SqlParameter(parameterName, value));
+        }
+
+        public IEnumerator<SqlParameter> GetEnumerator()
+        {
+            return _parameters.GetEnumerator();
+        }
+
+        System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator()
+        {
+            return GetEnumerator();
         }
     }
 }

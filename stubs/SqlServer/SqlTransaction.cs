@@ -5,15 +5,14 @@ namespace System.Data.SqlClient
 {
     public sealed class SqlTransaction : IDisposable
     {
+        readonly SqlConnection _connection;
         SqliteTransaction _sqlite;
 
         internal SqlTransaction(SqlConnection connection, SqliteTransaction sqlite)
         {
-            Connection = connection;
+            _connection = connection;
             _sqlite = sqlite;
         }
-
-        public SqlConnection Connection { get; private set; }
 
         internal SqliteTransaction Sqlite => _sqlite ?? throw new InvalidOperationException("This SqlTransaction has completed; it is no longer usable.");
 
@@ -39,9 +38,7 @@ namespace System.Data.SqlClient
         {
             _sqlite.Dispose();
             _sqlite = null;
-            if (Connection != null)
-                Connection.CurrentTransaction = null;
-            Connection = null;
+            _connection.CurrentTransaction = null;
         }
     }
 }

@@ -30,12 +30,19 @@ namespace Forms.Tests
             return Host.FindClass(Host.LoadPlugins(), formType, year, typeof(DataObjectAttribute));
         }
 
-        /// <summary>A record with Id and, for a seed above 0, a value in every property of its stored kinds.</summary>
-        static object Record(Type dataClass, long id, int seed)
+        /// <summary>The columns of the form's table, [Forms&lt;year&gt;].[&lt;formType&gt;].</summary>
+        List<string> Columns(string formType, short year)
+        {
+            using var connection = DatabaseCommands.Open(_database);
+            return Query(connection, null, $"SELECT * FROM [Forms{year}].[{formType}]").Columns.Cast<DataColumn>().Select(c => c.ColumnName).ToList();
+        }
+
+        /// <summary>A record with Id and, for a seed above 0, a value in every property that has a column.</summary>
+        static object Record(Type dataClass, long id, int seed, List<string> columns = null)
         {
             var record = Activator.CreateInstance(dataClass);
             ((IId)record).Id = id;
-            var properties = dataClass.GetProperties().Where(p => p.CanRead && p.SetMethod?.IsPublic == true && p.Name != "Id").ToList();
+            var properties = dataClass.GetProperties().Where(p => p.CanRead && p.SetMethod?.IsPublic == true && p.Name != "Id" && columns?.Contains(p.Name) != false).ToList();
             for (int i = 0; seed > 0 && i < properties.Count; i++)
             {
                 var type = Nullable.GetUnderlyingType(properties[i].PropertyType) ?? properties[i].PropertyType;
@@ -81,12 +88,13 @@ namespace Forms.Tests
         public void RecordsAreInsertedSelectedUpdatedAndDeleted(string formType, short year)
         {
             var dataClass = DataClass(formType, year);
-            var written = new List<object> { Record(dataClass, 1, 1), Record(dataClass, 2, 2) };
+            var columns = Columns(formType, year);
+            var written = new List<object> { Record(dataClass, 1, 1, columns), Record(dataClass, 2, 2, columns) };
 
             Assert.True(DatabaseCommands.Execute("insert", dataClass, written, _database).Success);
             Assert.Equal(Json(written), Json(Select(dataClass, 1, 2)));
 
-            var changed = new List<object> { Record(dataClass, 2, 3) };
+            var changed = new List<object> { Record(dataClass, 2, 3, columns) };
             Assert.True(DatabaseCommands.Execute("update", dataClass, changed, _database).Success);
             Assert.Equal(Json(new[] { written[0], changed[0] }), Json(Select(dataClass, 1, 2)));
 
@@ -157,26 +165,25 @@ namespace Forms.Tests
         }
 
         [Theory]
-        [InlineData("5498", 2026, "Forms2026", "5498")]
-        [InlineData("1099-G", 2025, "Forms2025", "1099-G")]
-        [InlineData("1098-E", 2026, "Forms2026", "1098-E")]
-        [InlineData("W-2C", 2026, "Forms2026", "W-2C")]
-        [InlineData("5498", 2025, "Forms2025", "5498")]
-        [InlineData("W-2C", 2025, "Forms2025", "W-2C")]
-        public void EncryptedColumnsHoldNoClearText(string formType, short year, string schema, string table)
+        [InlineData("5498", 2026)]
+        [InlineData("1099-G", 2025)]
+        [InlineData("1098-E", 2026)]
+        [InlineData("W-2C", 2026)]
+        [InlineData("5498", 2025)]
+        [InlineData("W-2C", 2025)]
+        public void EncryptedColumnsHoldNoClearText(string formType, short year)
         {
             const string tin = "98-7654321";
             var dataClass = DataClass(formType, year);
             var record = Record(dataClass, 1, 1);
-            using var connection = DatabaseCommands.Open(_database);
-            var encrypted = Query(connection, null, $"SELECT * FROM [{schema}].[{table}]").Columns.Cast<DataColumn>()
-                .Select(c => c.ColumnName).Where(c => c.EndsWith("__enc")).ToList();
+            var encrypted = Columns(formType, year).Where(c => c.EndsWith("__enc")).ToList();
             Assert.NotEmpty(encrypted);
             encrypted.ForEach(c => dataClass.GetProperty(c[..^4]).SetValue(record, tin));
 
             Assert.True(DatabaseCommands.Execute("insert", dataClass, new List<object> { record }, _database).Success);
 
-            var row = Query(connection, null, $"SELECT * FROM [{schema}].[{table}]").Rows[0];
+            using var connection = DatabaseCommands.Open(_database);
+            var row = Query(connection, null, $"SELECT * FROM [Forms{year}].[{formType}]").Rows[0];
             Assert.All(encrypted, c => Assert.NotEmpty((string)row[c]));
             Assert.DoesNotContain(row.ItemArray, cell => cell is string text && text.Contains(tin));
         }
