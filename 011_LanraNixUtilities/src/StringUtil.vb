@@ -222,7 +222,7 @@ Public Module StringUtil
     ''' ---------------------------------------------------
     Public Function FormatIrsAmount(ByVal strIn As String) As String
 
-        strIn = Format(strIn, "#########0.00")
+        If IsNumeric(strIn) Then strIn = Format(CDec(strIn), "#########0.00")
         Return strIn
 
     End Function

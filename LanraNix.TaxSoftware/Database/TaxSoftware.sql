@@ -950,6 +950,8 @@ CREATE TABLE IrsFormData1099R (
     Local2                 NCHAR (15)      COLLATE NOCASE,
     LocalDistribution1     DECIMAL (13, 2),
     LocalDistribution2     DECIMAL (13, 2),
+    IsStateFiling1         BIT             DEFAULT 0,
+    IsStateFiling2         BIT             DEFAULT 0,
     IsVoid                 BIT             NOT NULL,
     IsCorrected            BIT             NOT NULL,
     TaxYear                INT             NOT NULL,
@@ -1159,6 +1161,162 @@ CREATE TABLE IrsFormData1094C (
     P4L65EIN                       VARCHAR (40)    COLLATE NOCASE,
     IsCorrected                    BIT             NOT NULL DEFAULT 0,
     FILING                         CHAR (1)        COLLATE NOCASE);
+
+-- Form types the 1096 print statement (QueryBuilder.Get1096DataForPrint) totals besides the ones above.
+
+CREATE TABLE IrsFormData1099Cap (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtAggregate                   DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData1099Ltc (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtGrossBenefits               DECIMAL (13, 2),
+    AmtDeathBenefits               DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData1099Oid (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtOriginalIssue               DECIMAL (13, 2),
+    AmtPeriodicInterest            DECIMAL (13, 2),
+    AmtMaketDiscount               DECIMAL (13, 2),
+    AmtAcquisition                 DECIMAL (13, 2),
+    AmtUsTreasury                  DECIMAL (13, 2),
+    AmtFederalTax                  DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData1099Q (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtGrossDistribution           DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData1099Sa (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtGrossDistribution           DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData3921 (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtExercisePrice               DECIMAL (13, 2),
+    AmtFairMarket                  DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData3922 (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtFMVGrant                    DECIMAL (13, 2),
+    AmtFMVExercise                 DECIMAL (13, 2),
+    AmtExercisePrice               DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData5498Esa (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtESA                         DECIMAL (13, 2),
+    AmtRollover                    DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
+
+CREATE TABLE IrsFormData5498Sa (
+    Id                             INTEGER         PRIMARY KEY AUTOINCREMENT NOT NULL,
+    RecipientId                    INTEGER         NOT NULL,
+    IrsForm1096Id                  INT,
+    RecipientIrsFormDataId         INT,
+    AccountNumber                  NCHAR (20)      COLLATE NOCASE,
+    AmtTotalContributions          DECIMAL (13, 2),
+    IsVoid                         BIT             NOT NULL DEFAULT 0,
+    IsCorrected                    BIT             NOT NULL DEFAULT 0,
+    TaxYear                        INT,
+    IsPrinted                      BIT             NOT NULL DEFAULT 0,
+    ClientId                       NCHAR (2)       NOT NULL COLLATE NOCASE,
+    IsEFile                        BIT             NOT NULL DEFAULT 0,
+    IsFinished                     BIT             NOT NULL DEFAULT 0,
+    Email                          TEXT (250));
 
 CREATE VIEW viewTempFilers AS SELECT NULL AS Id;
 CREATE VIEW vwFilers AS SELECT NULL AS Id;

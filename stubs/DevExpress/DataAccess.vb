@@ -75,11 +75,34 @@ Namespace DevExpress.DataAccess.Sql
             Dim table As New DataTable(dataMember)
             Using connection As New SqliteConnection(settings.ConnectionString)
                 connection.Open()
-                Using adapter As New SqliteDataAdapter(QueryText(dataMember), connection)
-                    adapter.Fill(table)
+                Using command As New SqliteCommand(QueryText(dataMember), connection), reader As SqliteDataReader = command.ExecuteReader()
+                    Dim rows As New List(Of Object())()
+                    While reader.Read()
+                        Dim values(reader.FieldCount - 1) As Object
+                        reader.GetValues(values)
+                        rows.Add(values)
+                    End While
+                    For index As Integer = 0 To reader.FieldCount - 1
+                        Dim column As Integer = index
+                        table.Columns.Add(reader.GetName(column), ColumnType(rows.Select(Function(values) values(column))))
+                    Next
+                    For Each values As Object() In rows
+                        table.Rows.Add(values)
+                    Next
                 End Using
             End Using
             Return table
+        End Function
+
+        ''' <summary>
+        ''' A column's type from the values read: SQLite types each value, not the column (an amount
+        ''' column holds integers and reals), so whole numbers and reals together make Double.
+        ''' </summary>
+        Private Shared Function ColumnType(values As IEnumerable(Of Object)) As Type
+            Dim types As List(Of Type) = values.Where(Function(value) Not IsDBNull(value)).Select(Function(value) value.GetType()).Distinct().ToList()
+            If types.Count = 1 Then Return types(0)
+            If types.Count = 2 AndAlso types.Contains(GetType(Long)) AndAlso types.Contains(GetType(Double)) Then Return GetType(Double)
+            Return GetType(String)
         End Function
 
         Private Function QueryText(dataMember As String) As String

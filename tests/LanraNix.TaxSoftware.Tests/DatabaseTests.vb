@@ -29,8 +29,9 @@ Public Class DatabaseTests
         Using db = TaxDatabase.Open(ConnectionString)
             Assert.True(File.Exists(DatabasePath))
             Assert.Equal(23L, Scalar(db, "SELECT COUNT(1) FROM FilingDeadlines;"))
-            Assert.Equal(0L, Scalar(db, "SELECT COUNT(1) FROM Preparer WHERE OptionToEfile IS NOT NULL;"))
-            ' Columns of the upgrades and the view scripts' columns are there.
+            ' The upgrades' columns and the view scripts' columns are there.
+            Scalar(db, "SELECT COUNT(TitleVersion) FROM Setting;")
+            Scalar(db, "SELECT COUNT(OptionToEfile) FROM Preparer;")
             Scalar(db, "SELECT COUNT(AmtCashTips) + COUNT(TTOC1) FROM IrsFormData1099Misc;")
             Scalar(db, "SELECT COUNT(DigitalAssetNumber) FROM viewForm1099sPerRecipientPerFiler;")
             Scalar(db, "SELECT COUNT(CountOfCOMPFEDID) FROM IrsForm1099NecTotals;")

@@ -228,26 +228,65 @@ Public Class QueryBuilderDatabaseTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub Transmittal1096IsPrintedStoredUpdatedAndDeleted()
-        AddForm("IrsFormData1099Misc", "AmtRent", 100, "AmtFederalIncomeTaxWithheld", 10)
-        AddForm("IrsFormData1099Misc", "AmtRoyalties", 50, "IsEFile", 1, "IsCorrected", 1)
-        AddForm("IrsFormData1099Misc", "AmtRent", 1000, "IsVoid", 1)
-        Dim print = Rows(Db, QueryBuilder.Get1096DataForPrint(FilerId, "IrsFormData1099Misc", 0, 2)).Single()
-        Assert.Equal(2L, CLng(print("TotalFormCount")))
-        Assert.Equal(150D, CDec(print("TotalReportedAmount")))
-        Assert.Equal(10D, CDec(print("FederalTaxWithheld")))
+    <Theory>
+    <InlineData("IrsFormData1098", "AmtMortgageInterest", "")>
+    <InlineData("IrsFormData1098E", "AmtLoanInterest", "")>
+    <InlineData("IrsFormData1098t", "", "")>
+    <InlineData("IrsFormData1099A", "", "")>
+    <InlineData("IrsFormData1099b", "AmtBartering", "AmtFederalTax")>
+    <InlineData("IrsFormData1099c", "AmtDebt", "")>
+    <InlineData("IrsFormData1099Cap", "AmtAggregate", "")>
+    <InlineData("IrsFormData1099Div", "AmtExemptInterest", "AmtFederalTax")>
+    <InlineData("IrsFormData1099G", "", "AmtFederalTax")>
+    <InlineData("IrsFormData1099Int", "BondPremiumOnTaxExempt", "FederalIncome")>
+    <InlineData("IrsFormData1099Ltc", "AmtDeathBenefits", "")>
+    <InlineData("IrsFormData1099Misc", "AmtExcessGoldParachutePmt", "AmtFederalIncomeTaxWithheld")>
+    <InlineData("IrsFormData1099Nec", "AmtNonECompensation", "AmtFederalIncomeTaxWithheld")>
+    <InlineData("IrsFormData1099Oid", "AmtUsTreasury", "AmtFederalTax")>
+    <InlineData("IrsFormData1099Patr", "AmtDomestic", "AmtFederalTax")>
+    <InlineData("IrsFormData1099Q", "AmtGrossDistribution", "")>
+    <InlineData("IrsFormData1099R", "AmtGrossDistribution", "AmtFederalTax")>
+    <InlineData("IrsFormData1099S", "AmtGrossProceeds", "")>
+    <InlineData("IrsFormData1099Sa", "AmtGrossDistribution", "")>
+    <InlineData("IrsFormData3921", "AmtFairMarket", "")>
+    <InlineData("IrsFormData3922", "AmtFMVExercise", "")>
+    <InlineData("IrsFormData5498", "AmtRepayments", "")>
+    <InlineData("IrsFormData5498Esa", "AmtRollover", "")>
+    <InlineData("IrsFormData5498Sa", "AmtTotalContributions", "")>
+    <InlineData("IrsFormDataW2g", "AmtReportWinnings", "AmtFederalTax")>
+    Public Sub Get1096DataForPrintTotalsThePayersFormsOfEachType(taxForm As String, amount As String, tax As String)
+        ' A form of 100 with 10 withheld, and a void one that is left out.
+        For Each isVoid In {0, 1}
+            Dim values As New List(Of Object) From {"IsVoid", isVoid}
+            If amount <> "" Then values.AddRange({amount, 100})
+            If tax <> "" Then values.AddRange({tax, 10})
+            AddForm(taxForm, values.ToArray())
+        Next
+        Dim print = Rows(Db, QueryBuilder.Get1096DataForPrint(FilerId, taxForm, 0, 2)).Single()
+        Assert.Equal(1L, CLng(print("TotalFormCount")))
+        Assert.Equal(If(amount = "", 0D, 100D), CDec(print("TotalReportedAmount")))
+        Assert.Equal(If(tax = "", 0D, 10D), CDec(print("FederalTaxWithheld")))
+        Assert.Equal(If(taxForm = "IrsFormData1099Nec", 1L, 0L), CLng(print("WithNEC")))
         Assert.Equal("Harbor Supply", print("EntityName1"))
-        Assert.Equal("IrsFormData1099Misc", print("FormType"))
-        Assert.Equal(50D, CDec(Rows(Db, QueryBuilder.Get1096DataForPrint(FilerId, "IrsFormData1099Misc", 1, 2)).Single()("TotalReportedAmount")))
-        Assert.Equal(100D, CDec(Rows(Db, QueryBuilder.Get1096DataForPrint(FilerId, "IrsFormData1099Misc", 0, 0)).Single()("TotalReportedAmount")))
+        Assert.Equal(taxForm, print("FormType"))
+    End Sub
+
+    <Fact>
+    Public Sub Transmittal1096IsFilteredStoredUpdatedAndDeleted()
+        AddForm("IrsFormData1099Misc", "AmtRent", 100)
+        AddForm("IrsFormData1099Misc", "AmtRoyalties", 50, "IsEFile", 1, "IsCorrected", 1)
+        Dim reported = Function(isCorrected As Integer, isEfiled As Integer) CDec(Rows(Db, QueryBuilder.Get1096DataForPrint(FilerId, "IrsFormData1099Misc", isCorrected, isEfiled)).Single()("TotalReportedAmount"))
+        Assert.Equal(150D, reported(0, 2))
+        Assert.Equal(50D, reported(1, 2))
+        Assert.Equal(100D, reported(0, 0))
+        Assert.Equal(50D, reported(0, 1))
 
         Insert(Db, "Temp1096", "FilerId", FilerId, "totalForms", 2, "FederalIncomeTaxWithheld", 10, "TotalAmount", 150)
         Execute(Db, QueryBuilder.Create1096("IrsFormData1099Misc"))
         Execute(Db, QueryBuilder.Create1096("IrsFormData1099Nec"))
         Execute(Db, "UPDATE Temp1096 SET totalForms = @Forms, TotalAmount = @Total;", "@Forms", 3, "@Total", 175)
         Execute(Db, QueryBuilder.Update1096("IrsFormData1099Misc"))
-        Dim stored = Rows(Db, "SELECT FILING, TotalFormCount, TotalReportedAmount, IrsFormData1099Misc FROM IrsFormData1096 WHERE FilerId = @Id ORDER BY Id;", "@Id", FilerId)
+        Dim stored = Rows(Db, "SELECT FILING, TotalFormCount, TotalReportedAmount FROM IrsFormData1096 WHERE FilerId = @Id ORDER BY Id;", "@Id", FilerId)
         Assert.Equal({"P", "P"}, stored.Select(Function(r) CStr(r("FILING"))))
         Assert.Equal({175D, 150D}, stored.Select(Function(r) CDec(r("TotalReportedAmount"))))
         Assert.Equal(3L, CLng(stored(0)("TotalFormCount")))

@@ -73,6 +73,14 @@ Public Class StringUtilTests
     End Sub
 
     <Theory>
+    <InlineData("1234.5", "1234.50")>
+    <InlineData("1,234", "1234.00")>
+    <InlineData("", "")>
+    Public Sub FormatIrsAmountGivesTwoDecimalsWithoutSeparators(amount As String, expected As String)
+        Assert.Equal(expected, StringUtil.FormatIrsAmount(amount))
+    End Sub
+
+    <Theory>
     <InlineData("ABCD1234EFGH5678", "ABCD 1234 EFGH5678")>
     <InlineData("ABCD12", "ABCD 12")>
     <InlineData("ABC", "ABC")>
