@@ -53,7 +53,7 @@ Public NotInheritable Class MyMsg
             Dim picture As New PictureBox With {.Image = If(flag = FlagType.MB_ICONQUESTION, SystemIcons.Question, SystemIcons.Exclamation).ToBitmap(),
                                                 .SizeMode = PictureBoxSizeMode.AutoSize, .Margin = New Padding(0, 0, 12, 12)}
             Dim message As New Label With {.Text = prompt, .AutoSize = True, .MaximumSize = New Size(420, 0), .Margin = New Padding(0, 0, 0, 12)}
-            Dim buttons As New FlowLayoutPanel With {.AutoSize = True, .FlowDirection = FlowDirection.LeftToRight, .Anchor = AnchorStyles.Right}
+            Dim buttons As New FlowLayoutPanel With {.AutoSize = True, .WrapContents = False, .FlowDirection = FlowDirection.LeftToRight, .Anchor = AnchorStyles.Right}
             layout.Controls.Add(picture, 0, 0)
             layout.Controls.Add(message, 1, 0)
             layout.Controls.Add(buttons, 1, 1)
