@@ -45,7 +45,7 @@ Public Class MainForm
         cboFiler.DataSource = _hostVm.GetFilers()
         cboFiler.DisplayMember = "Name"
         cboFiler.ValueMember = "Id"
-        If filerId > 0 Then cboFiler.SelectedValue = filerId
+        If filerId > 0 Then cboFiler.SelectedValue = CLng(filerId)
         Dim hasFiler As Boolean = cboFiler.Items.Count > 0
         btnEditFiler.Enabled = hasFiler
         btnStateIds.Enabled = hasFiler

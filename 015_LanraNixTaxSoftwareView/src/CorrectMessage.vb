@@ -10,7 +10,7 @@ Public Class CorrectMessage
         lblMessage.Text = "You are entering a corrected form." & Environment.NewLine & Environment.NewLine &
             "Enter every amount and box as it should have been reported, including the ones that were right on the original form. " &
             "An amount left empty is reported as zero." & Environment.NewLine & Environment.NewLine &
-            "Send the corrected form to the recipient and file it with the IRS; the original form is not deleted."
+            "Send the corrected form to the recipient and file it with the IRS; it takes the place of the original form."
     End Sub
 
 End Class

@@ -211,16 +211,16 @@ Partial Class IrsForm1099Suc
         '
         Me.Label1.Location = New System.Drawing.Point(2, 2)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(324, 30)
+        Me.Label1.Size = New System.Drawing.Size(324, 48)
         Me.Label1.TabIndex = 107
         Me.Label1.Text = "FILER'S name, street address, city or town, state or province, country, ZIP or foreign postal code, and telephone no."
         '
         'lbPayerInfo
         '
         Me.lbPayerInfo.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.lbPayerInfo.Location = New System.Drawing.Point(2, 34)
+        Me.lbPayerInfo.Location = New System.Drawing.Point(2, 50)
         Me.lbPayerInfo.Name = "lbPayerInfo"
-        Me.lbPayerInfo.Size = New System.Drawing.Size(324, 92)
+        Me.lbPayerInfo.Size = New System.Drawing.Size(324, 76)
         Me.lbPayerInfo.TabIndex = 108
         Me.lbPayerInfo.Text = "Payer Info"
         '
@@ -354,7 +354,7 @@ Partial Class IrsForm1099Suc
         Me.Panel4.Controls.Add(Me.txtCompanyName)
         Me.Panel4.Location = New System.Drawing.Point(4, 208)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(330, 76)
+        Me.Panel4.Size = New System.Drawing.Size(330, 84)
         Me.Panel4.TabIndex = 120
         '
         'Label4
@@ -443,16 +443,16 @@ Partial Class IrsForm1099Suc
         '
         'Label52
         '
-        Me.Label52.Location = New System.Drawing.Point(2, 54)
+        Me.Label52.Location = New System.Drawing.Point(2, 58)
         Me.Label52.Name = "Label52"
-        Me.Label52.Size = New System.Drawing.Size(60, 14)
+        Me.Label52.Size = New System.Drawing.Size(60, 16)
         Me.Label52.TabIndex = 130
         Me.Label52.Text = "Company"
         '
         'txtCompanyName
         '
         Me.txtCompanyName.Font = New System.Drawing.Font("Courier New", 9.0!)
-        Me.txtCompanyName.Location = New System.Drawing.Point(64, 52)
+        Me.txtCompanyName.Location = New System.Drawing.Point(64, 56)
         Me.txtCompanyName.Name = "txtCompanyName"
         Me.txtCompanyName.ReadOnly = True
         Me.txtCompanyName.Size = New System.Drawing.Size(260, 16)
@@ -465,7 +465,7 @@ Partial Class IrsForm1099Suc
         Me.Panel5.Controls.Add(Me.Label5)
         Me.Panel5.Controls.Add(Me.txtRecipientAddressLine1)
         Me.Panel5.Controls.Add(Me.txtRecipientAddressLine2)
-        Me.Panel5.Location = New System.Drawing.Point(4, 284)
+        Me.Panel5.Location = New System.Drawing.Point(4, 292)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(330, 58)
         Me.Panel5.TabIndex = 132
@@ -505,23 +505,23 @@ Partial Class IrsForm1099Suc
         Me.Panel6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel6.Controls.Add(Me.Label6)
         Me.Panel6.Controls.Add(Me.txtRecipientAddressCityStateZip)
-        Me.Panel6.Location = New System.Drawing.Point(4, 342)
+        Me.Panel6.Location = New System.Drawing.Point(4, 350)
         Me.Panel6.Name = "Panel6"
-        Me.Panel6.Size = New System.Drawing.Size(330, 50)
+        Me.Panel6.Size = New System.Drawing.Size(330, 54)
         Me.Panel6.TabIndex = 136
         '
         'Label6
         '
         Me.Label6.Location = New System.Drawing.Point(2, 2)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(324, 28)
+        Me.Label6.Size = New System.Drawing.Size(324, 30)
         Me.Label6.TabIndex = 137
         Me.Label6.Text = "City or town, state or province, country, and ZIP or foreign postal code"
         '
         'txtRecipientAddressCityStateZip
         '
         Me.txtRecipientAddressCityStateZip.Font = New System.Drawing.Font("Courier New", 9.0!)
-        Me.txtRecipientAddressCityStateZip.Location = New System.Drawing.Point(2, 30)
+        Me.txtRecipientAddressCityStateZip.Location = New System.Drawing.Point(2, 32)
         Me.txtRecipientAddressCityStateZip.MaxLength = 54
         Me.txtRecipientAddressCityStateZip.Name = "txtRecipientAddressCityStateZip"
         Me.txtRecipientAddressCityStateZip.ReadOnly = True
@@ -534,9 +534,9 @@ Partial Class IrsForm1099Suc
         Me.Panel7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel7.Controls.Add(Me.Label7)
         Me.Panel7.Controls.Add(Me.txtAccountNumber)
-        Me.Panel7.Location = New System.Drawing.Point(4, 392)
+        Me.Panel7.Location = New System.Drawing.Point(4, 404)
         Me.Panel7.Name = "Panel7"
-        Me.Panel7.Size = New System.Drawing.Size(330, 48)
+        Me.Panel7.Size = New System.Drawing.Size(330, 52)
         Me.Panel7.TabIndex = 139
         '
         'Label7
@@ -800,7 +800,7 @@ Partial Class IrsForm1099Suc
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(225, 56)
         Me.Label13.TabIndex = 160
-        Me.Label13.Text = "Check here if the transferor is a foreign person (nonresident alien, foreign partnership, foreign estate, or foreign trust)"
+        Me.Label13.Text = "Check here if the transferor is a foreign person (nonresident alien, foreign partnership, estate, or trust)"
         '
         'Panel14
         '
@@ -1046,9 +1046,9 @@ Partial Class IrsForm1099Suc
         Me.Label30.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold)
         Me.Label30.Location = New System.Drawing.Point(2, 2)
         Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(259, 16)
+        Me.Label30.Size = New System.Drawing.Size(259, 18)
         Me.Label30.TabIndex = 180
-        Me.Label30.Text = "Copy A For Internal Revenue Service Center"
+        Me.Label30.Text = "Copy A"
         '
         'Label31
         '
@@ -1056,7 +1056,7 @@ Partial Class IrsForm1099Suc
         Me.Label31.Name = "Label31"
         Me.Label31.Size = New System.Drawing.Size(259, 16)
         Me.Label31.TabIndex = 181
-        Me.Label31.Text = "File with Form 1096."
+        Me.Label31.Text = "For Internal Revenue Service Center"
         '
         'Panel26
         '

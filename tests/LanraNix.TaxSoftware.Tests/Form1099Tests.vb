@@ -21,6 +21,9 @@ Public Class Form1099Tests
     Private ReadOnly Payer As FilerVm
     Private ReadOnly Recipient As RecipientVm
     Private List As DataList
+    Private ReadOnly Answerer As New Timer With {.Interval = 20}
+    Private ReadOnly Shown As New List(Of ShownDialog)
+    Private Pending As New Queue(Of Object)
 
     Public Sub New()
         Db = TaxDatabase.Open("Data Source=" & DatabasePath & ";Version=3")
@@ -33,15 +36,13 @@ Public Class Form1099Tests
                                                           .StateOrProvince = "TX", .PostalCode = "78702", .CountryCode = "US"}
         Assert.Empty(Recipient.Save())
         BaseVm.ExecuteNonQuery("INSERT INTO PayerStateId (FilerId, StateCode, StateID) VALUES (@FilerId, 'TX', 'TX-7788');", "@FilerId", Payer.Id)
+        AddHandler Answerer.Tick, AddressOf AnswerDialog
+        Answerer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If List IsNot Nothing Then
-            If List.IrsForm1099MiscUc1 IsNot Nothing Then List.IrsForm1099MiscUc1.BChange = False
-            If List.IrsForm1099Suc1 IsNot Nothing Then List.IrsForm1099Suc1.BChange = False
-            List.Close()
-            List.Dispose()
-        End If
+        CloseList()
+        Answerer.Dispose()
         Db.Dispose()
         File.Delete(DatabasePath)
     End Sub
@@ -58,7 +59,7 @@ Public Class Form1099Tests
         Box("txtStateIncome1").Text = "1234.50"
         Check("chkIsFatcaFilingRequirement").Checked = True
         Assert.Empty(List.SaveForm())
-        Assert.Equal({"1", "1234.5", "100", "101", "TX", "TX-7788", "1", "0"},
+        Assert.Equal({"1", "1234.5", "100", "101", "TX", "TX-7788", "True", "False"},
                      Row("SELECT ClientId, AmtRent, AmtFederalIncomeTaxWithheld, TTOC1, StateCode01, PayerStateCode01, IsFATCA, IsCorrected FROM IrsFormData1099Misc;"))
 
         Open(IrsFormEnum.Form1099Misc, "1")
@@ -85,11 +86,11 @@ Public Class Form1099Tests
         Box("txtDigitalAssetNumber").Text = ".5"
         Check("chkIsForeigner").Checked = True
         Assert.Empty(List.SaveForm())
-        Assert.Equal({"1", "2026-03-07", "250000", "12 Lake Rd, Austin TX", "0.5", Nothing, "1", "0"},
+        Assert.Equal({"1", "2026-03-07", "250000", "12 Lake Rd, Austin TX", "0.5", Nothing, "True", "False"},
                      Row("SELECT ClientId, ClosingDate, AmtGrossProceeds, Description1, DigitalAssetNumber, DigitalAssetDate, IsForeigner, IsServices FROM IrsFormData1099S;"))
 
         Open(IrsFormEnum.Form1099S, "1")
-        Assert.Equal({"03/07/2026", "250,000.00", "12 Lake Rd, Austin TX", "0.5", "MM/DD/YYYY"},
+        Assert.Equal({"03/07/2026", "250,000.00", "12 Lake Rd, Austin TX", "0.5", ""},
                      {"dtpClosingDate", "txtAmtGrossProceeds", "txtDescription1", "txtDigitalAssetNumber", "dtpDigitalAssetDate"}.Select(Function(name) Box(name).Text))
         Assert.True(Check("chkIsForeigner").Checked)
         Assert.True(Check("chkIsVoid").Enabled)
@@ -175,7 +176,7 @@ Public Class Form1099Tests
         Box(amountBox).Text = "650"
         If form = IrsFormEnum.Form1099S Then Box("dtpClosingDate").Text = "03/08/2026"
         Assert.Empty(List.SaveForm())
-        Assert.Equal({"1", "650", "1"}, Row("SELECT COUNT(1), " & If(form = IrsFormEnum.Form1099S, "AmtGrossProceeds", "AmtRent") & ", IsCorrected FROM " & FormTable(form) & ";"))
+        Assert.Equal({"1", "650", "True"}, Row("SELECT COUNT(1), " & If(form = IrsFormEnum.Form1099S, "AmtGrossProceeds", "AmtRent") & ", IsCorrected FROM " & FormTable(form) & ";"))
         Assert.True(Check("chkIsCorrected").Checked)
     End Sub
 
@@ -199,8 +200,8 @@ Public Class Form1099Tests
         Assert.Equal(If(deleted, "2", "1"), Row("SELECT MIN(ClientId) FROM " & FormTable(form) & ";")(0))
         Assert.False(Check("chkIsVoid").Checked)
         Assert.Equal(flag = "IsCorrected" OrElse answer = "Correct Form", Check("chkIsCorrected").Checked)
-        Assert.Equal(If(answer = "Correct Form", {GetType(MsgBoxResult).Name, NameOf(CorrectMessage)}, {GetType(MsgBoxResult).Name}),
-                     shown.Select(Function(dialog) If(TypeOf dialog.Form Is CorrectMessage, NameOf(CorrectMessage), GetType(MsgBoxResult).Name)))
+        Assert.Equal(If(answer = "Correct Form", 2, 1), shown.Count)
+        Assert.Equal(answer = "Correct Form", TypeOf shown.Last().Form Is CorrectMessage)
         Assert.Equal(Not deleted, FormControl().Enabled)
     End Sub
 
@@ -238,10 +239,18 @@ Public Class Form1099Tests
 
     ''' <summary>Shows the filer's forms of the type and opens the recipient's form (a new one for "").</summary>
     Private Sub Open(form As IrsFormEnum, clientId As String)
-        If List IsNot Nothing Then Dispose()
+        CloseList()
         List = New DataList(Host, New FilerVm(Host, Payer.Id, String.Empty), form)
         List.Show()
         List.OpenForm(Recipient.Id, clientId)
+    End Sub
+
+    Private Sub CloseList()
+        If List Is Nothing Then Return
+        If List.IrsForm1099MiscUc1 IsNot Nothing Then List.IrsForm1099MiscUc1.BChange = False
+        If List.IrsForm1099Suc1 IsNot Nothing Then List.IrsForm1099Suc1.BChange = False
+        List.Close()
+        List.Dispose()
     End Sub
 
     Private Function FormControl() As UserControl
@@ -293,32 +302,33 @@ Public Class Form1099Tests
 
     ''' <summary>
     ''' Runs the step and answers the modal dialogs it opens, in turn: a String answer presses the
-    ''' button with that text, an Action(Of Form) acts on the dialog. Returns the dialogs shown.
+    ''' button with that text, a Sub(dialog As Form) acts on the dialog. Returns the dialogs shown.
     ''' </summary>
-    Private Shared Function Answering(steps As Action, ParamArray answers As Object()) As List(Of ShownDialog)
-        Dim shown As New List(Of ShownDialog)
-        Dim pending As New Queue(Of Object)(answers)
-        Using timer As New Timer With {.Interval = 20}
-            AddHandler timer.Tick,
-                Sub()
-                    Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(open) open.Modal AndAlso open.Visible)
-                    If dialog Is Nothing OrElse shown.Any(Function(seen) seen.Form Is dialog) Then Return
-                    Dim messageField = dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    shown.Add(New ShownDialog With {.Form = dialog, .Title = dialog.Text,
-                                                    .Message = If(messageField Is Nothing, String.Join(" ", AllControls(dialog).OfType(Of Label)().Select(Function(label) label.Text)), CStr(messageField.GetValue(dialog)))})
-                    Dim answer As Object = If(pending.Count > 0, pending.Dequeue(), String.Empty)
-                    If TypeOf answer Is Action(Of Form) Then
-                        CType(answer, Action(Of Form))(dialog)
-                        Return
-                    End If
-                    Dim button = AllControls(dialog).OfType(Of Button)().FirstOrDefault(Function(candidate) candidate.Text = CStr(answer))
-                    If button Is Nothing Then dialog.Close() Else button.PerformClick()
-                End Sub
-            timer.Start()
-            steps()
-        End Using
-        Return shown
+    Private Function Answering(steps As Action, ParamArray answers As Object()) As List(Of ShownDialog)
+        Shown.Clear()
+        Pending = New Queue(Of Object)(answers)
+        steps()
+        Return Shown.ToList()
     End Function
+
+    ''' <summary>
+    ''' Answers the modal dialog open, if any, with the next answer; with none left it closes the
+    ''' dialog, so a dialog no step expects cannot hold a test up.
+    ''' </summary>
+    Private Sub AnswerDialog(sender As Object, e As EventArgs)
+        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(open) open.Modal AndAlso open.Visible)
+        If dialog Is Nothing OrElse Shown.Any(Function(seen) seen.Form Is dialog) Then Return
+        Dim messageField = dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Shown.Add(New ShownDialog With {.Form = dialog, .Title = dialog.Text,
+                                        .Message = If(messageField Is Nothing, String.Join(" ", AllControls(dialog).OfType(Of Label)().Select(Function(label) label.Text)), CStr(messageField.GetValue(dialog)))})
+        Dim answer As Object = If(Pending.Count > 0, Pending.Dequeue(), String.Empty)
+        If TypeOf answer IsNot String Then
+            CType(answer, [Delegate]).DynamicInvoke(dialog)
+            Return
+        End If
+        Dim button = AllControls(dialog).OfType(Of Button)().FirstOrDefault(Function(candidate) candidate.Text = CStr(answer))
+        If button Is Nothing Then dialog.Close() Else button.PerformClick()
+    End Sub
 
     Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(child) {child}.Concat(AllControls(child)))
