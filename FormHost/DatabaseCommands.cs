@@ -14,7 +14,7 @@ namespace FormHost
     /// form records of a JSON file through the form's DatabaseOperations class, lending it a connection with a
     /// transaction (committed when the operation succeeds) and the encryption delegates.
     /// </summary>
-    public static partial class DatabaseCommands
+    public static class DatabaseCommands
     {
         public const string Usage =
             "usage: createdb [--db <file>]\n" +

@@ -87,6 +87,7 @@ namespace Forms.Tests
         [InlineData("W-2G", 2026, "Print_5230_W2G_2026_INPUT", "Original", KeepFields, "Winners_TIN_", 1)]
         [InlineData("W-2C", 2026, "PrintW2C_2026_Copy1_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
         [InlineData("W-2C", 2026, "PrintW2C_2026_CopyB_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
+        [InlineData("W-2C", 2026, "PrintW2C_2026_Copy2_FrVwng", "Original", KeepFields, "Employees_SSN_", 1)]
         [InlineData("1095-C", 2025, "Print_1095CIRS_2024_OUTPUT_Lndscp", "Original", KeepFields, "Employees_SSN_", 1)]
         [InlineData("W-2C", 2025, "Print_5313_LW2CA_RevJune2024_OUTPUT", "Original", KeepFields, "Employees_SSN_", 1)]
         [InlineData("W-2C", 2025, "Print_5314_LW2CB_RevJune2024_OUTPUT", "Original", KeepFields, "Employees_SSN_", 1)]

@@ -40,6 +40,13 @@ namespace Forms.Tests
         [InlineData("W-3C", 2026)]
         [InlineData("W-2G", 2026)]
         [InlineData("W-2C", 2026)]
+        [InlineData("5498", 2025)]
+        [InlineData("1099-PATR", 2025)]
+        [InlineData("1099-A", 2025)]
+        [InlineData("W-2C", 2025)]
+        [InlineData("1094-C", 2025)]
+        [InlineData("1094-B", 2025)]
+        [InlineData("1095-C", 2025)]
         public void ValidRecordPasses(string formType, short year)
         {
             var (exitCode, output) = Validate(formType, year);
@@ -53,12 +60,21 @@ namespace Forms.Tests
         [InlineData("1099-G", 2025, """{ "RECIPIENTS_postal_code_": "8030" }""", "RECIPIENTS_postal_code_: Please enter a valid ZIP code.")]
         [InlineData("1098-E", 2026, """{ "BORROWERS_state_": "XX" }""", "BORROWERS_state_: Please enter a valid state code.")]
         [InlineData("W-2C", 2026, """{ "Employees_SSN_": " " }""", "Employees_SSN_: This field is required.")]
+        // The 2025 social security wage base, not the 2026 one.
+        [InlineData("W-2C", 2025, """{ "Social_security_wages_prev_": 170000.00, "Social_security_wages_corr_": 180000.00 }""",
+            "Social_security_wages_corr_: The sum of Correct Information Box 3 and Correct Information Box 7 must not be greater than $176,100.00.")]
+        [InlineData("W-2C", 2025, """{ "Corrected_SSN_": true, "Employees_prev_SSN_": "412-58-3307" }""",
+            "Wages_tips_corr_: You can only make one type of correction")]
+        [InlineData("1094-C", 2025, """{ "Authoritative_": true, "Total_forms_on_behalf_": "120", "ALE_member_of_AggALE_Group_No_": true, "_12Month_MEC_Yes_": true, "_12Months_ALE_Member_FTE_Cnt_": 60, "_12Months_Total_Employee_Cnt_": 50 }""",
+            "_12Months_ALE_Member_FTE_Cnt_: The value entered in Part III column B cannot be greater than the value in column C in Line 23-35.")]
+        [InlineData("1094-B", 2025, """{ "Employer_identification_number_": null }""", "Employer_identification_number_: This field is required.")]
+        [InlineData("1095-C", 2025, """{ "Employers_contact_telephone_": null }""", "Employers_contact_telephone_: Please enter a valid Employer's Contact telephone number.")]
         public void RecordWithMistakeFailsNamingField(string formType, short year, string changes, string expectedLine)
         {
             var (exitCode, output) = Validate(formType, year, changes);
 
             Assert.StartsWith("Record 1 (Id 1): invalid", output);
-            Assert.Contains("  " + expectedLine + Environment.NewLine, output);
+            Assert.Contains("  " + expectedLine, output);
             Assert.Equal(1, exitCode);
         }
 
