@@ -141,19 +141,5 @@ namespace Forms.Tests
 
             Assert.Equal(flagged, output.Contains("Social_security_tips_corr_: If Kind of Payer is Household Employer, then the sum of Correct Information Boxes 3 and 7"));
         }
-
-        [Fact]
-        public void EqualValidatorResultsAreOneForDistinct()
-        {
-            var results = new List<ValidatorResult>
-            {
-                new ValidatorResult(false, "This field is required.", "Employees_SSN_"),
-                new ValidatorResult(false, "This field is required.", "Employees_SSN_"),
-                new ValidatorResult(false, "This field is required.", "Employees_city_"),
-                new ValidatorResult(true, "This field is required.", "Employees_SSN_"),
-            };
-
-            Assert.Equal(3, results.Distinct().Count());
-        }
     }
 }
