@@ -64,6 +64,10 @@ Public Class DataList
                 btnAddRecipient.Visible = False
                 btnDelete.Visible = False
                 IrsForm1096Uc1 = New IrsForm1096Uc With {.CurrentMdiHostVm = _hostVm}
+                ' The contact fields are the ones the user edits; the control's designer leaves them read-only.
+                For Each contactBox In {IrsForm1096Uc1.txtPersonName, IrsForm1096Uc1.txtPhone, IrsForm1096Uc1.txtFaxNum, IrsForm1096Uc1.txtEmailAddress}
+                    contactBox.ReadOnly = False
+                Next
                 ShowFormControl(IrsForm1096Uc1)
                 IrsForm1096Uc1.SetViewModel(SelectedFiler.Id)
             Case IrsFormEnum.Form1099Misc

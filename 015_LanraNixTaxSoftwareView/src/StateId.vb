@@ -38,6 +38,7 @@ Public Class StateId
     ''' </summary>
     Public Function SaveStateIds() As List(Of String)
         dgvStates.EndEdit()
+        BindingContext(dgvStates.DataSource).EndCurrentEdit()
         Dim errors As New List(Of String)
         Dim codes As New List(Of String)
         Dim rows = StateIds.Rows.Cast(Of DataRow)().Where(Function(row) row.RowState <> DataRowState.Deleted AndAlso

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports LanraNix.TaxSoftware.View
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 Imports Mono.Data.Sqlite
@@ -6,8 +7,8 @@ Imports Xunit
 
 ''' <summary>
 ''' The program's database at start (TaxDatabase.Open): a missing file is created from the base
-''' schema and brought up to date, an old database is upgraded with its rows kept, and payers are
-''' stored with their tax ids the way DataEncryption reads them.
+''' schema and brought up to date, an old database is upgraded with its rows kept, and payers added
+''' in the Filer dialog are stored with their tax ids the way DataEncryption reads them.
 ''' </summary>
 Public Class DatabaseTests
     Implements IDisposable
@@ -80,12 +81,14 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub APayerIsStoredWithItsTaxIdEncrypted()
+    Public Sub APayerAddedInTheFilerDialogIsStoredWithItsTaxIdEncrypted()
         Using db = TaxDatabase.Open(ConnectionString)
             Dim host As New MdiHostVm(db)
             Dim payer As New FilerVm With {.TaxId = "123456789", .EntityName1 = "Harbor Supply", .AddressLine1 = "1 Main St",
                                            .City = "Austin", .StateOrProvince = "TX", .PostalCode = "78701"}
-            Assert.Empty(payer.Save())
+            Using editor As New Filer(host, payer, Nothing, Filer.EntityTypeEnum.FFiler)
+                Assert.Empty(editor.SaveData)
+            End Using
 
             Dim stored As String = Scalar(db, "SELECT b.TaxId FROM Filer f INNER JOIN BusinessEntity b ON b.Id = f.FilerEntityId;").ToString()
             Assert.DoesNotContain("3456789", stored)

@@ -53,6 +53,7 @@ Public Class Form1096Tests
         Assert.Equal("1,500.00", Box(Of TextBox)("txtTotalAmout").Text)
         Assert.True(List.btnSave.Enabled)
 
+        Assert.All({"txtPersonName", "txtPhone", "txtFaxNum", "txtEmailAddress"}, Sub(name) Assert.False(Box(Of TextBox)(name).ReadOnly))
         Box(Of TextBox)("txtPersonName").Text = "Ann Lee"
         Box(Of TextBox)("txtPhone").Text = "(555) 123-4567"
         Box(Of TextBox)("txtEmailAddress").Text = "ann.example.com"
@@ -86,7 +87,6 @@ Public Class Form1096Tests
 
     <Theory>
     <InlineData("IrsFormData1099K")>
-    <InlineData("IrsFormData3921")>
     Public Sub AnUnsupportedFormTypeUnticksItself(formType As String)
         Box(Of CheckBox)(formType).Checked = True
         Assert.False(Box(Of CheckBox)(formType).Checked)

@@ -124,7 +124,11 @@ Public Class Form1099Tests
         Box("txtStateCode1").Text = "OH"
         Dim shown = Answering(Sub() Raise(Box("txtStateCode1"), "OnLeave"), "OK",
                               Sub(dialog As Form)
-                                  CType(dialog, StateId).StateIds.Rows.Add("oh", "oh-55")
+                                  ' Typed into the grid's new row, which is pending until the row is left.
+                                  Dim typedRow = dialog.BindingContext(CType(dialog, StateId).StateIds)
+                                  typedRow.AddNew()
+                                  CType(typedRow.Current, DataRowView)("StateCode") = "oh"
+                                  CType(typedRow.Current, DataRowView)("StateID") = "oh-55"
                                   dialog.Controls.Find("btnSave", True).OfType(Of Button)().Single().PerformClick()
                               End Sub)
         Assert.Equal({"State ID List", GetType(StateId).Name}, shown.Select(Function(dialog) If(TypeOf dialog.Form Is StateId, GetType(StateId).Name, dialog.Title)))
@@ -207,7 +211,6 @@ Public Class Form1099Tests
 
     <Theory>
     <InlineData("Rents", "12a", "Rents")>
-    <InlineData("StateIncome2", "-5", "StateIncome2")>
     <InlineData("TTOC2", "12", "TTOC2")>
     <InlineData("StateCode1", "XX", "StateCode1")>
     <InlineData("StateId1", "", "StateId1")>

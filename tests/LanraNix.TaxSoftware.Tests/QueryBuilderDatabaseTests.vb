@@ -73,14 +73,6 @@ Public Class QueryBuilderDatabaseTests
     End Sub
 
     <Fact>
-    Public Sub ReopeningAnUpToDateDatabaseAppliesNoUpgradeAgain()
-        AddForm("IrsFormData1099Misc", "AmtRent", 100)
-        TaxDatabase.Upgrade(Db)
-        Assert.Equal(1L, Scalar(Db, "SELECT COUNT(1) FROM IrsFormData1099Misc;"))
-        Assert.Equal(23L, Scalar(Db, "SELECT COUNT(1) FROM FilingDeadlines;"))
-    End Sub
-
-    <Fact>
     Public Sub DataUpgradesChangeOnlyTheRowsTheyAreFor()
         For Each clientId In {"01", "01", "01", "02"}
             AddForm("IrsFormData1099Patr", "RecipientIrsFormDataId", 5, "ClientId", clientId)

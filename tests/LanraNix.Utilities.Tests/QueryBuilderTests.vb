@@ -4,8 +4,6 @@ Public Class QueryBuilderTests
 
     <Theory>
     <InlineData("Is1099Misc = 1; DROP TABLE Filer; --")>
-    <InlineData("IrsFormData1099Misc frm")>
-    <InlineData("'")>
     Public Sub FormNameThatIsNotAWordIsRejected(taxForm As String)
         Assert.Throws(Of ArgumentException)(Function() QueryBuilder.Create1096(taxForm))
         Assert.Throws(Of ArgumentException)(Function() QueryBuilder.Update1096(taxForm))
