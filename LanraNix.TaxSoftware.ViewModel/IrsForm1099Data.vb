@@ -39,11 +39,20 @@ Namespace ViewModel
         End Function
 
         ''' <summary>
+        ''' Inserts the form (empty clientId) or updates the saved one; returns its ClientId.
+        ''' </summary>
+        Friend Function SaveForm(formTable As String, recipientId As Integer, clientId As String, values As List(Of Object)) As String
+            If String.IsNullOrEmpty(clientId) Then Return InsertForm(formTable, recipientId, values)
+            UpdateForm(formTable, recipientId, clientId, values)
+            Return clientId
+        End Function
+
+        ''' <summary>
         ''' Inserts the form row with the values (name/value pairs, names being the columns) under
         ''' a new ClientId, which it returns: "1" for the recipient's first form of the type, then
         ''' the highest one in use counted on (StringUtil.IncString).
         ''' </summary>
-        Friend Function InsertForm(formTable As String, recipientId As Integer, values As List(Of Object)) As String
+        Private Function InsertForm(formTable As String, recipientId As Integer, values As List(Of Object)) As String
             Dim highest As String = String.Empty
             For Each row As DataRow In BaseVm.GetTable("SELECT ClientId FROM " & formTable & " WHERE RecipientId = @RecipientId;", "@RecipientId", recipientId).Rows
                 Dim used As String = row("ClientId").ToString().Trim()
@@ -57,7 +66,7 @@ Namespace ViewModel
             Return clientId
         End Function
 
-        Friend Sub UpdateForm(formTable As String, recipientId As Integer, clientId As String, values As List(Of Object))
+        Private Sub UpdateForm(formTable As String, recipientId As Integer, clientId As String, values As List(Of Object))
             Dim columns = Enumerable.Range(0, values.Count \ 2).Select(Function(i) CStr(values(2 * i))).ToList()
             Dim all As New List(Of Object)(values) From {"RecipientId", recipientId, "ClientId", clientId}
             BaseVm.ExecuteNonQuery("UPDATE " & formTable & " SET " & String.Join(", ", columns.Select(Function(c) c & " = @" & c)) &

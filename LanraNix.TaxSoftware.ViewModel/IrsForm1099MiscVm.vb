@@ -148,11 +148,7 @@ Namespace ViewModel
                     "AmtIncomeState02", IrsForm1099Data.AmountOrNull(StateIncome2),
                     "IsStateFiling1", IsStateFiling1 <> 0,
                     "IsStateFiling2", IsStateFiling2 <> 0}
-                If String.IsNullOrEmpty(TransId) Then
-                    TransId = IrsForm1099Data.InsertForm(FormTable, RecipientId, values)
-                Else
-                    IrsForm1099Data.UpdateForm(FormTable, RecipientId, TransId, values)
-                End If
+                TransId = IrsForm1099Data.SaveForm(FormTable, RecipientId, TransId, values)
             Catch ex As Exception When TypeOf ex Is SqliteException OrElse TypeOf ex Is FormatException
                 errors.Add("Database", ex.Message)
             End Try

@@ -104,11 +104,7 @@ Namespace ViewModel
                     "DigitalAssetName", IrsForm1099Data.TextOrNull(DigitalAssetName),
                     "DigitalAssetNumber", IrsForm1099Data.TextOrNull(DigitalAssetNumber),
                     "DigitalAssetDate", StoredDate(DigitalAssetDate)}
-                If String.IsNullOrEmpty(TransId) Then
-                    TransId = IrsForm1099Data.InsertForm(FormTable, RecipientId, values)
-                Else
-                    IrsForm1099Data.UpdateForm(FormTable, RecipientId, TransId, values)
-                End If
+                TransId = IrsForm1099Data.SaveForm(FormTable, RecipientId, TransId, values)
             Catch ex As Exception When TypeOf ex Is SqliteException OrElse TypeOf ex Is FormatException
                 errors.Add("Database", ex.Message)
             End Try
