@@ -25,7 +25,13 @@ Public NotInheritable Class WebApiCall
         Try
             Process.Start(New ProcessStartInfo(target) With {.UseShellExecute = True})
         Catch ex As Exception When TypeOf ex Is System.ComponentModel.Win32Exception OrElse TypeOf ex Is InvalidOperationException
-            MessageBox.Show("The document could not be opened:" & Environment.NewLine & target & Environment.NewLine & ex.Message, "Open", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Try
+                ' Mono on a Unix-like system does not hand a document to the desktop's opener; xdg-open does.
+                If Environment.OSVersion.Platform <> PlatformID.Unix Then Throw ex
+                Process.Start(New ProcessStartInfo("xdg-open", """" & target & """") With {.UseShellExecute = False})
+            Catch
+                MessageBox.Show("The document could not be opened:" & Environment.NewLine & target & Environment.NewLine & ex.Message, "Open", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End Try
         End Try
     End Sub
 

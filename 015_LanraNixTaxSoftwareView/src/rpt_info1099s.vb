@@ -1,6 +1,3 @@
 Partial Public Class rpt_info1099s
 
-    Public Sub New()
-        InitializeComponent()
-    End Sub
 End Class
