@@ -29,13 +29,13 @@ namespace  LanviLor.Forms2026
         public const int FORMS_PER_PAGE = 1;
 
         /// <summary>
-        /// Keeps only items that implement IW_2G and drops everything else without an error. The
+        /// Keeps only items of the concrete W_2G class and drops everything else without an error. The
         /// order of the input list is kept, and that order sets the page order.
         /// </summary>
         public List<IW_2G> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(IW_2G);
-            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType())).Select(q=>(IW_2G)q).ToList();   
+            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
             return found;
         }
 

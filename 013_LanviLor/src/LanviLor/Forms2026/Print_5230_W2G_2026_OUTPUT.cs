@@ -24,10 +24,10 @@ namespace LanviLor.Forms2026
 
         public List<IW_2G> ExtractOperableItems(List<object> objects)
         {
-            // Items that don't implement IW_2G are dropped without error. A null item throws,
+            // Items that are not a W_2G are dropped without error. A null item throws,
             // because GetType is called on it.
             List<IW_2G> ws_2G_s = (from q in objects
-                                   where typeof(IW_2G).IsAssignableFrom(q.GetType())
+                                   where typeof(IW_2G).IsAssignableFrom(q.GetType()) && q is W_2G
                                    select (IW_2G)q).ToList();
             return ws_2G_s;
         }

@@ -28,13 +28,13 @@ namespace  LanviLor.Forms2026
         public const int FORMS_PER_PAGE = 0;
 
         /// <summary>
-        /// Filters by IW_2G and keeps the input order, so the page order follows the order of the
-        /// objects passed in.
+        /// Filters by the concrete W_2G class and keeps the input order, so the page order follows
+        /// the order of the objects passed in.
         /// </summary>
         public List<IW_2G> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(IW_2G);
-            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType())).Select(q=>(IW_2G)q).ToList();   
+            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
             return found;
         }
 

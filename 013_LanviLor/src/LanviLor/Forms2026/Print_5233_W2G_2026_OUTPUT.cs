@@ -24,7 +24,7 @@ namespace LanviLor.Forms2026 {
         public List<IW_2G> ExtractOperableItems(List<object> objects) {
             Type type = typeof(IW_2G);
             List<IW_2G> result =
-                objects.Where(q => type.IsAssignableFrom(q.GetType()))
+                objects.Where(q => type.IsAssignableFrom(q.GetType()) && q is W_2G)
                     .Select(q => (IW_2G) q)
                     .ToList();
             return result;
@@ -42,7 +42,6 @@ namespace LanviLor.Forms2026 {
             List<List<FieldData>> dataLists = new List<List<FieldData>>();
 
             foreach (IW_2G form in w2gForms) {
-                // An IW_2G that is not a W_2G gives null here.
                 W_2G? w2gForm = form as W_2G;
                 var fd = w2gForm.ToFieldData();
                 dataLists.Add(fd);
