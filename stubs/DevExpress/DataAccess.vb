@@ -1,6 +1,6 @@
 ' Stand-in for the DevExpress data access library, which can't be had here (see README): only the members
-' the reports of 015 set, written for this project. A SqlDataSource reads the program's SQLite database
-' (Mono.Data.Sqlite) through the connection string its ConnectionName names in the program's configuration.
+' the reports of LanraNix.TaxSoftware.View set, written for this project. A SqlDataSource reads the program's
+' SQLite database (Mono.Data.Sqlite) through the connection string its ConnectionName names in the program's configuration.
 ' ResultSchemaSerializable holds the result schema as plain XML:
 '   <DataSet Name="..."><View Name="data member"><Field Name="column" />...</View>...</DataSet>
 ' A data member is read by its CustomSqlQuery's SQL; otherwise the schema's fields of that view (or, without

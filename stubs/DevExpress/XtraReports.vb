@@ -1,7 +1,7 @@
 ' Stand-in for the DevExpress report engine, which can't be had here (see README): only the members the
-' reports of 015 set, written for this project. The engine is not rebuilt: a report keeps its layout as
-' set, fills its data member from its SqlDataSource (FillDataSource) and ShowPreview shows the report's
-' title and those rows in a plain window.
+' reports of LanraNix.TaxSoftware.View set, written for this project. The engine is not rebuilt: a report
+' keeps its layout as set, fills its data member from its SqlDataSource (FillDataSource) and ShowPreview shows
+' the report's title and those rows in a plain window.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
