@@ -10,7 +10,7 @@ namespace RalriTo.Forms2025
     /// entity, lines 18 to 19), Part II (lines 20 to 22), Part III (line 23 "All 12 months" and one
     /// row per month) and Part IV (other ALE members of the aggregated group, 36 to 65). The ALE
     /// member is the payer the shared payer rules check. Validation rules are in _1094_C.cs and
-    /// _1094_C.2.cs, the printed fields in _1094_C.3.cs.
+    /// _1094_C.PayerRecipientValidation.cs, the printed fields in _1094_C.FieldData.cs.
     /// </summary>
     [FormYear(2025)]
     [FormType("1094-C")]
