@@ -52,15 +52,15 @@ namespace FormHost
         {
             var arguments = args.ToList();
             var databaseFile = Setting(DatabaseSetting, DefaultDatabase);
-            var option = arguments.IndexOf("--db");
-            if (option > 0)
+            var databaseOptionIndex = arguments.IndexOf("--db");
+            if (databaseOptionIndex > 0)
             {
-                if (option + 1 >= arguments.Count)
+                if (databaseOptionIndex + 1 >= arguments.Count)
                 {
                     throw new ArgumentException(Usage);
                 }
-                databaseFile = arguments[option + 1];
-                arguments.RemoveRange(option, 2);
+                databaseFile = arguments[databaseOptionIndex + 1];
+                arguments.RemoveRange(databaseOptionIndex, 2);
             }
 
             if (arguments[0] == "createdb")

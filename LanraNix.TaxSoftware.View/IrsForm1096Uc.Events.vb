@@ -14,22 +14,22 @@ Partial Public Class IrsForm1096Uc
         If sender.CheckState = CheckState.Checked Then
             ' The box Name is also used as the table name in the recipient query, so each box must
             ' be named after its table.
-            GetFormType = sender.Name
+            _selectedFormType = sender.Name
             ResetCheckbox(sender)
 
-            If SetTaxForm(sender.Name, CType(Me.Vm.CurrRecipientVm.ParentFilerVm, BaseBusinessEntityVm).Id) = "1" Then
+            If SetTaxForm(sender.Name, Me.Vm.CurrRecipientVm.ParentFilerVm.Id) = "1" Then
                 MsgBox("No 1096 information for this form type.", vbExclamation, "1096")
                 ' Cleared before the box is unchecked, so the Unchecked event this raises fails
                 ' the name match below and does not reload an empty form type.
-                GetFormType = String.Empty
+                _selectedFormType = String.Empty
                 sender.CheckState = False
             Else
                 TryCast(Me.ParentForm, DataList).cbGetEfile.Text = "All"
 
             End If
 
-            ' With no data, GetFormType was cleared above, so Case Else leaves GetFormName empty.
-            Select Case GetFormType
+            ' With no data, _selectedFormType was cleared above, so Case Else leaves GetFormName empty.
+            Select Case _selectedFormType
                 Case "IrsFormData1098"
                     GetFormName = "1098"
                 Case "IrsFormData1098E"
@@ -65,10 +65,10 @@ Partial Public Class IrsForm1096Uc
                 Case Else
                     GetFormName = String.Empty
             End Select
-        ElseIf sender.CheckState = CheckState.Unchecked AndAlso sender.name = GetFormType Then
+        ElseIf sender.CheckState = CheckState.Unchecked AndAlso sender.name = _selectedFormType Then
             sender.checkstate = CheckState.Unchecked
-            GetFormType = String.Empty
-            SetTaxForm(String.Empty, CType(Vm.CurrRecipientVm.ParentFilerVm, BaseBusinessEntityVm).Id)
+            _selectedFormType = String.Empty
+            SetTaxForm(String.Empty, Vm.CurrRecipientVm.ParentFilerVm.Id)
         End If
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class IrsForm1096Uc
     Private Sub txtPhone_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles txtPhone.KeyDown, txtFaxNum.KeyDown
         ' The last key is kept so TextChanged can skip punctuation after Backspace. Otherwise a
         ' deleted ")" or "-" would be added back at once.
-        _changeCode = e.KeyCode
+        _lastKeyCode = e.KeyCode
     End Sub
 
     ''' <summary>
@@ -161,7 +161,7 @@ Partial Public Class IrsForm1096Uc
     ''' </summary>
     Private Sub txtPhone_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtPhone.TextChanged, txtFaxNum.TextChanged
         'Go ahead and put in the punctuation if allowed
-        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_lastKeyCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             'Add opening paren for phone number
             If sender.text.Length = 1 And sender.text.StartsWith("(") = False Then
                 sender.text = "(" + sender.text

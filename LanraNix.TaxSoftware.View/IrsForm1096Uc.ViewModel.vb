@@ -26,9 +26,9 @@ Partial Public Class IrsForm1096Uc
     End Property
 
     Public BChange As Boolean = False
-    Private _formType As List(Of CheckBox) = New List(Of CheckBox)
+    Private _formTypeBoxes As List(Of CheckBox) = New List(Of CheckBox)
 
-    Private GetFormType As String = String.Empty
+    Private _selectedFormType As String = String.Empty
     Public Vm As IrsForm1096Vm = New IrsForm1096Vm(_currentRecipientVm)
 
     Public Sub New()
@@ -54,7 +54,7 @@ Partial Public Class IrsForm1096Uc
         Vm.RetrievePayerData([filer])
         FillData()
         ResetTaxData()
-        ' ResetCheckbox walks _formType, so the list has to be filled first.
+        ' ResetCheckbox walks _formTypeBoxes, so the list has to be filled first.
         LoadCheckBoxes()
         ResetCheckbox()
         ' Re-enables the control that ResetWithoutRecipient disables.
@@ -62,44 +62,44 @@ Partial Public Class IrsForm1096Uc
     End Sub
 
     Private Sub LoadCheckBoxes()
-        _formType.Add(IrsFormDataW2g)
-        _formType.Add(IrsFormData1097BTC)
-        _formType.Add(IrsFormData1098)
-        _formType.Add(IrsFormData1098C)
-        _formType.Add(IrsFormData1098E)
-        _formType.Add(IrsFormData1098F)
-        _formType.Add(IrsFormData1098Q)
-        _formType.Add(IrsFormData1098t)
-        _formType.Add(IrsFormData1098vli)
-        _formType.Add(IrsFormData1099A)
-        _formType.Add(IrsFormData1099b)
-        _formType.Add(IrsFormData1099c)
-        _formType.Add(IrsFormData1099Cap)
-        _formType.Add(IrsFormData1099DA)
-        _formType.Add(IrsFormData1099Div)
-        _formType.Add(IrsFormData1099G)
-        _formType.Add(IrsFormData1099Int)
-        _formType.Add(IrsFormData1099K)
-        _formType.Add(IrsFormData1099LPS)
-        _formType.Add(IrsFormData1099LS)
-        _formType.Add(IrsFormData1099Ltc)
-        _formType.Add(IrsFormData1099Misc)
-        _formType.Add(IrsFormData1099Nec)
-        _formType.Add(IrsFormData1099Oid)
-        _formType.Add(IrsFormData1099Patr)
-        _formType.Add(IrsFormData1099Q)
-        _formType.Add(IrsFormData1099QA)
-        _formType.Add(IrsFormData1099R)
-        _formType.Add(IrsFormData1099S)
-        _formType.Add(IrsFormData1099Sa)
-        _formType.Add(IrsFormData1099SB)
-        _formType.Add(IrsFormData3921)
-        _formType.Add(IrsFormData3922)
-        _formType.Add(IrsFormData5498)
-        _formType.Add(IrsFormData5498Esa)
-        _formType.Add(IrsFormData5498QA)
-        _formType.Add(IrsFormData5498Sa)
-        _formType.Add(IrsFormData5498TA)
+        _formTypeBoxes.Add(IrsFormDataW2g)
+        _formTypeBoxes.Add(IrsFormData1097BTC)
+        _formTypeBoxes.Add(IrsFormData1098)
+        _formTypeBoxes.Add(IrsFormData1098C)
+        _formTypeBoxes.Add(IrsFormData1098E)
+        _formTypeBoxes.Add(IrsFormData1098F)
+        _formTypeBoxes.Add(IrsFormData1098Q)
+        _formTypeBoxes.Add(IrsFormData1098t)
+        _formTypeBoxes.Add(IrsFormData1098vli)
+        _formTypeBoxes.Add(IrsFormData1099A)
+        _formTypeBoxes.Add(IrsFormData1099b)
+        _formTypeBoxes.Add(IrsFormData1099c)
+        _formTypeBoxes.Add(IrsFormData1099Cap)
+        _formTypeBoxes.Add(IrsFormData1099DA)
+        _formTypeBoxes.Add(IrsFormData1099Div)
+        _formTypeBoxes.Add(IrsFormData1099G)
+        _formTypeBoxes.Add(IrsFormData1099Int)
+        _formTypeBoxes.Add(IrsFormData1099K)
+        _formTypeBoxes.Add(IrsFormData1099LPS)
+        _formTypeBoxes.Add(IrsFormData1099LS)
+        _formTypeBoxes.Add(IrsFormData1099Ltc)
+        _formTypeBoxes.Add(IrsFormData1099Misc)
+        _formTypeBoxes.Add(IrsFormData1099Nec)
+        _formTypeBoxes.Add(IrsFormData1099Oid)
+        _formTypeBoxes.Add(IrsFormData1099Patr)
+        _formTypeBoxes.Add(IrsFormData1099Q)
+        _formTypeBoxes.Add(IrsFormData1099QA)
+        _formTypeBoxes.Add(IrsFormData1099R)
+        _formTypeBoxes.Add(IrsFormData1099S)
+        _formTypeBoxes.Add(IrsFormData1099Sa)
+        _formTypeBoxes.Add(IrsFormData1099SB)
+        _formTypeBoxes.Add(IrsFormData3921)
+        _formTypeBoxes.Add(IrsFormData3922)
+        _formTypeBoxes.Add(IrsFormData5498)
+        _formTypeBoxes.Add(IrsFormData5498Esa)
+        _formTypeBoxes.Add(IrsFormData5498QA)
+        _formTypeBoxes.Add(IrsFormData5498Sa)
+        _formTypeBoxes.Add(IrsFormData5498TA)
     End Sub
 
     Private Sub FillData()
@@ -173,10 +173,10 @@ Partial Public Class IrsForm1096Uc
 
     Private Sub CopyViewToVm()
         'Store the view data to the recipient view model to be complete
-        Vm.ContactName = txtPersonName.Text.ToString().Trim()
+        Vm.ContactName = txtPersonName.Text.Trim()
         Vm.ContactNum = txtPhone.Text.Trim()
-        Vm.ContactEmail = txtEmailAddress.Text.ToString().Trim()
-        Vm.ContactFaxNum = txtFaxNum.Text.ToString.Trim()
+        Vm.ContactEmail = txtEmailAddress.Text.Trim()
+        Vm.ContactFaxNum = txtFaxNum.Text.Trim()
         Vm.TotalAmout = txtTotalAmout.Text
         Vm.Federal = txtFederal.Text
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class IrsForm1096Uc
             Return validResult
         Else
             ' Update data only checkbox changes
-            validResult = Vm.UpdateTaxData(GetFormType)
+            validResult = Vm.UpdateTaxData(_selectedFormType)
             'All data are saved successfully.
             BChange = False
             ' Return empty collection
@@ -288,7 +288,7 @@ Partial Public Class IrsForm1096Uc
 
     Public Sub ResetCheckbox(Optional checkedCb As CheckBox = Nothing)
         'Reset all checkboxes' state
-        For Each chk As CheckBox In _formType
+        For Each chk As CheckBox In _formTypeBoxes
             ' With a checkbox given, every other one is unchecked by Name and the given one keeps
             ' its state, so at most one return type stays selected. With none given, all are
             ' unchecked.
@@ -324,7 +324,7 @@ Partial Public Class IrsForm1096Uc
     End Sub
 
     ''' <summary>
-    ''' Only the checkboxes in _formType that are not listed here can stay checked.
+    ''' Only the checkboxes in _formTypeBoxes that are not listed here can stay checked.
     ''' </summary>
     Private Sub IrsFormUnFinished_CheckedChanged(ByVal sender As Object, e As EventArgs) Handles _
         IrsFormData1097BTC.CheckedChanged,

@@ -20,6 +20,6 @@ Partial Public Class IrsForm1096Uc
     ''' <summary>
     ''' This starts at 0 until it is assigned.
     ''' </summary>
-    Private _changeCode As Integer
+    Private _lastKeyCode As Integer
 
 End Class

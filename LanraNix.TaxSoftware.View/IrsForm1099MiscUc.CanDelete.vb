@@ -40,7 +40,6 @@ Partial Public Class IrsForm1099MiscUc
                     dl.IsDeleted = False
                     ' Once this is checked, any later CanDelete call stops at the corrected check.
                     Me.chkIsCorrected.Checked = True
-                    ' BugFix:D00016751
                     ResetTaxDataForCorrection()
                     Dim objCorrectMsg As New CorrectMessage
                     Call objCorrectMsg.ShowDialog(Me)

@@ -12,7 +12,6 @@ Partial Public Class IrsForm1099MiscUc
     ''' skipped when its table is empty, so those fields keep their previous text.
     ''' </summary>
     Private Sub FillData()
-        Dim phoneNumber As String
         If Vm.CurrRecipientVm Is Nothing Then
             Vm.CurrRecipientVm = New RecipientVm
         End If
@@ -36,25 +35,24 @@ Partial Public Class IrsForm1099MiscUc
             Vm.CurrRecipientVm.ParentFilerVm.CountryCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressCountryCode").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.PostalCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString()
 
-            Dim postalCode As String
+            Dim postalSuffix As String
 
             ' The foreign layout is "City, State, Postal, Country"; the US layout is "City, State
             ' Postal", such as "Austin, TX 78701". An empty country code takes the foreign layout.
             If (UCase(Vm.CurrRecipientVm.ParentFilerVm.CountryCode) <> "US") Then
-                postalCode = ", " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode & ", " & BaseIrsFormVm.GetCountryName(vm.CurrRecipientVm.ParentFilerVm.CountryCode)
+                postalSuffix = ", " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode & ", " & BaseIrsFormVm.GetCountryName(vm.CurrRecipientVm.ParentFilerVm.CountryCode)
             Else
-                postalCode = Chr(32) + Vm.CurrRecipientVm.ParentFilerVm.PostalCode
+                postalSuffix = Chr(32) + Vm.CurrRecipientVm.ParentFilerVm.PostalCode
             End If
 
-            Me.txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.StateOrProvince + postalCode
+            Me.txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.StateOrProvince + postalSuffix
 
             If (Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing) Then
                 vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm()
             End If
             Vm.CurrRecipientVm.ParentFilerVm.Phone.Number = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString()
 
-            phoneNumber = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString()
-            Me.txtFilerPhone.Text = phoneNumber
+            Me.txtFilerPhone.Text = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString()
             vm.CurrRecipientVm.ParentFilerVm.ContactPerson = BaseIrsFormVm.DtFiler.Rows(0)("CompContactName").ToString()
             vm.CurrRecipientVm.ParentFilerVm.ContactEmail = BaseIrsFormVm.DtFiler.Rows(0)("CompContactEmail").ToString()
             vm.CurrRecipientVm.ParentFilerVm.Id = BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()
@@ -112,12 +110,12 @@ Partial Public Class IrsForm1099MiscUc
             Vm.CurrRecipientVm.CountryCode = BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString()
 
 
-            Dim postalCodePdf As String = ""
+            Dim countrySuffix As String = ""
             ' An empty or missing country code is not "US", so it gets the foreign layout with the
             ' country name appended.
             If (UCase(BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString()) <> "US") Then
-                postalCodePdf = ", " & BaseIrsFormVm.GetCountryName(Vm.CurrRecipientVm.CountryCode)
-                Me.txtRecipientAddressCityStateCountryPostalCode.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString().Trim() & ", " & BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString() & ", " & BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString() & postalCodePdf
+                countrySuffix = ", " & BaseIrsFormVm.GetCountryName(Vm.CurrRecipientVm.CountryCode)
+                Me.txtRecipientAddressCityStateCountryPostalCode.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString().Trim() & ", " & BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString() & ", " & BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString() & countrySuffix
 
             Else
                 Me.txtRecipientAddressCityStateCountryPostalCode.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString().Trim() & ", " & BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString() & " " & BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString()

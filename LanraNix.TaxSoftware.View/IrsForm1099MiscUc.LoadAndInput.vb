@@ -39,7 +39,7 @@ Partial Public Class IrsForm1099MiscUc
 
             ' The stored TaxId is decrypted before it reaches the view model and the text box, so
             ' both hold the plain value.
-            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(CType(DtFiler.Rows(0).Item("TaxId").ToString, String))
+            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(DtFiler.Rows(0).Item("TaxId").ToString)
             txtFilerFederalTaxId.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
 
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = DtFiler.Rows(0).Item("EntityName1").ToString

@@ -160,10 +160,10 @@ Partial Public Class IrsForm1099MiscUc
        
         If Not String.IsNullOrEmpty(Vm.TransId) Then
             ' The row index is kept so the same row can be selected again after the editor closes.
-            _readyFillNum = mainForm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            _readyRowIndex = mainForm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
         Else
             ' With no current cell, row 0 is remembered.
-            _fillNum = If(mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing, 0, mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex)
+            _notReadyRowIndex = If(mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing, 0, mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex)
 
         End If
 
@@ -189,22 +189,19 @@ Partial Public Class IrsForm1099MiscUc
             ' a successful save.
             Dim lMessagesEntity As List(Of String) = recipientForm.SaveData
             If lMessagesEntity.Count = 0 Then
-                Dim obj As Object
-                Dim iTemp As Integer
+                Dim recipientIdValue As Object
                 mainForm.CollectingRecipients()
 
                 ' After the list is rebuilt, the first not-ready row is selected and loaded. If
                 ' that grid is empty, the method leaves without loading anything.
                 If mainForm.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
                     mainForm.dgvRecipFormsNotReadyForFiling.Rows(0).Selected = True
-                    obj = mainForm.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
+                    recipientIdValue = mainForm.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
                     Vm.RecipientId = CInt(mainForm.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value)
                     ' Column 0 holds the recipient id. The current cell is set to column 1 of the
                     ' same row so the grid's current row follows the selection.
                     mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell = mainForm.dgvRecipFormsNotReadyForFiling(1, 0)
-                    iTemp = CInt(obj)
-                    Vm.RetrieveRecipientData(iTemp, mainForm.SelectedFiler.Id)
-                    obj = iTemp
+                    Vm.RetrieveRecipientData(CInt(recipientIdValue), mainForm.SelectedFiler.Id)
                     FillData()
                 Else
                     Exit Sub
@@ -227,23 +224,20 @@ Partial Public Class IrsForm1099MiscUc
             mainForm.CollectingRecipients()
 
             If Not String.IsNullOrEmpty(Vm.TransId) Then
-                Dim obj As Object
-                Dim iTemp As Integer
+                Dim recipientIdValue As Object
 
                 ' The row index saved at the start is selected again, and the recipient is
                 ' reloaded by the id in column 0 of that row.
-                mainForm.dgvRecipFormsReadyForFiling.Rows(_readyFillNum).Selected = True
-                mainForm.dgvRecipFormsReadyForFiling.CurrentCell = mainForm.dgvRecipFormsReadyForFiling(1, _readyFillNum)
+                mainForm.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
+                mainForm.dgvRecipFormsReadyForFiling.CurrentCell = mainForm.dgvRecipFormsReadyForFiling(1, _readyRowIndex)
 
-                obj = mainForm.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
+                recipientIdValue = mainForm.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
                 Vm.RecipientId = CInt(mainForm.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value)
-                iTemp = CInt(obj)
-                Vm.RetrieveRecipientData(iTemp, mainForm.SelectedFiler.Id)
-                obj = iTemp
+                Vm.RetrieveRecipientData(CInt(recipientIdValue), mainForm.SelectedFiler.Id)
                 FillData()
 
             Else
-                mainForm.dgvRecipFormsNotReadyForFiling.Rows(_fillNum).Selected = True
+                mainForm.dgvRecipFormsNotReadyForFiling.Rows(_notReadyRowIndex).Selected = True
             End If
 
 

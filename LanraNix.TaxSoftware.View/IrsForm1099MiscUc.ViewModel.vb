@@ -39,8 +39,7 @@ Partial Public Class IrsForm1099MiscUc
                              ByVal e As EventArgs)
         ' Only usable as a TextBox handler, because CType throws for any other sender.
         Dim txtbox As TextBox = CType(sender, TextBox)
-        Dim str As String = txtbox.Text
-        txtbox.Text = UCase(str)
+        txtbox.Text = UCase(txtbox.Text)
     End Sub
 
     Public Sub Delete()

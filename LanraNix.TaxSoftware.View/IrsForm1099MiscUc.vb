@@ -21,10 +21,10 @@ Partial Public Class IrsForm1099MiscUc
     Private _currMdiHostVm As MdiHostVm
     Private _currentRecipientVm As RecipientVm
     ''' <summary>
-    ''' Both counters start at zero, and nothing in this declaration limits their range.
+    ''' Both row indexes start at zero, and nothing in this declaration limits their range.
     ''' </summary>
-    Private _readyFillNum As Integer
-    Private _fillNum As Integer
+    Private _readyRowIndex As Integer
+    Private _notReadyRowIndex As Integer
     ''' <summary>
     ''' An Integer that starts at 0 until assigned.
     ''' </summary>

@@ -5,10 +5,10 @@ Imports LanraNix.Utilities
 Partial Public Class IrsForm1099Suc
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub dtpClosingDate_KeyUp(sender As Object, e As EventArgs) Handles dtpClosingDate.TextChanged
+    Private Sub dtpClosingDate_TextChanged(sender As Object, e As EventArgs) Handles dtpClosingDate.TextChanged
         ' KeyDown fires before TextChanged, so this is the key that caused the change. After
         ' Backspace no slash is added, so the user can delete back past a slash.
-        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_lastKeyCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             dtpClosingDate.ForeColor = Color.Black
             ' Adds a slash after the 2nd and 4th digit, so "12" becomes "12/" and "12/31" becomes
             ' "12/31/". Setting Text fires this handler again. The new text then ends in "/", so
@@ -22,8 +22,8 @@ Partial Public Class IrsForm1099Suc
         End If
     End Sub
 
-    Private Sub dtpDigitalAssetDate_KeyUp(sender As Object, e As EventArgs) Handles dtpDigitalAssetDate.TextChanged
-        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
+    Private Sub dtpDigitalAssetDate_TextChanged(sender As Object, e As EventArgs) Handles dtpDigitalAssetDate.TextChanged
+        If Not (_lastKeyCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             dtpDigitalAssetDate.ForeColor = Color.Black
             If (Replace(sender.text, "/", "").Length = 2 Or Replace(sender.text, "/", "").Length = 4) AndAlso sender.text.Substring(sender.text.Length - 1) <> "/" Then
                 sender.Text += "/"
@@ -33,11 +33,11 @@ Partial Public Class IrsForm1099Suc
     End Sub
 
     Private Sub dtpClosingDate_KeyDown(sender As Object, e As KeyEventArgs) Handles dtpClosingDate.KeyDown
-        _changeCode = e.keycode
+        _lastKeyCode = e.keycode
     End Sub
 
     Private Sub dtpDigitalAssetDate_KeyDown(sender As Object, e As KeyEventArgs) Handles dtpDigitalAssetDate.KeyDown
-        _changeCode = e.keycode
+        _lastKeyCode = e.keycode
     End Sub
 
 

@@ -95,22 +95,22 @@ Partial Public Class IrsForm1099Suc
             txtFederalNum.Text = Vm.CurrRecipientVm.TaxId
 
             Vm.CurrRecipientVm.PersonNameFirst = BaseIrsFormVm.DtTax.Rows(0)("PersNameFirst").ToString()
-            txtRecipientNameFirst.Text = Vm.CurrRecipientVm.PersonNameFirst.ToString()
+            txtRecipientNameFirst.Text = Vm.CurrRecipientVm.PersonNameFirst
 
             Vm.CurrRecipientVm.PersonNameMiddle = BaseIrsFormVm.DtTax.Rows(0)("PersNameMiddle").ToString()
-            txtRecipientNameMiddleInitial.Text = Vm.CurrRecipientVm.PersonNameMiddle.ToString()
+            txtRecipientNameMiddleInitial.Text = Vm.CurrRecipientVm.PersonNameMiddle
 
             Vm.CurrRecipientVm.PersonNameLast = BaseIrsFormVm.DtTax.Rows(0)("PersNameLast").ToString()
-            txtRecipientNameLast.Text = Vm.CurrRecipientVm.PersonNameLast.ToString()
+            txtRecipientNameLast.Text = Vm.CurrRecipientVm.PersonNameLast
 
             Vm.CurrRecipientVm.PersonNameSuffix = BaseIrsFormVm.DtTax.Rows(0)("PersNameSuffix").ToString()
-            txtRecipientNameSuffix.Text = Vm.CurrRecipientVm.PersonNameSuffix.ToString()
+            txtRecipientNameSuffix.Text = Vm.CurrRecipientVm.PersonNameSuffix
 
             Vm.CurrRecipientVm.AddressLine1 = BaseIrsFormVm.DtTax.Rows(0)("AddressStreetLine1").ToString()
-            txtRecipientAddressLine1.Text = Vm.CurrRecipientVm.AddressLine1.ToString()
+            txtRecipientAddressLine1.Text = Vm.CurrRecipientVm.AddressLine1
 
             Vm.CurrRecipientVm.AddressLine2 = BaseIrsFormVm.DtTax.Rows(0)("AddressStreetLine2").ToString()
-            txtRecipientAddressLine2.Text = Vm.CurrRecipientVm.AddressLine2.ToString()
+            txtRecipientAddressLine2.Text = Vm.CurrRecipientVm.AddressLine2
 
             Vm.CurrRecipientVm.CountryCode = BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString()
             Vm.CurrRecipientVm.City = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString()
@@ -247,25 +247,25 @@ Partial Public Class IrsForm1099Suc
     End Sub
 
     Private Sub AmtBox_Leave(sender As Object, e As EventArgs)
-        Dim Amtboxes = New String() {"txtAmtGrossProceeds", "txtAmtCashProceeds", "txtAmtDigitalProceeds"}
+        Dim proceedsBoxes = New String() {"txtAmtGrossProceeds", "txtAmtCashProceeds", "txtAmtDigitalProceeds"}
         Dim amt As String
-        Dim text As TextBox = CType(sender, TextBox)
-        amt = text.Text
+        Dim box As TextBox = CType(sender, TextBox)
+        amt = box.Text
         ' MaxLength is only set here, so it limits typing after the box is first left, not before.
-        text.MaxLength = 16
+        box.MaxLength = 16
         ' Commas are removed before formatting, so "1,234.50" is parsed as 1234.50.
         amt = Replace(amt, ",", String.Empty)
         If chkIsCorrected.Checked Then
-            text.Text = ValidationList.FormatNumber(amt, True)
+            box.Text = ValidationList.FormatNumber(amt, True)
         Else
-            text.Text = ValidationList.FormatNumber(amt, False)
+            box.Text = ValidationList.FormatNumber(amt, False)
         End If
 
         ' The three proceeds boxes are always formatted a second time with True, replacing the
         ' result above, so for them chkIsCorrected has no effect. Every other amount box keeps the
         ' format chosen by chkIsCorrected.
-        If Amtboxes.Contains(text.Name) Then
-            text.Text = ValidationList.FormatNumber(amt, True)
+        If proceedsBoxes.Contains(box.Name) Then
+            box.Text = ValidationList.FormatNumber(amt, True)
         End If
     End Sub
 

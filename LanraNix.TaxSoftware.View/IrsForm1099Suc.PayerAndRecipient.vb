@@ -110,12 +110,12 @@ Partial Public Class IrsForm1099Suc
         Dim dl As DataList = TryCast(ParentForm, DataList)
         If String.IsNullOrEmpty(Vm.TransId) Then
             If dl.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
-                _fillNum = 0
+                _notReadyRowIndex = 0
             Else
-                _fillNum = dl.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
+                _notReadyRowIndex = dl.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            _readyFillNum = dl.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            _readyRowIndex = dl.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
         End If
 
         ' An empty last name and city/state/zip means no recipient is loaded yet, so the dialog
@@ -128,19 +128,19 @@ Partial Public Class IrsForm1099Suc
                 ResetPayerAndRecipientData()
                 Enabled = False
             End If
-            ' Once the dialog has closed, an empty SaveData means nothing was kept. The first
-            ' not-ready row is then loaded instead.
+            ' Once the dialog has closed, an empty SaveData is taken as a successful save, and the
+            ' first not-ready row is then loaded.
             f.CheckSave = "return"
             If f.SaveData.Count = 0 Then
                 dl.CollectingRecipients()
                 If dl.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
                     dl.dgvRecipFormsNotReadyForFiling.Rows(0).Selected = True
-                    Dim f1 As Object = dl.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
+                    Dim recipientIdValue As Object = dl.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
                     Vm.RecipientId = CInt(dl.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value)
                     ' Column 0 holds the recipient id, so the current cell is put on column 1 of
                     ' the same row.
                     dl.dgvRecipFormsNotReadyForFiling.CurrentCell = dl.dgvRecipFormsNotReadyForFiling(1, 0)
-                    Vm.RetrieveRecipientData(CInt(f1), dl.SelectedFiler.Id)
+                    Vm.RetrieveRecipientData(CInt(recipientIdValue), dl.SelectedFiler.Id)
                     FillData()
                     Exit Sub
                 End If
@@ -158,15 +158,15 @@ Partial Public Class IrsForm1099Suc
             If Not String.IsNullOrEmpty(Vm.TransId) Then
                 ' Reselects by position, so this relies on the form keeping the same row index
                 ' after the refresh.
-                dl.dgvRecipFormsReadyForFiling.Rows(_readyFillNum).Selected = True
-                dl.dgvRecipFormsReadyForFiling.CurrentCell = dl.dgvRecipFormsReadyForFiling(1, _readyFillNum)
-                Dim f1 As Object = dl.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
+                dl.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
+                dl.dgvRecipFormsReadyForFiling.CurrentCell = dl.dgvRecipFormsReadyForFiling(1, _readyRowIndex)
+                Dim recipientIdValue As Object = dl.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
                 Vm.RecipientId = CInt(dl.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value)
-                Vm.RetrieveRecipientData(CInt(f1), dl.SelectedFiler.Id)
+                Vm.RetrieveRecipientData(CInt(recipientIdValue), dl.SelectedFiler.Id)
                 FillData()
                 Exit Sub
             End If
-            dl.dgvRecipFormsNotReadyForFiling.Rows(_fillNum).Selected = True
+            dl.dgvRecipFormsNotReadyForFiling.Rows(_notReadyRowIndex).Selected = True
         End If
     End Sub
 
@@ -229,7 +229,7 @@ Partial Public Class IrsForm1099Suc
                 Vm.CurrRecipientVm.ParentFilerVm = New FilerVm
             End If
             ' The stored tax id is decrypted before it is kept and shown.
-            Vm.CurrRecipientVm.ParentFilerVm.TaxId = CType(DataEncryption.Decrypt(DtFiler.Rows(0).Item("TaxId").ToString), String)
+            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(DtFiler.Rows(0).Item("TaxId").ToString)
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = DtFiler.Rows(0).Item("EntityName1").ToString
 
             txtTaxpayerNo.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
@@ -246,18 +246,18 @@ Partial Public Class IrsForm1099Suc
             Vm.CurrRecipientVm.ParentFilerVm.StateOrProvince = DtFiler.Rows(0).Item("AddressStateOrProvince").ToString
             Vm.CurrRecipientVm.ParentFilerVm.PostalCode = DtFiler.Rows(0).Item("AddressPostalCode").ToString
 
-            Dim country As String
+            Dim postalSuffix As String
             ' A US address gives "Springfield, IL 62701". Any other country gives "Toronto, ON,
             ' M5V 2T6, " followed by the country name.
             If Not UCase(Vm.CurrRecipientVm.ParentFilerVm.CountryCode) = "US" Then
-                country = ", " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode & ", " & GetCountryName(Vm.CurrRecipientVm.ParentFilerVm.CountryCode)
+                postalSuffix = ", " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode & ", " & GetCountryName(Vm.CurrRecipientVm.ParentFilerVm.CountryCode)
             Else
-                country = " " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode
+                postalSuffix = " " & Vm.CurrRecipientVm.ParentFilerVm.PostalCode
             End If
 
             txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.City & ", " &
                                                Vm.CurrRecipientVm.ParentFilerVm.StateOrProvince &
-                                               country
+                                               postalSuffix
 
             If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then
                 Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm

@@ -72,9 +72,9 @@ Partial Public Class IrsForm1099Suc
     ''' <summary>
     ''' These numeric fields start at 0 until they are assigned.
     ''' </summary>
-    Private _changeCode As Integer
-    Private _readyFillNum As Integer
-    Private _fillNum As Integer
+    Private _lastKeyCode As Integer
+    Private _readyRowIndex As Integer
+    Private _notReadyRowIndex As Integer
     Private _payerId As Integer
     ''' <summary>
     ''' These strings start as Nothing, not as an empty string.

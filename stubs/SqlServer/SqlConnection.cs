@@ -1,7 +1,7 @@
 // Stand-in for SQL Server: SQL Server can't run here, so this System.Data.SqlClient.SqlConnection hands the work
-// to SQLite (Microsoft.Data.Sqlite). The connection string names a database file ("Data Source=forms.db"); that
-// file holds the catalog (schemas, table types and their columns), and each schema is a database file beside it,
-// attached under the schema's name, so that [Schema].[Table] names resolve as they do on SQL Server.
+// to SQLite (Microsoft.Data.Sqlite). The connection string names a database file ("Data Source=forms.db"); the
+// catalog (schemas, table types and their columns) is the "sys" database file beside it, and each schema is a
+// database file beside it too, attached under the schema's name, so that [Schema].[Table] names resolve as they do on SQL Server.
 using System.Data;
 using Microsoft.Data.Sqlite;
 

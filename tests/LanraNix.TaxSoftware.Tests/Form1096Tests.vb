@@ -42,7 +42,6 @@ Public Class Form1096Tests
 
     <Fact>
     Public Sub TickingAFormTypeShowsItsFormsAndTotalsAndTheContactIsSavedOnceValid()
-        Dim form1096 = List.IrsForm1096Uc1
         Assert.Equal("Harbor Supply", Box(Of TextBox)("txtFilerEntityName1").Text)
         Assert.Equal("12-3456789", Box(Of TextBox)("txtTaxpayerNo").Text)
 

@@ -125,10 +125,10 @@ Public Class Form1099Tests
         Dim shown = Answering(Sub() Raise(Box("txtStateCode1"), "OnLeave"), "OK",
                               Sub(dialog As Form)
                                   ' Typed into the grid's new row, which is pending until the row is left.
-                                  Dim typedRow = dialog.BindingContext(CType(dialog, StateId).StateIds)
-                                  typedRow.AddNew()
-                                  CType(typedRow.Current, DataRowView)("StateCode") = "oh"
-                                  CType(typedRow.Current, DataRowView)("StateID") = "oh-55"
+                                  Dim stateIdBinding = dialog.BindingContext(CType(dialog, StateId).StateIds)
+                                  stateIdBinding.AddNew()
+                                  CType(stateIdBinding.Current, DataRowView)("StateCode") = "oh"
+                                  CType(stateIdBinding.Current, DataRowView)("StateID") = "oh-55"
                                   dialog.Controls.Find("btnSave", True).OfType(Of Button)().Single().PerformClick()
                               End Sub)
         Assert.Equal({"State ID List", GetType(StateId).Name}, shown.Select(Function(dialog) If(TypeOf dialog.Form Is StateId, GetType(StateId).Name, dialog.Title)))
