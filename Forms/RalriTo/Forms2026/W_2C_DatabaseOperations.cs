@@ -137,8 +137,7 @@ namespace RalriTo.Forms2026
         private List<IW_2C> ChangeListType(List<object> objects)
         {
             var convertType = typeof(IW_2C);
-            var result = objects.Where(q => convertType.IsAssignableFrom(q.GetType())).Select(q => (IW_2C)q).ToList();
-            return result;
+            return objects.Where(q => convertType.IsAssignableFrom(q.GetType())).Select(q => (IW_2C)q).ToList();
         }
 
         /// <summary>
@@ -147,8 +146,7 @@ namespace RalriTo.Forms2026
         public List<object> ExtractOperableItems(List<object> objects)
         {
             var convertType = typeof(IW_2C);
-            var result = objects.Where(q => convertType.IsAssignableFrom(q.GetType())).ToList();
-            return result;
+            return objects.Where(q => convertType.IsAssignableFrom(q.GetType())).ToList();
         }
 
         /// <summary>
@@ -205,8 +203,7 @@ namespace RalriTo.Forms2026
                     Value = dtvalue,
                     TypeName = "Forms2026.W-2C_tbl"
                 };
-                var testParam = tableParameter;
-                cmd.Parameters.Add(testParam);
+                cmd.Parameters.Add(tableParameter);
 
                 try
                 {
@@ -236,8 +233,8 @@ namespace RalriTo.Forms2026
                 }
                 catch (Exception ex)
                 {
-                    // In case there is a transaction, we capture the failure here and pass it on
-                    // before closing the connection with Using
+                    // The failure is returned as a result instead of thrown. The using block
+                    // disposes only the command; the connection stays open.
                     result = new DatabaseOperationResult(false, ex, sql);
                 }
             }
@@ -573,8 +570,7 @@ namespace RalriTo.Forms2026
                     Value = dtvalue,
                     TypeName = "Forms2026.W-2C_tbl"
                 };
-                var testParam = tableParameter;
-                cmd.Parameters.Add(testParam);
+                cmd.Parameters.Add(tableParameter);
 
                 try
                 {
@@ -585,8 +581,8 @@ namespace RalriTo.Forms2026
                 }
                 catch (Exception ex)
                 {
-                    // In case there is a transaction, we capture the failure here and pass it on
-                    // before closing the connection with Using
+                    // The failure is returned as a result instead of thrown. The using block
+                    // disposes only the command; the connection stays open.
                     result = new DatabaseOperationResult(false, ex, sql);
                 }
             }
@@ -1533,9 +1529,7 @@ namespace RalriTo.Forms2026
 
             // Column names come from the table-type metadata, not from item values. Data reaches
             // the server only through @rows.
-            var sql = iSql + sSql + " FROM @rows";
-
-            return sql;
+            return iSql + sSql + " FROM @rows";
         }
 
         /// <returns>An SQL statement ready for parameters to be added</returns>
@@ -1806,9 +1800,7 @@ namespace RalriTo.Forms2026
             // Drops the trailing ", " after the last assignment.
             updateSql = updateSql.Substring(0, updateSql.Length - 2);
 
-            var sql =  updateSql + fromSql + whereSql;
-
-            return sql;
+            return updateSql + fromSql + whereSql;
         }
 
         private string GetSelectSql()
@@ -2077,9 +2069,7 @@ namespace RalriTo.Forms2026
             // Removes the trailing ", " after the last selected column.
             selectSql = selectSql.Substring(0, selectSql.Length - 2);
 
-            var sql =  selectSql + fromSql + whereSql;
-
-            return sql;
+            return selectSql + fromSql + whereSql;
         }
 
         private string GetDeleteSql()
@@ -2088,8 +2078,7 @@ namespace RalriTo.Forms2026
             var fromSql = "FROM [Forms2026].[W-2C] a INNER JOIN @rows b ";
             var whereSql = "ON a.[Id] = b.Id";
 
-            var sql = deleteSql + fromSql + whereSql;
-            return sql;
+            return deleteSql + fromSql + whereSql;
         }
 
         /// <summary>
@@ -2108,7 +2097,7 @@ namespace RalriTo.Forms2026
 
             var colNames = new List<string>();
 
-            var sqlCommand = @"SELECT c.name AS ColumnName
+            var sql = @"SELECT c.name AS ColumnName
                 FROM sys.table_types tt
                 	INNER JOIN sys.columns c ON c.object_id = tt.type_table_object_id
                 	INNER JOIN sys.schemas s ON tt.schema_id=s.schema_id
@@ -2124,7 +2113,7 @@ namespace RalriTo.Forms2026
                     cmd.Transaction = _transaction;
                 cmd.Connection = _connection;
                 cmd.CommandType = CommandType.Text;
-                cmd.CommandText = sqlCommand;
+                cmd.CommandText = sql;
                 cmd.Parameters.AddWithValue("tableTypeName", tableTypeName); 
                 cmd.Parameters.AddWithValue("schemaName", schemaName);
 

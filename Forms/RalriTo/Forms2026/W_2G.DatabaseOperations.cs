@@ -153,11 +153,10 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
     private List<IW_2G> ChangeListType(List<object> objects)
     {
         Type type = typeof(IW_2G);
-        List<IW_2G> changedList = objects
+        return objects
             .Where(q => (type.IsAssignableFrom(q.GetType())))
             .Select(q => (IW_2G)q)
             .ToList();
-        return changedList;
     }
 
     /// <summary>
@@ -167,8 +166,7 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
     public List<object> ExtractOperableItems(List<object> objects)
     {
         Type type = typeof(IW_2G);
-        List<object> extracted = objects.Where(q => (type.IsAssignableFrom(q.GetType()))).ToList();
-        return extracted;
+        return objects.Where(q => (type.IsAssignableFrom(q.GetType()))).ToList();
     }
 
     /// <summary>
@@ -1050,8 +1048,7 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
         sql = sql.Substring(0, sql.Length -2);
         values = values.Substring(0, values.Length - 2);
         // values starts with ") SELECT ", which closes the column list opened above.
-        string combinedSql = sql + values + " FROM @rows";
-        return combinedSql;
+        return sql + values + " FROM @rows";
     }
 
     private string GetUpdateSql()
@@ -1259,8 +1256,7 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
         }
         // Removes the trailing ", " after the last assignment.
         sql = sql.Substring(0, sql.Length - 2);
-        string combinedSql = sql + values + on;
-        return combinedSql;
+        return sql + values + on;
     }
 
     private string GetSelectSql()
@@ -1468,8 +1464,7 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
         }
         // Removes the trailing ", " left by the last selected column.
         sql = sql.Substring(0, sql.Length - 2);
-        string combinedSql = sql + values + on;
-        return combinedSql;
+        return sql + values + on;
     }
 
     private string GetDeleteSql()
@@ -1477,8 +1472,7 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
         string sql = "DELETE a ";
         string values = "FROM [Forms2026].[W-2G] a INNER JOIN @rows b ";
         string on = "ON a.[Id] = b.Id";
-        string combinedSql = sql + values + on;
-        return combinedSql;
+        return sql + values + on;
     }
 
     /// <summary>

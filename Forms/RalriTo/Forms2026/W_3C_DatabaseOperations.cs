@@ -133,11 +133,10 @@ namespace RalriTo.Forms2026
         private List<IW_3C> ChangeListType(List<object> objects)
         {
             Type type = typeof(IW_3C);
-            var dataItems = objects
+            return objects
                 .Where(q => type.IsAssignableFrom(q.GetType()))
                 .Select(q => (IW_3C)q)
                 .ToList();
-            return dataItems;
         }
 
         /// <summary>
@@ -147,10 +146,9 @@ namespace RalriTo.Forms2026
         public List<object> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(IW_3C);
-            var dataItems = objects
+            return objects
                 .Where(q => type.IsAssignableFrom(q.GetType()))
                 .ToList();
-            return dataItems;
         }
 
         /// <summary>
@@ -204,14 +202,14 @@ namespace RalriTo.Forms2026
                 command.CommandType = CommandType.Text;
                 command.CommandText = sql;
                 
-                var tableParameter = GetDataIntoTableValue(dataItems);
+                var table = GetDataIntoTableValue(dataItems);
                     
-                var tableType = new SqlParameter("@rows", SqlDbType.Structured)
+                var tableParameter = new SqlParameter("@rows", SqlDbType.Structured)
                 {
-                    Value = tableParameter,
+                    Value = table,
                     TypeName = "Forms2026.W-3C_tbl"
                 };
-                command.Parameters.Add(tableType);
+                command.Parameters.Add(tableParameter);
 
 
 
@@ -550,14 +548,14 @@ namespace RalriTo.Forms2026
                 command.CommandType = CommandType.Text;
                 command.CommandText = sql;
 
-                var tableParameter = GetDataIntoTableValue(dataItems);
+                var table = GetDataIntoTableValue(dataItems);
                     
-                    var tableType = new SqlParameter("@rows", SqlDbType.Structured)
+                    var tableParameter = new SqlParameter("@rows", SqlDbType.Structured)
                     {
-                        Value = tableParameter,
+                        Value = table,
                         TypeName = "Forms2026.W-3C_tbl"
                     };
-                    command.Parameters.Add(tableType);
+                    command.Parameters.Add(tableParameter);
 
                 try
                 {
@@ -598,59 +596,59 @@ namespace RalriTo.Forms2026
                 }
                 if(columnNameSet.Contains("Form_corrected_"))
                 {
-                    dr["Form_corrected_"] = (object)localData.Form_corrected_;
+                    dr["Form_corrected_"] = localData.Form_corrected_;
                 }
                 if(columnNameSet.Contains("Employers_Name_"))
                 {
-                    dr["Employers_Name_"] = (object)localData.Employers_Name_;
+                    dr["Employers_Name_"] = localData.Employers_Name_;
                 }
                 if(columnNameSet.Contains("Employers_address_1_"))
                 {
-                    dr["Employers_address_1_"] = (object)localData.Employers_address_1_;
+                    dr["Employers_address_1_"] = localData.Employers_address_1_;
                 }
                 if(columnNameSet.Contains("Employers_address_2_"))
                 {
-                    dr["Employers_address_2_"] = (object)localData.Employers_address_2_;
+                    dr["Employers_address_2_"] = localData.Employers_address_2_;
                 }
                 if(columnNameSet.Contains("Employers_city_"))
                 {
-                    dr["Employers_city_"] = (object)localData.Employers_city_;
+                    dr["Employers_city_"] = localData.Employers_city_;
                 }
                 if(columnNameSet.Contains("Employers_state_"))
                 {
-                    dr["Employers_state_"] = (object)localData.Employers_state_;
+                    dr["Employers_state_"] = localData.Employers_state_;
                 }
                 if(columnNameSet.Contains("Employers_country_code_"))
                 {
-                    dr["Employers_country_code_"] = (object)localData.Employers_country_code_;
+                    dr["Employers_country_code_"] = localData.Employers_country_code_;
                 }
                 if(columnNameSet.Contains("Employers_ZIP_code_"))
                 {
-                    dr["Employers_ZIP_code_"] = (object)localData.Employers_ZIP_code_;
+                    dr["Employers_ZIP_code_"] = localData.Employers_ZIP_code_;
                 }
                 if(columnNameSet.Contains("Number_Forms_W2c_"))
                 {
-                    dr["Number_Forms_W2c_"] = (object)localData.Number_Forms_W2c_;
+                    dr["Number_Forms_W2c_"] = localData.Number_Forms_W2c_;
                 }
                 if(columnNameSet.Contains("Establishment_number_"))
                 {
-                    dr["Establishment_number_"] = (object)localData.Establishment_number_;
+                    dr["Establishment_number_"] = localData.Establishment_number_;
                 }
                 if(columnNameSet.Contains("Employers_state_ID_"))
                 {
-                    dr["Employers_state_ID_"] = (object)localData.Employers_state_ID_;
+                    dr["Employers_state_ID_"] = localData.Employers_state_ID_;
                 }
                 if(columnNameSet.Contains("Employers_originally_FedEIN_"))
                 {
-                    dr["Employers_originally_FedEIN_"] = (object)localData.Employers_originally_FedEIN_;
+                    dr["Employers_originally_FedEIN_"] = localData.Employers_originally_FedEIN_;
                 }
                 if(columnNameSet.Contains("Incorrect_establishment_number_"))
                 {
-                    dr["Incorrect_establishment_number_"] = (object)localData.Incorrect_establishment_number_;
+                    dr["Incorrect_establishment_number_"] = localData.Incorrect_establishment_number_;
                 }
                 if(columnNameSet.Contains("Employers_incorrect_StID_"))
                 {
-                    dr["Employers_incorrect_StID_"] = (object)localData.Employers_incorrect_StID_;
+                    dr["Employers_incorrect_StID_"] = localData.Employers_incorrect_StID_;
                 }
                 if(columnNameSet.Contains("Wages_tips_other_prev_"))
                 {
@@ -662,7 +660,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Wages_tips_other_prev_"] = (object)localData.Wages_tips_other_prev_;
+                        dr["Wages_tips_other_prev_"] = localData.Wages_tips_other_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Wages_tips_other_corr_"))
@@ -673,7 +671,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Wages_tips_other_corr_"] = (object)localData.Wages_tips_other_corr_;
+                        dr["Wages_tips_other_corr_"] = localData.Wages_tips_other_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Federal_tax_withheld_prev_"))
@@ -684,7 +682,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Federal_tax_withheld_prev_"] = (object)localData.Federal_tax_withheld_prev_;
+                        dr["Federal_tax_withheld_prev_"] = localData.Federal_tax_withheld_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Federal_tax_withheld_corr_"))
@@ -695,7 +693,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Federal_tax_withheld_corr_"] = (object)localData.Federal_tax_withheld_corr_;
+                        dr["Federal_tax_withheld_corr_"] = localData.Federal_tax_withheld_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_wages_prev_"))
@@ -706,7 +704,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_wages_prev_"] = (object)localData.Social_security_wages_prev_;
+                        dr["Social_security_wages_prev_"] = localData.Social_security_wages_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_wages_corr_"))
@@ -717,7 +715,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_wages_corr_"] = (object)localData.Social_security_wages_corr_;
+                        dr["Social_security_wages_corr_"] = localData.Social_security_wages_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_withheld_prev_"))
@@ -728,7 +726,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_withheld_prev_"] = (object)localData.Social_security_withheld_prev_;
+                        dr["Social_security_withheld_prev_"] = localData.Social_security_withheld_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_withheld_corr_"))
@@ -739,7 +737,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_withheld_corr_"] = (object)localData.Social_security_withheld_corr_;
+                        dr["Social_security_withheld_corr_"] = localData.Social_security_withheld_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Medicare_wages_tips_prev_"))
@@ -750,7 +748,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Medicare_wages_tips_prev_"] = (object)localData.Medicare_wages_tips_prev_;
+                        dr["Medicare_wages_tips_prev_"] = localData.Medicare_wages_tips_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Medicare_wages_tips_corr_"))
@@ -761,7 +759,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Medicare_wages_tips_corr_"] = (object)localData.Medicare_wages_tips_corr_;
+                        dr["Medicare_wages_tips_corr_"] = localData.Medicare_wages_tips_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Medicare_tax_withheld_prev_"))
@@ -772,7 +770,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Medicare_tax_withheld_prev_"] = (object)localData.Medicare_tax_withheld_prev_;
+                        dr["Medicare_tax_withheld_prev_"] = localData.Medicare_tax_withheld_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Medicare_tax_withheld_corr_"))
@@ -783,7 +781,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Medicare_tax_withheld_corr_"] = (object)localData.Medicare_tax_withheld_corr_;
+                        dr["Medicare_tax_withheld_corr_"] = localData.Medicare_tax_withheld_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_tips_prev_"))
@@ -794,7 +792,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_tips_prev_"] = (object)localData.Social_security_tips_prev_;
+                        dr["Social_security_tips_prev_"] = localData.Social_security_tips_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Social_security_tips_corr_"))
@@ -805,7 +803,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Social_security_tips_corr_"] = (object)localData.Social_security_tips_corr_;
+                        dr["Social_security_tips_corr_"] = localData.Social_security_tips_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Allocated_tips_prev_"))
@@ -816,7 +814,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Allocated_tips_prev_"] = (object)localData.Allocated_tips_prev_;
+                        dr["Allocated_tips_prev_"] = localData.Allocated_tips_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Allocated_tips_corr_"))
@@ -827,7 +825,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Allocated_tips_corr_"] = (object)localData.Allocated_tips_corr_;
+                        dr["Allocated_tips_corr_"] = localData.Allocated_tips_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Dependent_care_benefits_prev_"))
@@ -838,7 +836,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Dependent_care_benefits_prev_"] = (object)localData.Dependent_care_benefits_prev_;
+                        dr["Dependent_care_benefits_prev_"] = localData.Dependent_care_benefits_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Dependent_care_benefits_corr_"))
@@ -849,7 +847,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Dependent_care_benefits_corr_"] = (object)localData.Dependent_care_benefits_corr_;
+                        dr["Dependent_care_benefits_corr_"] = localData.Dependent_care_benefits_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Deferred_compensation_prev_"))
@@ -860,7 +858,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Deferred_compensation_prev_"] = (object)localData.Deferred_compensation_prev_;
+                        dr["Deferred_compensation_prev_"] = localData.Deferred_compensation_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Deferred_compensation_corr_"))
@@ -871,7 +869,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Deferred_compensation_corr_"] = (object)localData.Deferred_compensation_corr_;
+                        dr["Deferred_compensation_corr_"] = localData.Deferred_compensation_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Nonqualified_457_prev_"))
@@ -882,7 +880,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Nonqualified_457_prev_"] = (object)localData.Nonqualified_457_prev_;
+                        dr["Nonqualified_457_prev_"] = localData.Nonqualified_457_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Nonqualified_457_corr_"))
@@ -893,7 +891,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Nonqualified_457_corr_"] = (object)localData.Nonqualified_457_corr_;
+                        dr["Nonqualified_457_corr_"] = localData.Nonqualified_457_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Income_tax_withheld_prev_"))
@@ -904,7 +902,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Income_tax_withheld_prev_"] = (object)localData.Income_tax_withheld_prev_;
+                        dr["Income_tax_withheld_prev_"] = localData.Income_tax_withheld_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Income_tax_withheld_corr_"))
@@ -915,7 +913,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Income_tax_withheld_corr_"] = (object)localData.Income_tax_withheld_corr_;
+                        dr["Income_tax_withheld_corr_"] = localData.Income_tax_withheld_corr_;
                     }
                 }
                 if(columnNameSet.Contains("State_wages_tips_prev_"))
@@ -926,7 +924,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["State_wages_tips_prev_"] = (object)localData.State_wages_tips_prev_;
+                        dr["State_wages_tips_prev_"] = localData.State_wages_tips_prev_;
                     }
                 }
                 if(columnNameSet.Contains("State_wages_tips_corr_"))
@@ -937,7 +935,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["State_wages_tips_corr_"] = (object)localData.State_wages_tips_corr_;
+                        dr["State_wages_tips_corr_"] = localData.State_wages_tips_corr_;
                     }
                 }
                 if(columnNameSet.Contains("State_income_tax_prev_"))
@@ -948,7 +946,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["State_income_tax_prev_"] = (object)localData.State_income_tax_prev_;
+                        dr["State_income_tax_prev_"] = localData.State_income_tax_prev_;
                     }
                 }
                 if(columnNameSet.Contains("State_income_tax_corr_"))
@@ -959,7 +957,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["State_income_tax_corr_"] = (object)localData.State_income_tax_corr_;
+                        dr["State_income_tax_corr_"] = localData.State_income_tax_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Local_wages_tips_prev_"))
@@ -970,7 +968,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Local_wages_tips_prev_"] = (object)localData.Local_wages_tips_prev_;
+                        dr["Local_wages_tips_prev_"] = localData.Local_wages_tips_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Local_wages_tips_corr_"))
@@ -981,7 +979,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Local_wages_tips_corr_"] = (object)localData.Local_wages_tips_corr_;
+                        dr["Local_wages_tips_corr_"] = localData.Local_wages_tips_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Local_income_tax_prev_"))
@@ -992,7 +990,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Local_income_tax_prev_"] = (object)localData.Local_income_tax_prev_;
+                        dr["Local_income_tax_prev_"] = localData.Local_income_tax_prev_;
                     }
                 }
                 if(columnNameSet.Contains("Local_income_tax_corr_"))
@@ -1003,16 +1001,16 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Local_income_tax_corr_"] = (object)localData.Local_income_tax_corr_;
+                        dr["Local_income_tax_corr_"] = localData.Local_income_tax_corr_;
                     }
                 }
                 if(columnNameSet.Contains("Explain_decreases_1_"))
                 {
-                    dr["Explain_decreases_1_"] = (object)localData.Explain_decreases_1_;
+                    dr["Explain_decreases_1_"] = localData.Explain_decreases_1_;
                 }
                 if(columnNameSet.Contains("Explain_decreases_2_"))
                 {
-                    dr["Explain_decreases_2_"] = (object)localData.Explain_decreases_2_;
+                    dr["Explain_decreases_2_"] = localData.Explain_decreases_2_;
                 }
                 if(columnNameSet.Contains("Date_return_filed_"))
                 {
@@ -1022,24 +1020,24 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["Date_return_filed_"] = (object)localData.Date_return_filed_;
+                        dr["Date_return_filed_"] = localData.Date_return_filed_;
                     }
                 }
                 if(columnNameSet.Contains("Employers_contact_person_"))
                 {
-                    dr["Employers_contact_person_"] = (object)localData.Employers_contact_person_;
+                    dr["Employers_contact_person_"] = localData.Employers_contact_person_;
                 }
                 if(columnNameSet.Contains("Employers_telephone_number_"))
                 {
-                    dr["Employers_telephone_number_"] = (object)localData.Employers_telephone_number_;
+                    dr["Employers_telephone_number_"] = localData.Employers_telephone_number_;
                 }
                 if(columnNameSet.Contains("Employers_fax_number_"))
                 {
-                    dr["Employers_fax_number_"] = (object)localData.Employers_fax_number_;
+                    dr["Employers_fax_number_"] = localData.Employers_fax_number_;
                 }
                 if(columnNameSet.Contains("Employers_email_address_"))
                 {
-                    dr["Employers_email_address_"] = (object)localData.Employers_email_address_;
+                    dr["Employers_email_address_"] = localData.Employers_email_address_;
                 }
                 if(columnNameSet.Contains("IRS_Choice_"))
                 {
@@ -1055,7 +1053,7 @@ namespace RalriTo.Forms2026
                     }
                     else
                     {
-                        dr["ThirdParty_sick_pay_"] = (object)localData.ThirdParty_sick_pay_;
+                        dr["ThirdParty_sick_pay_"] = localData.ThirdParty_sick_pay_;
                     }
                 }
                 if(columnNameSet.Contains("Kind_of_Payer_"))
@@ -1068,26 +1066,26 @@ namespace RalriTo.Forms2026
                 }
                 if(columnNameSet.Contains("Employers_Federal_EIN_"))
                 {
-                    dr["Employers_Federal_EIN_"] = (object)localData.Employers_Federal_EIN_;
+                    dr["Employers_Federal_EIN_"] = localData.Employers_Federal_EIN_;
                 }
 
         // These four fields are written after the others, but placement here does not matter.
         // Column order comes from the table definition, not from the order of these assignments.
         if(columnNameSet.Contains("Payer_phone_"))
         {
-            dr["Payer_phone_"] = (object)localData.Payer_phone_;
+            dr["Payer_phone_"] = localData.Payer_phone_;
         }
         if(columnNameSet.Contains("RECIPIENTS_email_"))
         {
-            dr["RECIPIENTS_email_"] = (object)localData.RECIPIENTS_email_;
+            dr["RECIPIENTS_email_"] = localData.RECIPIENTS_email_;
         }
         if(columnNameSet.Contains("PAYERS_email_"))
         {
-            dr["PAYERS_email_"] = (object)localData.PAYERS_email_;
+            dr["PAYERS_email_"] = localData.PAYERS_email_;
         }
         if(columnNameSet.Contains("RECIPIENTS_phone_"))
         {
-            dr["RECIPIENTS_phone_"] = (object)localData.RECIPIENTS_phone_;
+            dr["RECIPIENTS_phone_"] = localData.RECIPIENTS_phone_;
         }
                 tbl.Rows.Add(dr);
             }
@@ -1430,8 +1428,7 @@ namespace RalriTo.Forms2026
             // [Tax_year_]". Id is always present, so the list is never empty.
             sqlInsert = sqlInsert.Substring(0, sqlInsert.Length - 2);
             sqlSelect = sqlSelect.Substring(0, sqlSelect.Length - 2);
-            string sql = sqlInsert + sqlSelect + " FROM @rows";
-            return sql;
+            return sqlInsert + sqlSelect + " FROM @rows";
         }
         
         private string GetUpdateSql()
@@ -1703,8 +1700,7 @@ namespace RalriTo.Forms2026
                         }                
             // Removes the trailing ", " left by the last assignment.
             sqlUpdate = sqlUpdate.Substring(0, sqlUpdate.Length - 2);
-            string sql = sqlUpdate + sqlFrom + sqlOn;
-            return sql;
+            return sqlUpdate + sqlFrom + sqlOn;
         }
 
         private string GetSelectSql()
@@ -1979,8 +1975,7 @@ namespace RalriTo.Forms2026
             // Removes the trailing ", ". "SELECT a.[Id], " always starts the list, so at least Id
             // remains.
             sqlSelect = sqlSelect.Substring(0, sqlSelect.Length - 2);
-            string sql = sqlSelect + sqlFrom + sqlOn;
-            return sql;
+            return sqlSelect + sqlFrom + sqlOn;
         }
         
         
@@ -1989,8 +1984,7 @@ namespace RalriTo.Forms2026
             string sqlDelete = "DELETE a ";
             string sqlFrom = "FROM [Forms2026].[W-3C] a INNER JOIN @rows b ";
             string sqlOn = "ON a.[Id] = b.Id";
-            string sql = sqlDelete + sqlFrom + sqlOn;
-            return sql;
+            return sqlDelete + sqlFrom + sqlOn;
         }
         
         /// <summary>

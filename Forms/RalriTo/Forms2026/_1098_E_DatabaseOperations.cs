@@ -145,11 +145,10 @@ namespace RalriTo.Forms2026
         private List<FireFormInterfaces.Forms2026.I_1098_E> ChangeListType(List<object> objects)
         {
             var operableType = typeof(FireFormInterfaces.Forms2026.I_1098_E);
-            var operableItems = objects
+            return objects
                 .Where(q => operableType.IsAssignableFrom(q.GetType()))
                 .Select(q => (FireFormInterfaces.Forms2026.I_1098_E)q)
                 .ToList();
-            return operableItems;
         }
 
         /// <summary>
@@ -159,10 +158,9 @@ namespace RalriTo.Forms2026
         public List<object> ExtractOperableItems(List<object> objects)
         {
             var operableType = typeof(FireFormInterfaces.Forms2026.I_1098_E);
-            var operableItems = objects
+            return objects
                 .Where(q => operableType.IsAssignableFrom(q.GetType()))
                 .ToList();
-            return operableItems;
         }
 
         private void CheckConnection()
@@ -214,10 +212,10 @@ namespace RalriTo.Forms2026
                 command.CommandText = sql;
                 // The DataTable's columns follow the table type's column order, which the server
                 // expects for a table-valued parameter.
-                var dataItemsArray = GetDataIntoTableValue(dataItems);
+                var dataTable = GetDataIntoTableValue(dataItems);
                 SqlParameter parameter = new SqlParameter("@rows", System.Data.SqlDbType.Structured)
                 {
-                    Value = dataItemsArray,
+                    Value = dataTable,
                     TypeName = "Forms2026.1098-E_tbl"
                 };
                 command.Parameters.Add(parameter);
@@ -279,7 +277,7 @@ namespace RalriTo.Forms2026
             {
                 requestedColumnsHash.Add(col);
             }
-            ((IId)dataObject).Id = (long)row["Id"];
+            dataObject.Id = (long)row["Id"];
             if (requestedColumnsHash.Contains("LENDERS_TIN_"))
             {
                 if (_decrypt != null)
@@ -462,10 +460,10 @@ namespace RalriTo.Forms2026
                 command.Connection = connection;
                 command.CommandType = CommandType.Text;
                 command.CommandText = sql;
-                var dataItemsArray = GetDataIntoTableValue(dataItems);
+                var dataTable = GetDataIntoTableValue(dataItems);
                 SqlParameter parameter = new SqlParameter("@rows", System.Data.SqlDbType.Structured)
                 {
-                    Value = dataItemsArray,
+                    Value = dataTable,
                     TypeName = "Forms2026.1098-E_tbl"
                 };
                 command.Parameters.Add(parameter);
@@ -857,8 +855,7 @@ namespace RalriTo.Forms2026
             // empty at this point.
             insertTop = insertTop.Substring(0, insertTop.Length - 2);
             sqlValues = sqlValues.Substring(0, sqlValues.Length - 2);
-            string sql = insertTop + sqlValues + " FROM @rows";
-            return sql;
+            return insertTop + sqlValues + " FROM @rows";
         }
 
         private string GetUpdateSql()
@@ -1006,8 +1003,7 @@ namespace RalriTo.Forms2026
             }
             // Removes the final ", " after the last assignment.
             updateColumns = updateColumns.Substring(0, updateColumns.Length - 2);
-            string sql = updateColumns + fromTable + onClause;
-            return sql;
+            return updateColumns + fromTable + onClause;
         }
 
         private string GetSelectSql()
@@ -1156,8 +1152,7 @@ namespace RalriTo.Forms2026
             // Removes the trailing ", ". a.[Id] is always present, so the column list is never
             // empty.
             selectColumns = selectColumns.Substring(0, selectColumns.Length - 2);
-            string sql = selectColumns + fromTable + onClause;
-            return sql;
+            return selectColumns + fromTable + onClause;
         }
 
         /// <summary>
@@ -1168,9 +1163,7 @@ namespace RalriTo.Forms2026
             string deleteTop = "DELETE a ";
             string fromTable = "FROM [Forms2026].[1098-E] a INNER JOIN @rows b ";
             string onClause = "ON a.[Id] = b.Id";
-            string sqlValues = deleteTop + fromTable + onClause;
-
-            return sqlValues;
+            return deleteTop + fromTable + onClause;
         }
 
         /// <summary>

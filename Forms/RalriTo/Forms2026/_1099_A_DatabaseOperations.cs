@@ -75,11 +75,10 @@ namespace RalriTo.Forms2026
             // being sent.
             if (dataItems.Count < 1000)
             {
-                var result = ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
-                return (result);
+                return ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
             }
 
-            // The loop above runs one chunk at a time, so the bag only collects results. Results
+            // The loop below runs one chunk at a time, so the bag only collects results. Results
             // taken from it come out in no fixed order.
             ConcurrentBag<DatabaseOperationResult> resultsList = new ConcurrentBag<DatabaseOperationResult>();
 
@@ -119,9 +118,7 @@ namespace RalriTo.Forms2026
             var sql = GetUpdateSql();
             FillDictionary(ChangeListType(dataItems));
 
-            var result = ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
-
-            return (result);
+            return ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
         }
 
         public DatabaseOperationResult Delete(List<object> dataItems)
@@ -131,9 +128,7 @@ namespace RalriTo.Forms2026
             var sql = GetDeleteSql();
             FillDictionary(ChangeListType(dataItems));
 
-            var result = ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
-
-            return (result);
+            return ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
 
         }
 
@@ -145,8 +140,7 @@ namespace RalriTo.Forms2026
         {
             var type = typeof(I_1099_A);
 
-            var convertedList = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_A)q).ToList();
-            return (convertedList);
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_A)q).ToList();
         }
         
         /// <summary>
@@ -156,8 +150,7 @@ namespace RalriTo.Forms2026
         public List<object> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_A);
-            var convertedList = objects.Where(q => type.IsAssignableFrom(q.GetType())).ToList();
-            return convertedList;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).ToList();
         }
 
         /// <summary>
@@ -229,9 +222,9 @@ namespace RalriTo.Forms2026
 
                         // The SELECT returns one result set. Only rows that exist in the table
                         // come back, so sent items with no stored row are left unchanged.
-                        var modeifiedTable = dataSet.Tables[0];
+                        var resultTable = dataSet.Tables[0];
 
-                        foreach (DataRow row in modeifiedTable.Rows)
+                        foreach (DataRow row in resultTable.Rows)
                         {
                             // A row returned for an Id with no entry in the map aborts the mapping
                             // with an exception. The catch below turns that into a failed result.
@@ -618,9 +611,7 @@ namespace RalriTo.Forms2026
 
             // For example, with only VOID_ present the result is: INSERT INTO [Forms2026].[1099-A]
             // ([Id], [VOID_]) SELECT [Id], [VOID_] FROM @rows.
-            var sql = insertSql + selectSql + " FROM @rows";
-
-            return (sql);
+            return insertSql + selectSql + " FROM @rows";
 
         }
 
@@ -678,9 +669,7 @@ namespace RalriTo.Forms2026
             // then throws ArgumentOutOfRangeException, because the length would be -2.
             middleValues = middleValues.Substring(0, middleValues.Length - 2);
 
-            var sql = sqlStart + middleValues + sqlMiddle + sqlEnd;
-
-            return (sql);
+            return sqlStart + middleValues + sqlMiddle + sqlEnd;
 
         }
 
@@ -737,9 +726,7 @@ namespace RalriTo.Forms2026
             // leading "a.[Id], " lives in sqlStart, not in middleValues, so it cannot help.
             middleValues = middleValues.Substring(0, middleValues.Length - 2);
 
-            var sql = sqlStart + middleValues + sqlMiddle + sqlEnd;
-
-            return (sql);
+            return sqlStart + middleValues + sqlMiddle + sqlEnd;
 
         }
 
@@ -753,9 +740,7 @@ namespace RalriTo.Forms2026
             string middleString = "FROM [Forms2026].[1099-A] a INNER JOIN @rows b ";
             string endString = "ON a.[Id] = b.Id";
 
-            var sql = startString + middleString + endString;
-
-            return (sql);
+            return startString + middleString + endString;
         }
 
 

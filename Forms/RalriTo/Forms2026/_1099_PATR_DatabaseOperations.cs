@@ -85,19 +85,19 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         else
         {
             var connectionString = _connection.ConnectionString;
-            var asyncResults = new ConcurrentBag<DatabaseOperationResult>();
+            var results = new ConcurrentBag<DatabaseOperationResult>();
             // The chunks run one after another on the same connection and transaction. A failed
             // chunk does not stop the later ones from being sent.
             var chunks = dataItems.ChunkBy(500);
             foreach (var chunk in chunks)
             {
-                var taskResult = ExecuteSql(ChangeListType(chunk), sql, this._connection, this._transaction);
-                asyncResults.Add(taskResult);
+                var chunkResult = ExecuteSql(ChangeListType(chunk), sql, this._connection, this._transaction);
+                results.Add(chunkResult);
             }
 
             // Every chunk has already run by this point. The first failed result found is
             // returned, and the others are discarded.
-            foreach (var res in asyncResults)
+            foreach (var res in results)
             {
                 if (!res.Success)
                 {
@@ -107,7 +107,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
 
             // When every chunk succeeded, any one success result stands for the whole insert. The
             // bag holds one result per chunk and is never empty here.
-            asyncResults.TryTake(out var res_);
+            results.TryTake(out var res_);
             return res_!;
         }
     }
@@ -136,8 +136,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
     private List<FireFormInterfaces.Forms2026.I_1099_PATR> ChangeListType(List<object> objects)
     {
         Type type = typeof(FireFormInterfaces.Forms2026.I_1099_PATR);
-        List<FireFormInterfaces.Forms2026.I_1099_PATR> output = objects.Where(x => type.IsAssignableFrom(x.GetType())).Select(x => (FireFormInterfaces.Forms2026.I_1099_PATR)x).ToList();
-        return output;
+        return objects.Where(x => type.IsAssignableFrom(x.GetType())).Select(x => (FireFormInterfaces.Forms2026.I_1099_PATR)x).ToList();
     }
 
     /// <summary>
@@ -147,8 +146,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
     public List<object> ExtractOperableItems(List<object> objects)
     {
         Type type = typeof(FireFormInterfaces.Forms2026.I_1099_PATR);
-        var output = objects.Where(x => type.IsAssignableFrom(x.GetType())).ToList();
-        return output;
+        return objects.Where(x => type.IsAssignableFrom(x.GetType())).ToList();
     }
 
     /// <summary>
@@ -233,13 +231,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
                 FillObjectFromDataRow(row, obj);
             }
 
-            var result = new DatabaseOperationResult(true, null, "");
-            return result;
+            return new DatabaseOperationResult(true, null, "");
         }
         catch (Exception e)
         {
-            var result = new DatabaseOperationResult(false, e, sql);
-            return result;
+            return new DatabaseOperationResult(false, e, sql);
         }
     }
 
@@ -502,13 +498,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         try
         {
             command.ExecuteNonQuery();
-            var result = new DatabaseOperationResult(true, null, "");
-            return result;
+            return new DatabaseOperationResult(true, null, "");
         }
         catch (Exception e)
         {
-            var result = new DatabaseOperationResult(false, e, sql);
-            return result;
+            return new DatabaseOperationResult(false, e, sql);
         }
     }
 
@@ -533,8 +527,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             dr_["Id"] = dataItem.Id;
             if (tableColumnNameHashSet.Contains("VOID_"))
             {
-                // Nullable values are written as DBNull.Value, because a DataRow column cannot
-                // hold a boxed null from a nullable type.
+                // Nullable values are written as DBNull.Value explicitly when they have no value.
                 if (dataItem.VOID_ != null)
                 {
                     dr_["VOID_"] = dataItem.VOID_;
@@ -1102,8 +1095,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         // Removes the trailing ", " left by the last column added.
         sql = sql.Substring(0, sql.Length - 2);
         selectSql = selectSql.Substring(0, selectSql.Length - 2);
-        string sqlResult = sql + selectSql + " FROM @rows";
-        return sqlResult;
+        return sql + selectSql + " FROM @rows";
     }
 
     private string GetUpdateSql()
@@ -1316,8 +1308,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         // Removes the trailing ", " after the last assignment. This relies on at least one column
         // besides Id being present in the table type.
         sql = sql.Substring(0, sql.Length - 2);
-        string sqlResult = sql + fromSql + onSql;
-        return sqlResult;
+        return sql + fromSql + onSql;
     }
 
     private string GetSelectSql()
@@ -1529,8 +1520,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         }
 
         sql = sql.Substring(0, sql.Length - 2);
-        string sqlResult = sql + fromSql + onSql;
-        return sqlResult;
+        return sql + fromSql + onSql;
     }
 
     private string GetDeleteSql()
@@ -1538,8 +1528,7 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         string sql = "DELETE a ";
         string fromSql = "FROM [Forms2026].[1099-PATR] a INNER JOIN @rows b ";
         string onSql = "ON a.[Id] = b.Id";
-        string sqlResult = sql + fromSql + onSql;
-        return sqlResult;
+        return sql + fromSql + onSql;
     }
 
     /// <summary>

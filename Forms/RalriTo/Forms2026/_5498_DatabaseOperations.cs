@@ -206,9 +206,7 @@ namespace RalriTo.Forms2026
 		{
 			Type myType = typeof(IForm5498);
 
-			List<IForm5498> returnList = objects.Where(q => myType.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
-
-			return returnList;
+			return objects.Where(q => myType.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
 		}
 
 		/// <summary>
@@ -221,9 +219,7 @@ namespace RalriTo.Forms2026
 		{
 			Type myType = typeof(IForm5498);
 
-			List<object> returnList = objects.Where(q => myType.IsAssignableFrom(q.GetType())).ToList();
-
-			return returnList;
+			return objects.Where(q => myType.IsAssignableFrom(q.GetType())).ToList();
 		}
 
 		/// <summary>
@@ -1561,9 +1557,7 @@ namespace RalriTo.Forms2026
 			insertClause = insertClause.Substring(0, insertClause.Length - 2);
 			selectClause = selectClause.Substring(0, selectClause.Length - 2);
 
-			string insertSql = insertClause + selectClause + " FROM @rows";
-
-			return insertSql;
+			return insertClause + selectClause + " FROM @rows";
 		}
 
 		private string GetUpdateSql()
@@ -1852,9 +1846,7 @@ namespace RalriTo.Forms2026
 			// Clip trailing commas.
 			updateClause = updateClause.Substring(0, updateClause.Length - 2);
 
-			string updateSql = updateClause + fromClause + onClause;
-
-			return updateSql;
+			return updateClause + fromClause + onClause;
 		}
 
 		private string GetSelectSql()
@@ -2145,9 +2137,7 @@ namespace RalriTo.Forms2026
 			// Clip trailing commas.
 			selectClause = selectClause.Substring(0, selectClause.Length - 2);
 
-			string selectSql = selectClause + fromClause + onClause;
-
-			return selectSql;
+			return selectClause + fromClause + onClause;
 		}
 
 		private string GetDeleteSql()
@@ -2156,9 +2146,7 @@ namespace RalriTo.Forms2026
 			string fromClause = "FROM [Forms2026].[5498] a INNER JOIN @rows b ";
 			string onClause = "ON a.[Id] = b.Id";
 
-			string updateSql = deleteClause + fromClause + onClause;
-
-			return updateSql;
+			return deleteClause + fromClause + onClause;
 		}
 
 		/// <summary>
