@@ -37,8 +37,7 @@ namespace LanviLor.Forms2025
         public List<I_1094_B> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(I_1094_B);
-            var data = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1094_B)q).ToList();
-            return data;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1094_B)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -66,10 +65,10 @@ namespace LanviLor.Forms2025
             // other FormKind packs records page by page.
             fieldsData = FillFormsData(fieldsData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.NewRecipientOnEachPage, parameters.DefaultData);
 
-            var ass = Assembly.GetExecutingAssembly();
+            var assembly = Assembly.GetExecutingAssembly();
             // The template is looked up by its exact manifest resource name, so renaming the
             // embedded file means updating RESOURCE_NAME.
-            Stream pdfResource = ass.GetManifestResourceStream(RESOURCE_NAME);
+            Stream pdfResource = assembly.GetManifestResourceStream(RESOURCE_NAME);
             // The last argument is true only for PrintTypeEnum.EVERYTHING.
             var generator = new Generate(pdfResource, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.EVERYTHING);
 
@@ -118,8 +117,8 @@ namespace LanviLor.Forms2025
 
 
 
-            var ass = Assembly.GetExecutingAssembly();
-            Stream pdfResource = ass.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = Assembly.GetExecutingAssembly();
+            Stream pdfResource = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generator = new Generate(pdfResource, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.EVERYTHING);
 
             foreach (var field_data in fieldsData)
@@ -176,7 +175,6 @@ namespace LanviLor.Forms2025
             else
             {
                 // Fill all recipients page by page, with N recipients per page
-                int recipientsOnPage = numberOfFormsPerPage;
                 int formNo = 1;
                 var pageData = new List<FieldData>();
 
@@ -202,7 +200,7 @@ namespace LanviLor.Forms2025
 
 
                     // page is full yet?
-                    if (formNo >= recipientsOnPage)
+                    if (formNo >= numberOfFormsPerPage)
                     {
                         newData.Add(pageData);
                         // Set to 0 because the increment below makes it 1 for the next page.

@@ -33,8 +33,7 @@ namespace LanviLor.Forms2025
             Type t = typeof(I_1095_C);
             // Entries that are null throw on GetType. Entries that do not implement I_1095_C are
             // skipped.
-            List<I_1095_C> ret = objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1095_C)q).ToList();
-            return ret;
+            return objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1095_C)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -52,9 +51,9 @@ namespace LanviLor.Forms2025
                 // The cast needs a _1095_C. Another I_1095_C type yields null, and ToFieldData
                 // throws.
                 var extractObj = item as _1095_C;
-                List<FieldData> ret = extractObj!.ToFieldData();
+                List<FieldData> fields = extractObj!.ToFieldData();
 
-                formList.Add(ret);
+                formList.Add(fields);
             }
 
             var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_OUTPUT_Lndscp.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
@@ -93,9 +92,9 @@ namespace LanviLor.Forms2025
             foreach (var item in formsReal)
             {
                 var extractObj = item as _1095_C;
-                List<FieldData> ret = extractObj!.ToFieldData();
+                List<FieldData> fields = extractObj!.ToFieldData();
 
-                formList.Add(ret);
+                formList.Add(fields);
             }
 
             var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_OUTPUT_Lndscp.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
@@ -110,9 +109,9 @@ namespace LanviLor.Forms2025
                 gen.ApplyDataToPage(item);
             }
 
-            var gend = gen.SaveToFiles();
+            var files = gen.SaveToFiles();
 
-            Render rend = new Render(gend, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            Render rend = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
             rend.PrintPdf();
         }
 

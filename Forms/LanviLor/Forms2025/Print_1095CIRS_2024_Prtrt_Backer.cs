@@ -32,8 +32,7 @@ namespace LanviLor.Forms2025
         {
             Type t = typeof(I_1095_C);
             // A null entry throws on GetType. Objects that are not I_1095_C are ignored.
-            List<I_1095_C> ret = objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1095_C)q).ToList();
-            return ret;
+            return objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1095_C)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -51,9 +50,9 @@ namespace LanviLor.Forms2025
                 // Requires a _1095_C. Any other I_1095_C implementation yields null, and
                 // ToFieldData throws.
                 var extractObj = item as _1095_C;
-                List<FieldData> ret = extractObj!.ToFieldData();
+                List<FieldData> fields = extractObj!.ToFieldData();
 
-                formList.Add(ret);
+                formList.Add(fields);
             }
 
             var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_Prtrt_Backer.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
@@ -92,9 +91,9 @@ namespace LanviLor.Forms2025
             foreach (var item in formsReal)
             {
                 var extractObj = item as _1095_C;
-                List<FieldData> ret = extractObj!.ToFieldData();
+                List<FieldData> fields = extractObj!.ToFieldData();
 
-                formList.Add(ret);
+                formList.Add(fields);
             }
 
             var tmp = this.FillFormsData(formList, Print_1095CIRS_2024_Prtrt_Backer.FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single, parameters.DefaultData);
@@ -109,9 +108,9 @@ namespace LanviLor.Forms2025
                 gen.ApplyDataToPage(item);
             }
 
-            var gend = gen.SaveToFiles();
+            var files = gen.SaveToFiles();
 
-            Render rend = new Render(gend, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            Render rend = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
             rend.PrintPdf();
         }
 

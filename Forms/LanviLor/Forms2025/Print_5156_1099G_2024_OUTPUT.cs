@@ -30,8 +30,7 @@ namespace LanviLor.Forms2025
         public List<I_1099_G> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_G);
-            var forms = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
-            return forms;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -48,8 +47,8 @@ namespace LanviLor.Forms2025
             {
                 // Requires the concrete 2025 data class. Any other implementation gives null and
                 // fails when ToFieldData is called.
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -86,8 +85,8 @@ namespace LanviLor.Forms2025
             List<List<FieldData>> data = new List<List<FieldData>>();
             foreach (var form in f)
             {
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -118,28 +117,28 @@ namespace LanviLor.Forms2025
             {
                 foreach (var list in data)
                 {
-                    var filteredList = new List<FieldData>();
+                    var page = new List<FieldData>();
                     for (int i = 1; i <= numberOfFormsPerPage; i++)
                     {
                         foreach (var item in list)
                         {
                             // Cloned so that slot renaming leaves the source data and the other
                             // copies unchanged.
-                            var filteredItem = item.Clone();
-                            if (filteredItem.Name.Contains("#"))
+                            var clone = item.Clone();
+                            if (clone.Name.Contains("#"))
                             {
-                                filteredItem.Name = filteredItem.Name + i.ToString();
+                                clone.Name = clone.Name + i.ToString();
                             }
-                            filteredList.Add(filteredItem);
+                            page.Add(clone);
                         }
                         if(defaultData.Count > 0)
                         {
                             // In same-recipient mode all defaults are added for every slot,
                             // without matching by slot.
-                            filteredList.AddRange(defaultData);
+                            page.AddRange(defaultData);
                         }
                     }
-                    output.Add(filteredList);
+                    output.Add(page);
                 }
             }
             else
@@ -150,12 +149,12 @@ namespace LanviLor.Forms2025
                 {
                     foreach (var item in formList)
                     {
-                        var filteredItem = item.Clone();
-                        if (filteredItem.Name.Contains("#"))
+                        var clone = item.Clone();
+                        if (clone.Name.Contains("#"))
                         {
-                            filteredItem.Name = filteredItem.Name + formNo.ToString();
+                            clone.Name = clone.Name + formNo.ToString();
                         }
-                        list.Add(filteredItem);
+                        list.Add(clone);
                     }
                     if (defaultData.Count > 0)
                     {

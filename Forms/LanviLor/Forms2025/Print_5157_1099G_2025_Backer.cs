@@ -31,8 +31,7 @@ namespace LanviLor.Forms2025
         public List<I_1099_G> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_G);
-            var forms = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
-            return forms;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -50,8 +49,8 @@ namespace LanviLor.Forms2025
             {
                 // Field data comes only from the concrete 2025 data class. Any other I_1099_G
                 // implementation gives null here and fails on the next line.
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -90,8 +89,8 @@ namespace LanviLor.Forms2025
             List<List<FieldData>> data = new List<List<FieldData>>();
             foreach (var form in f)
             {
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -123,7 +122,7 @@ namespace LanviLor.Forms2025
             {
                 foreach (var list in data)
                 {
-                    var filteredList = new List<FieldData>();
+                    var page = new List<FieldData>();
                     // With numberOfFormsPerPage at 0 this loop never runs, so the page list stays
                     // empty.
                     for (int i = 1; i <= numberOfFormsPerPage; i++)
@@ -132,21 +131,21 @@ namespace LanviLor.Forms2025
                         {
                             // Cloned so that renaming for one slot does not change the caller's
                             // field data or another slot's copy.
-                            var filteredItem = item.Clone();
-                            if (filteredItem.Name.Contains("#"))
+                            var clone = item.Clone();
+                            if (clone.Name.Contains("#"))
                             {
-                                filteredItem.Name = filteredItem.Name + i.ToString();
+                                clone.Name = clone.Name + i.ToString();
                             }
-                            filteredList.Add(filteredItem);
+                            page.Add(clone);
                         }
                         if(defaultData.Count > 0)
                         {
                             // Default data is added to every slot unfiltered, so its names must
                             // already be slot-specific.
-                            filteredList.AddRange(defaultData);
+                            page.AddRange(defaultData);
                         }
                     }
-                    output.Add(filteredList);
+                    output.Add(page);
                 }
             }
             else
@@ -157,12 +156,12 @@ namespace LanviLor.Forms2025
                 {
                     foreach (var item in formList)
                     {
-                        var filteredItem = item.Clone();
-                        if (filteredItem.Name.Contains("#"))
+                        var clone = item.Clone();
+                        if (clone.Name.Contains("#"))
                         {
-                            filteredItem.Name = filteredItem.Name + formNo.ToString();
+                            clone.Name = clone.Name + formNo.ToString();
                         }
-                        list.Add(filteredItem);
+                        list.Add(clone);
                     }
 
                     if (defaultData.Count > 0)

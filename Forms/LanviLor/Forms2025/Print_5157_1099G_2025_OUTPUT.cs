@@ -41,11 +41,10 @@ namespace LanviLor.Forms2025
 		public List<I_1099_G> ExtractOperableItems(List<object> objects)
 		{
 			var printableType = typeof(I_1099_G);
-			var result = objects
+			return objects
 				.Where(q => printableType.IsAssignableFrom(q.GetType()))
 				.Select(q => (I_1099_G)q)
 				.ToList();
-			return result;
 		}
 
 		public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -159,11 +158,11 @@ namespace LanviLor.Forms2025
 			{
 				var formNo = 1;
 				var pageData = new List<FieldData>();
-				foreach (var fieldDatum in data)
+				foreach (var fieldData in data)
 				{
-					foreach (var fieldData in fieldDatum)
+					foreach (var fieldDatum in fieldData)
 					{
-						var f = fieldData.Clone();
+						var f = fieldDatum.Clone();
 						if (f.Name.Contains("#"))
 						{
 							f.Name = $"{f.Name}{formNo}";

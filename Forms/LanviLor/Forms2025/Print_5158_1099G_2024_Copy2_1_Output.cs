@@ -30,8 +30,7 @@ namespace LanviLor.Forms2025
         public List<I_1099_G> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_G);
-            var forms = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
-            return forms;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -49,8 +48,8 @@ namespace LanviLor.Forms2025
             {
                 // Only the concrete 2025 data class can be converted. Any other I_1099_G
                 // implementation gives null here and fails on the next line.
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -88,8 +87,8 @@ namespace LanviLor.Forms2025
             List<List<FieldData>> data = new List<List<FieldData>>();
             foreach (var form in f)
             {
-                var f2025 = form as RalriTo.Forms2025._1099_G;
-                var fd = f2025.ToFieldData();
+                var form1099G = form as RalriTo.Forms2025._1099_G;
+                var fd = form1099G.ToFieldData();
                 data.Add(fd);
             }
 
@@ -120,7 +119,7 @@ namespace LanviLor.Forms2025
             {
                 foreach (var list in data)
                 {
-                    var filteredList = new List<FieldData>();
+                    var page = new List<FieldData>();
                     // Same-recipient mode repeats one recipient in all three slots of its own
                     // page.
                     for (int i = 1; i <= numberOfFormsPerPage; i++)
@@ -129,21 +128,21 @@ namespace LanviLor.Forms2025
                         {
                             // Cloned so that renaming for a slot does not change the caller's data
                             // or other slots.
-                            var filteredItem = item.Clone();
-                            if (filteredItem.Name.Contains("#"))
+                            var clone = item.Clone();
+                            if (clone.Name.Contains("#"))
                             {
-                                filteredItem.Name = filteredItem.Name + i.ToString();
+                                clone.Name = clone.Name + i.ToString();
                             }
-                            filteredList.Add(filteredItem);
+                            page.Add(clone);
                         }
                         if(defaultData.Count > 0)
                         {
                             // Defaults are added once per slot without filtering, so each default
                             // appears three times on the page.
-                            filteredList.AddRange(defaultData);
+                            page.AddRange(defaultData);
                         }
                     }
-                    output.Add(filteredList);
+                    output.Add(page);
                 }
             }
             else
@@ -154,12 +153,12 @@ namespace LanviLor.Forms2025
                 {
                     foreach (var item in formList)
                     {
-                        var filteredItem = item.Clone();
-                        if (filteredItem.Name.Contains("#"))
+                        var clone = item.Clone();
+                        if (clone.Name.Contains("#"))
                         {
-                            filteredItem.Name = filteredItem.Name + formNo.ToString();
+                            clone.Name = clone.Name + formNo.ToString();
                         }
-                        list.Add(filteredItem);
+                        list.Add(clone);
                     }
                     if (defaultData.Count > 0)
                     {

@@ -32,9 +32,7 @@ namespace LanviLor.Forms2025
         public List<I_1099_PATR> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_PATR);
-            var items = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_PATR)q).ToList();
-
-            return items;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (I_1099_PATR)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -57,17 +55,17 @@ namespace LanviLor.Forms2025
                 collection.Add(fields);
             }
 
-            // Copy B groups each recipient's data onto its own pages.
-            var folders = FillFormsData(collection, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.CopyB, parameters.DefaultData);
+            // With FORMS_PER_PAGE at 0, Copy B gives each recipient one page with no fields.
+            var pages = FillFormsData(collection, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.CopyB, parameters.DefaultData);
 
             var assembly = Assembly.GetExecutingAssembly();
             Stream main_doc = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
             Generate g = new Generate(main_doc, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.VectorGraphics);
 
-            foreach (var folder in folders)
+            foreach (var page in pages)
             {
-                g.ApplyDataToPage(folder);
+                g.ApplyDataToPage(page);
             }
 
             var tempFile = Path.GetTempFileName();
@@ -100,15 +98,15 @@ namespace LanviLor.Forms2025
                 collection.Add(fields);
             }
 
-            var folders = FillFormsData(collection, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.CopyB, parameters.DefaultData);
+            var pages = FillFormsData(collection, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.CopyB, parameters.DefaultData);
             var assembly = Assembly.GetExecutingAssembly();
             Stream main_doc = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
             Generate g = new Generate(main_doc, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.VectorGraphics);
 
-            foreach (var folder in folders)
+            foreach (var page in pages)
             {
-                g.ApplyDataToPage(folder);
+                g.ApplyDataToPage(page);
             }
 
             List <string> files = g.SaveToFiles();

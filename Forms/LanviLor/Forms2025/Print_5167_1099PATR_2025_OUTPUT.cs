@@ -35,11 +35,10 @@ namespace LanviLor.Forms2025
         public List<I_1099_PATR> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(I_1099_PATR);
-            var result = objects
+            return objects
                 .Where(q => type.IsAssignableFrom(q.GetType()))
                 .Select(q => q as I_1099_PATR)
                 .ToList();
-            return result;
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -50,8 +49,8 @@ namespace LanviLor.Forms2025
             var formsData = new List<List<FieldData>>();
             foreach(var item in items)
             {
-                var I_1099_PATR = item as _1099_PATR;
-                var fieldData = I_1099_PATR.ToFieldData();
+                var form = item as _1099_PATR;
+                var fieldData = form.ToFieldData();
                 formsData.Add(fieldData!);
             }
 
@@ -88,8 +87,8 @@ namespace LanviLor.Forms2025
             var formsData = new List<List<FieldData>>();
             foreach (var item in items)
             {
-                var I_1099_PATR = item as _1099_PATR;
-                var fieldData = I_1099_PATR.ToFieldData();
+                var form = item as _1099_PATR;
+                var fieldData = form.ToFieldData();
                 formsData.Add(fieldData!);
             }
 
@@ -164,8 +163,8 @@ namespace LanviLor.Forms2025
                     {
                         // Only defaults whose name ends with the current slot number go into this
                         // slot.
-                        var dd = defaultData.Where(q => q.Name.EndsWith(formNo.ToString())).ToList();
-                        group.AddRange(dd);
+                        var defaults = defaultData.Where(q => q.Name.EndsWith(formNo.ToString())).ToList();
+                        group.AddRange(defaults);
                     }
 
                     // A full page is flushed. formNo is set to 0 because the increment below

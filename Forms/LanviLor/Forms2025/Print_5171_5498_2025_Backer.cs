@@ -35,11 +35,10 @@ namespace LanviLor.Forms2025
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var targetType = typeof(IForm5498);
-            var list = objects
+            return objects
                 .Where(q => targetType.IsAssignableFrom(q.GetType()))
                 .Select(q => (IForm5498)q)
                 .ToList();
-            return list;
         }
 
         /// <summary>
@@ -59,9 +58,9 @@ namespace LanviLor.Forms2025
             foreach (var item in onlyFormsIKnow)
             {
                 // The items are expected to be Form5498Data. Any other implementation yields a
-                // null i here.
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                // null form here.
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -76,8 +75,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and output it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {
@@ -87,10 +86,10 @@ namespace LanviLor.Forms2025
             // disk. The caller owns the stream.
             var tempFile = System.IO.Path.GetTempFileName();
             generation.Save(tempFile);
-            var foundFile = new MemoryStream(File.ReadAllBytes(tempFile));
-            foundFile.Position = 0;
+            var pdfStream = new MemoryStream(File.ReadAllBytes(tempFile));
+            pdfStream.Position = 0;
             File.Delete(tempFile);
-            return foundFile;
+            return pdfStream;
         }
 
         /// <summary>
@@ -108,8 +107,8 @@ namespace LanviLor.Forms2025
                     new List<List<FieldData>>();
             foreach (var item in onlyFormsIKnow)
             {
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -122,8 +121,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and print it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {

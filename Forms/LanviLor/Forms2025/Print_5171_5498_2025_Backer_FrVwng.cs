@@ -35,11 +35,10 @@ namespace LanviLor.Forms2025
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var targetType = typeof(IForm5498);
-            var list = objects
+            return objects
                 .Where(q => targetType.IsAssignableFrom(q.GetType()))
                 .Select(q => (IForm5498)q)
                 .ToList();
-            return list;
         }
 
         /// <summary>
@@ -58,10 +57,10 @@ namespace LanviLor.Forms2025
                     new List<List<FieldData>>();
             foreach (var item in onlyFormsIKnow)
             {
-                // Each item must be a Form5498Data. Any other IForm5498 implementation leaves i
-                // null, and the next call then fails.
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                // Each item must be a Form5498Data. Any other IForm5498 implementation leaves
+                // form null, and the next call then fails.
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -76,8 +75,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and output it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {
@@ -87,10 +86,10 @@ namespace LanviLor.Forms2025
             // returned. The caller owns the returned stream.
             var tempFile = System.IO.Path.GetTempFileName();
             generation.Save(tempFile);
-            var foundFile = new MemoryStream(File.ReadAllBytes(tempFile));
-            foundFile.Position = 0;
+            var pdfStream = new MemoryStream(File.ReadAllBytes(tempFile));
+            pdfStream.Position = 0;
             File.Delete(tempFile);
-            return foundFile;
+            return pdfStream;
         }
 
         /// <summary>
@@ -108,8 +107,8 @@ namespace LanviLor.Forms2025
                     new List<List<FieldData>>();
             foreach (var item in onlyFormsIKnow)
             {
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -122,8 +121,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and print it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {

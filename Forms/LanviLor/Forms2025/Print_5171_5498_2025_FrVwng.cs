@@ -34,11 +34,10 @@ namespace LanviLor.Forms2025
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var targetType = typeof(IForm5498);
-            var list = objects
+            return objects
                 .Where(q => targetType.IsAssignableFrom(q.GetType()))
                 .Select(q => (IForm5498)q)
                 .ToList();
-            return list;
         }
 
         /// <summary>
@@ -57,9 +56,9 @@ namespace LanviLor.Forms2025
                     new List<List<FieldData>>();
             foreach (var item in onlyFormsIKnow)
             {
-                // The items must be Form5498Data. Any other implementation leaves i null.
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                // The items must be Form5498Data. Any other implementation leaves form null.
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -74,8 +73,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and output it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {
@@ -85,10 +84,10 @@ namespace LanviLor.Forms2025
             // returned stream belongs to the caller.
             var tempFile = System.IO.Path.GetTempFileName();
             generation.Save(tempFile);
-            var foundFile = new MemoryStream(File.ReadAllBytes(tempFile));
-            foundFile.Position = 0;
+            var pdfStream = new MemoryStream(File.ReadAllBytes(tempFile));
+            pdfStream.Position = 0;
             File.Delete(tempFile);
-            return foundFile;
+            return pdfStream;
         }
 
         /// <summary>
@@ -106,8 +105,8 @@ namespace LanviLor.Forms2025
                     new List<List<FieldData>>();
             foreach (var item in onlyFormsIKnow)
             {
-                var i = item as RalriTo.Forms2025.Form5498Data;
-                var fieldData = i.ToFieldData();
+                var form = item as RalriTo.Forms2025.Form5498Data;
+                var fieldData = form.ToFieldData();
                 fieldDatas.Add(fieldData);
             }
 
@@ -120,8 +119,8 @@ namespace LanviLor.Forms2025
 
             // We have to dig out the resource of the file that we are going to print
             // Then apply all pages to that same single object, and print it
-            var assy = System.Reflection.Assembly.GetExecutingAssembly();
-            var stream = assy.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             var generation = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AsForm);
             foreach (var item in data)
             {

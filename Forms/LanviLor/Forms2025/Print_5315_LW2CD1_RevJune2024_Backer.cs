@@ -32,37 +32,36 @@ namespace LanviLor.Forms2025
         /// </summary>
         public List<IW_2C> ExtractOperableItems(List<object> objects)
         {
-            Type forms = typeof(IW_2C);
-            var options = objects.Where(q =>
-                forms.IsAssignableFrom(q.GetType()))
+            Type type = typeof(IW_2C);
+            return objects.Where(q =>
+                type.IsAssignableFrom(q.GetType()))
                 .Select(q => (IW_2C)q).ToList();
-            return options;
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
         {
-            List<IW_2C> options = this.ExtractOperableItems(forms);
+            List<IW_2C> items = this.ExtractOperableItems(forms);
             // When nothing in the input is a W-2C, an exception is thrown so that no empty
             // document is produced.
-            if (options.Count == 0) throw new Exception("No printable forms found");
+            if (items.Count == 0) throw new Exception("No printable forms found");
 
             List<List<FieldData>> dataToFill = new();
 
-            foreach (IW_2C d in options)
+            foreach (IW_2C item in items)
             {
-                W_2C form = d as W_2C;
-                List<FieldData> tmp = form.ToFieldData();
-                dataToFill.Add(tmp);
+                W_2C form = item as W_2C;
+                List<FieldData> fields = form.ToFieldData();
+                dataToFill.Add(fields);
             }
 
             // The Vwing form kind selects same-recipient mode.
-            var myList = FillFormsData(dataToFill, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Vwing, parameters.DefaultData);
-            Assembly info = Assembly.GetExecutingAssembly();
-            Stream read = info.GetManifestResourceStream(RESOURCE_NAME);
-            Generate gen = new Generate(read, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.CoverPage);
-            foreach (var customSet in myList)
+            var pages = FillFormsData(dataToFill, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Vwing, parameters.DefaultData);
+            Assembly assembly = Assembly.GetExecutingAssembly();
+            Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            Generate gen = new Generate(template, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.CoverPage);
+            foreach (var page in pages)
             {
-                gen.ApplyDataToPage(customSet);
+                gen.ApplyDataToPage(page);
             }
             // Generate saves only to a path, so the output goes through a temp file.
             string tmpPath = Path.GetTempFileName();
@@ -77,31 +76,31 @@ namespace LanviLor.Forms2025
 
         public void Print(List<object> forms, PrintParameters parameters)
         {
-            List<IW_2C> options = this.ExtractOperableItems(forms);
-            if (options.Count == 0) throw new Exception("No printable forms found");
+            List<IW_2C> items = this.ExtractOperableItems(forms);
+            if (items.Count == 0) throw new Exception("No printable forms found");
 
             List<List<FieldData>> dataToFill = new();
 
-            foreach (IW_2C d in options)
+            foreach (IW_2C item in items)
             {
-                W_2C form = d as W_2C;
-                List<FieldData> tmp = form.ToFieldData();
-                dataToFill.Add(tmp);
+                W_2C form = item as W_2C;
+                List<FieldData> fields = form.ToFieldData();
+                dataToFill.Add(fields);
             }
 
-            var myList = FillFormsData(dataToFill, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Vwing, parameters.DefaultData);
-            Assembly info = Assembly.GetExecutingAssembly();
-            Stream read = info.GetManifestResourceStream(RESOURCE_NAME);
+            var pages = FillFormsData(dataToFill, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Vwing, parameters.DefaultData);
+            Assembly assembly = Assembly.GetExecutingAssembly();
+            Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME);
             //generate the PDF
-            Generate gen = new Generate(read, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.CoverPage);
-            foreach (var customSet in myList)
+            Generate gen = new Generate(template, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.CoverPage);
+            foreach (var page in pages)
             {
-                gen.ApplyDataToPage(customSet);
+                gen.ApplyDataToPage(page);
             }
             var files = gen.SaveToFiles();
             // Shifts the position and size to line up with pre-printed stock.
-            Render paint = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
-            paint.PrintPdf();
+            Render render = new Render(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            render.PrintPdf();
         }
 
         /// <summary>
@@ -113,8 +112,7 @@ namespace LanviLor.Forms2025
             List<List<FieldData>> toReturn = new();
             if (sameRecipientPerPage)
             {
-                //in same recipient mode, a single recipient's data can be duplicated for each of the three copies
-                //e.g. W-2 and W3
+                // In same-recipient mode, one record's fields are repeated for every slot on its page.
                 foreach (var oneSet in data)
                 {
                     List<FieldData> newSet = new();

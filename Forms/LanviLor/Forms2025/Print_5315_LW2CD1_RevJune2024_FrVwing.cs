@@ -57,8 +57,7 @@ namespace LanviLor.Forms2025
 		public List<IW_2C> ExtractOperableItems(List<object> objects)
 		{
 			Type type = typeof(IW_2C);
-			List<IW_2C> operableItems = objects.Where((q) => type.IsAssignableFrom(q.GetType())).Select((q) => ((IW_2C)q)).ToList();
-			return operableItems;
+			return objects.Where((q) => type.IsAssignableFrom(q.GetType())).Select((q) => ((IW_2C)q)).ToList();
 		}
 
 		/// <summary>
@@ -95,12 +94,12 @@ namespace LanviLor.Forms2025
 			List<List<FieldData>> filledFormsData = FillFormsData(data, FORMS_PER_PAGE,
 				parameters.FormKind == PrintParameters.FormKindEnum.SingleRecipientPerPage, parameters.DefaultData);
 
-			Assembly _assembly = Assembly.GetExecutingAssembly();
-			Stream _stream = _assembly.GetManifestResourceStream(RESOURCE_NAME)!;
+			Assembly assembly = Assembly.GetExecutingAssembly();
+			Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME)!;
 
 			// The PrintFront flag and the draft flag are passed to the generator and decide
 			// front-only and draft output.
-			Generate generate = new Generate(_stream!, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrintFront);
+			Generate generate = new Generate(template!, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrintFront);
 			foreach (var formData in filledFormsData)
 			{
 				generate.ApplyDataToPage(formData);
@@ -137,10 +136,10 @@ namespace LanviLor.Forms2025
 			List<List<FieldData>> filledFormsData = FillFormsData(data, FORMS_PER_PAGE,
 				parameters.FormKind == PrintParameters.FormKindEnum.SingleRecipientPerPage, parameters.DefaultData);
 
-			Assembly _assembly = Assembly.GetExecutingAssembly();
-			Stream _stream = _assembly.GetManifestResourceStream(RESOURCE_NAME)!;
+			Assembly assembly = Assembly.GetExecutingAssembly();
+			Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME)!;
 
-			Generate generate = new Generate(_stream!, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrintFront);
+			Generate generate = new Generate(template!, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrintFront);
 			foreach (var formData in filledFormsData)
 			{
 				generate.ApplyDataToPage(formData);
@@ -154,7 +153,7 @@ namespace LanviLor.Forms2025
 		}
 		#endregion
 
-		#region Render
+		#region Page layout
 		/// <summary>
 		/// Builds one field list per page. Example with 3 slots per page, 4 recipients and mixed
 		/// mode: pages hold recipients [1,2,3] and [4], and "Box#" becomes "Box#1", "Box#2",

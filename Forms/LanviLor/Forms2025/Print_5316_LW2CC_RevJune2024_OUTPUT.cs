@@ -38,12 +38,11 @@ namespace LanviLor.Forms2025
         /// </summary>
         public List<IW_2C> ExtractOperableItems(List<object> objects)
         {
-            var paymentType = typeof(IW_2C);
-            List<IW_2C> paymentObjects = objects
-                .Where(q => paymentType.IsAssignableFrom(q.GetType()))
+            var type = typeof(IW_2C);
+            return objects
+                .Where(q => type.IsAssignableFrom(q.GetType()))
                 .Select(q => (IW_2C)q)
                 .ToList();
-            return paymentObjects;
         }
 
         /// <summary>
@@ -53,26 +52,26 @@ namespace LanviLor.Forms2025
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
         {
             #region Transform WelmeTix data to PDF Data
-            List<IW_2C> pMs = ExtractOperableItems(forms);
+            List<IW_2C> operableItems = ExtractOperableItems(forms);
 
             // An empty selection throws rather than returning an empty PDF.
-            if (pMs.Count == 0)
+            if (operableItems.Count == 0)
                 throw new Exception("No printable forms found");
 
-            List<List<FieldData>> transformedPaymentMadeData = new();  
-            foreach (IW_2C payment in pMs)
+            List<List<FieldData>> formsData = new();  
+            foreach (IW_2C item in operableItems)
             {
                 // The cast with "as" yields null for an IW_2C implementation that is not W_2C, and
                 // the next line then fails.
-                RalriTo.Forms2025.W_2C paymentObject = payment as RalriTo.Forms2025.W_2C;
-                List<FieldData> items = paymentObject.ToFieldData();
-                transformedPaymentMadeData.Add(items);
+                RalriTo.Forms2025.W_2C form = item as RalriTo.Forms2025.W_2C;
+                List<FieldData> items = form.ToFieldData();
+                formsData.Add(items);
             }
             #endregion
 
             // SameForm repeats one record across every slot on a page; any other kind packs
             // consecutive records into the slots.
-            var filledData = FillFormsData(transformedPaymentMadeData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.SameForm, parameters.DefaultData);
+            var filledData = FillFormsData(formsData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.SameForm, parameters.DefaultData);
 
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             var resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
@@ -102,22 +101,22 @@ namespace LanviLor.Forms2025
         public void Print(List<object> forms, PrintParameters parameters)
         {
             #region Transform WelmeTix data to PDF Data
-            List<IW_2C> pMs = ExtractOperableItems(forms);
+            List<IW_2C> operableItems = ExtractOperableItems(forms);
 
-            if (pMs.Count == 0)
+            if (operableItems.Count == 0)
                 throw new Exception("No printable forms found");
 
-            List<List<FieldData>> transformedPaymentMadeData = new();
-            foreach (IW_2C payment in pMs)
+            List<List<FieldData>> formsData = new();
+            foreach (IW_2C item in operableItems)
             {
-                RalriTo.Forms2025.W_2C paymentObject = payment as RalriTo.Forms2025.W_2C;
-                List<FieldData> items = paymentObject.ToFieldData();
-                transformedPaymentMadeData.Add(items);
+                RalriTo.Forms2025.W_2C form = item as RalriTo.Forms2025.W_2C;
+                List<FieldData> items = form.ToFieldData();
+                formsData.Add(items);
             }
             #endregion
 
 
-            var filledData = FillFormsData(transformedPaymentMadeData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.SameForm, parameters.DefaultData);
+            var filledData = FillFormsData(formsData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.SameForm, parameters.DefaultData);
 
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             var resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
@@ -144,12 +143,12 @@ namespace LanviLor.Forms2025
 
             if (sameRecipientPerPage)
             {
-                foreach (List<FieldData> paymentData in data)
+                foreach (List<FieldData> formFields in data)
                 {
                     List<FieldData> page = new();
                     for (int i = 1; i <= numberOfFormsPerPage; i++)
                     {
-                        foreach (FieldData f in paymentData)
+                        foreach (FieldData f in formFields)
                         {
                             // Each field is cloned so the renaming never touches the record's own
                             // field list.
@@ -173,9 +172,9 @@ namespace LanviLor.Forms2025
             {
                 int formNo = 1;
                 List<FieldData> page = new();
-                foreach (List<FieldData> paymentData in data)
+                foreach (List<FieldData> formFields in data)
                 {
-                    foreach (FieldData f in paymentData)
+                    foreach (FieldData f in formFields)
                     {
                         FieldData field = f.Clone();
                         if (field.Name.Contains("#"))

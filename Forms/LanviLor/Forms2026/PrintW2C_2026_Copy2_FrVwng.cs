@@ -35,11 +35,10 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
     {
         Type type = typeof(IW_2C);
 
-        var result = objects
+        return objects
             .Where(q => type.IsAssignableFrom(q.GetType()))
             .Select(q => (IW_2C)q)
             .ToList();
-        return result;
     }
         public System.IO.Stream PrintToPDF(List<object> forms, PrintParameters parameters)
         {
@@ -67,19 +66,19 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
             System.IO.Stream resource_stream = assembly.GetManifestResourceStream(PrintW2C_2026_Copy2_FrVwng.RESOURCE_NAME);
             // The draft flag and the physical-print flag are passed through; all pages share this
             // one template instance.
-            Generate form = new Generate(resource_stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
+            Generate generator = new Generate(resource_stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
 
             // Print all forms.
-            foreach (var formData1 in res)
+            foreach (var page in res)
             {
                 // Each entry in res is one page's worth of fields, so the page count equals
                 // res.Count.
-                form.ApplyDataToPage(formData1);
+                generator.ApplyDataToPage(page);
             }
 
             // Write the result to a file in stream.
             var tempFile = System.IO.Path.GetTempFileName();
-            form.Save(tempFile);
+            generator.Save(tempFile);
             var ms1 = new System.IO.MemoryStream(System.IO.File.ReadAllBytes(tempFile));
             // Rewinds so callers read from the start without seeking.
             ms1.Position = 0;
@@ -108,16 +107,16 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
             // Load the form.
             System.Reflection.Assembly assembly = System.Reflection.Assembly.GetExecutingAssembly();
             System.IO.Stream resource_stream = assembly.GetManifestResourceStream(PrintW2C_2026_Copy2_FrVwng.RESOURCE_NAME);
-            Generate form = new Generate(resource_stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
+            Generate generator = new Generate(resource_stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
 
             // Print all forms.
-            foreach (var formData1 in res)
+            foreach (var page in res)
             {
-                form.ApplyDataToPage(formData1);
+                generator.ApplyDataToPage(page);
             }
 
             // Generate all pages to temporary files.
-            List<string> printThese = form.SaveToFiles();
+            List<string> printThese = generator.SaveToFiles();
             // The offsets come from the parameters so printing can be shifted to match pre-printed
             // stock.
             Render printer = new Render(printThese, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
@@ -179,7 +178,6 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
                 List<FieldData> form_fields = new List<FieldData>();
                 foreach (var recipient in data)
                 {
-                    // Print recipient X times per page.
                     foreach (var field in recipient)
                     {
                         FieldData clone_field = field.Clone();
@@ -195,8 +193,8 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
                     {
                         // Only default fields whose names end with the current slot number are
                         // added. Suffix matching means slot 1 also matches names ending in "11".
-                        var forms_data = defaultData.Where(q => q.Name.EndsWith(formNo.ToString())).ToList();
-                        form_fields.AddRange(forms_data);
+                        var defaults = defaultData.Where(q => q.Name.EndsWith(formNo.ToString())).ToList();
+                        form_fields.AddRange(defaults);
                     }
 
 

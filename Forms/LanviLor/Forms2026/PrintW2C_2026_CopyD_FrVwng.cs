@@ -36,23 +36,21 @@ public class PrintW2C_2026_CopyD_FrVwng : IPrint, IPhysicalPrint
 		{
 			throw new Exception("No printable forms found");
 		}
-		List<List<FieldData>> list = new List<List<FieldData>>();
+		List<List<FieldData>> formsData = new List<List<FieldData>>();
 		foreach (IW_2C item in operableItems)
 		{
 			// Records that implement IW_2C but are not W_2C become null and fail on ToFieldData.
 			W_2C rec = item as W_2C;
-			List<FieldData> item2 = rec.ToFieldData();
-			list.Add(item2);
+			List<FieldData> fields = rec.ToFieldData();
+			formsData.Add(fields);
 		}
-		// Literal 1 mirrors FORMS_PER_PAGE; the two must change together to keep slot numbering
-		// consistent.
-		List<List<FieldData>> list2 = FillFormsData(list, 1, parameters.FormKind == PrintParameters.FormKindEnum.MultiplForms, parameters.DefaultData);
+		List<List<FieldData>> pages = FillFormsData(formsData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.MultiplForms, parameters.DefaultData);
 		System.Reflection.Assembly executingAssembly = System.Reflection.Assembly.GetExecutingAssembly();
 		Stream manifestResourceStream = executingAssembly.GetManifestResourceStream(RESOURCE_NAME);
 		Generate generate = new Generate(manifestResourceStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
-		foreach (List<FieldData> item3 in list2)
+		foreach (List<FieldData> page in pages)
 		{
-			generate.ApplyDataToPage(item3);
+			generate.ApplyDataToPage(page);
 		}
 		// Save takes a path, so the result passes through a temp file, is copied to memory and
 		// rewound, and the file is deleted.
@@ -71,20 +69,20 @@ public class PrintW2C_2026_CopyD_FrVwng : IPrint, IPhysicalPrint
 		{
 			throw new Exception("No printable forms found");
 		}
-		List<List<FieldData>> list = new List<List<FieldData>>();
+		List<List<FieldData>> formsData = new List<List<FieldData>>();
 		foreach (IW_2C item in operableItems)
 		{
 			W_2C rec = item as W_2C;
-			List<FieldData> item2 = rec.ToFieldData();
-			list.Add(item2);
+			List<FieldData> fields = rec.ToFieldData();
+			formsData.Add(fields);
 		}
-		List<List<FieldData>> data = FillFormsData(list, 1, parameters.FormKind == PrintParameters.FormKindEnum.MultiplForms, parameters.DefaultData);
+		List<List<FieldData>> pages = FillFormsData(formsData, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.MultiplForms, parameters.DefaultData);
 		System.Reflection.Assembly executingAssembly = System.Reflection.Assembly.GetExecutingAssembly();
 		Stream manifestResourceStream = executingAssembly.GetManifestResourceStream(RESOURCE_NAME);
 		Generate generate = new Generate(manifestResourceStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.Physical);
-		foreach (List<FieldData> item3 in data)
+		foreach (List<FieldData> page in pages)
 		{
-			generate.ApplyDataToPage(item3);
+			generate.ApplyDataToPage(page);
 		}
 		List<string> printThese = generate.SaveToFiles();
 		// The offsets shift printing to fit pre-printed paper.
@@ -98,68 +96,68 @@ public class PrintW2C_2026_CopyD_FrVwng : IPrint, IPhysicalPrint
 	/// </summary>
 	private List<List<FieldData>> FillFormsData(List<List<FieldData>> data, int numberOfFormsPerPage, bool sameRecipientPerPage, List<FieldData> defaultData)
 	{
-		List<List<FieldData>> list = new List<List<FieldData>>();
+		List<List<FieldData>> pages = new List<List<FieldData>>();
 		if (sameRecipientPerPage)
 		{
-			foreach (List<FieldData> datum in data)
+			foreach (List<FieldData> formFields in data)
 			{
-				List<FieldData> list2 = new List<FieldData>();
+				List<FieldData> page = new List<FieldData>();
 				for (int i = 1; i <= numberOfFormsPerPage; i++)
 				{
-					foreach (FieldData item in datum)
+					foreach (FieldData item in formFields)
 					{
-						FieldData fieldData = item.Clone();
-						if (fieldData.Name.Contains("#"))
+						FieldData clone = item.Clone();
+						if (clone.Name.Contains("#"))
 						{
-							fieldData.Name = fieldData.Name + i;
+							clone.Name = clone.Name + i;
 						}
-						list2.Add(fieldData);
+						page.Add(clone);
 					}
 					if (defaultData.Count > 0)
 					{
 						// The whole default list is repeated for every slot without filtering.
-						list2.AddRange(defaultData);
+						page.AddRange(defaultData);
 					}
 				}
-				list.Add(list2);
+				pages.Add(page);
 			}
 		}
 		else
 		{
 			int formNo = 1;
-			List<FieldData> list3 = new List<FieldData>();
-			foreach (List<FieldData> datum2 in data)
+			List<FieldData> page = new List<FieldData>();
+			foreach (List<FieldData> formFields in data)
 			{
-				foreach (FieldData item2 in datum2)
+				foreach (FieldData field in formFields)
 				{
-					FieldData fieldData2 = item2.Clone();
-					if (fieldData2.Name.Contains("#"))
+					FieldData clone = field.Clone();
+					if (clone.Name.Contains("#"))
 					{
-						fieldData2.Name = fieldData2.Name + formNo;
+						clone.Name = clone.Name + formNo;
 					}
-					list3.Add(fieldData2);
+					page.Add(clone);
 				}
 				if (defaultData.Count > 0)
 				{
 					// Only defaults whose names end with the slot number are kept; a name ending
 					// in "11" also matches slot 1.
-					List<FieldData> collection = defaultData.Where((FieldData q) => q.Name.EndsWith(formNo.ToString())).ToList();
-					list3.AddRange(collection);
+					List<FieldData> defaults = defaultData.Where((FieldData q) => q.Name.EndsWith(formNo.ToString())).ToList();
+					page.AddRange(defaults);
 				}
 				if (formNo >= numberOfFormsPerPage)
 				{
-					list.Add(list3);
+					pages.Add(page);
 					// Reset to 0 so the increment below starts the next page at slot 1.
 					formNo = 0;
-					list3 = new List<FieldData>();
+					page = new List<FieldData>();
 				}
 				formNo++;
 			}
-			if (list3.Count > 0)
+			if (page.Count > 0)
 			{
-				list.Add(list3);
+				pages.Add(page);
 			}
 		}
-		return list;
+		return pages;
 	}
 }

@@ -32,12 +32,10 @@ namespace LanviLor.Forms2026
         public List<I_1098_E> ExtractOperableItems(List<object> objects)
         {
             Type operableType = typeof(I_1098_E);
-            List<I_1098_E> result = objects.
+            return objects.
                 Where(q => operableType.IsAssignableFrom(q.GetType())).
                 Select(q => (I_1098_E)q).
                 ToList();
-
-            return result;
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -50,9 +48,9 @@ namespace LanviLor.Forms2026
             }
 
             List<List<FieldData>> data = new List<List<FieldData>>();
-            foreach (FireFormInterfaces.Forms2026.I_1098_E _form in supportedForms)
+            foreach (FireFormInterfaces.Forms2026.I_1098_E item in supportedForms)
             {
-                _1098_E form = _form as _1098_E;
+                _1098_E form = item as _1098_E;
                 List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }
@@ -95,9 +93,9 @@ namespace LanviLor.Forms2026
             }
 
             List<List<FieldData>> data = new List<List<FieldData>>();
-            foreach (FireFormInterfaces.Forms2026.I_1098_E _form in supportedForms)
+            foreach (FireFormInterfaces.Forms2026.I_1098_E item in supportedForms)
             {
-                _1098_E form = _form as _1098_E;
+                _1098_E form = item as _1098_E;
                 List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }

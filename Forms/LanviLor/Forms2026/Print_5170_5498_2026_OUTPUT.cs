@@ -38,8 +38,7 @@ namespace LanviLor.Forms2026
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(IForm5498);
-            var operable = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
-            return operable;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
         }
         
         /// <summary>
@@ -152,7 +151,7 @@ namespace LanviLor.Forms2026
                         {
                             // The clone keeps the slot renaming from leaking back into the
                             // record's own field list.
-                            var newField = field.Clone() as FieldData;
+                            var newField = field.Clone();
                             if (newField.Name.Contains("#"))
                             {
                                 newField.Name = newField.Name + i.ToString();
@@ -181,7 +180,7 @@ namespace LanviLor.Forms2026
                 {
                     foreach (var field in formData)
                     {
-                        var newField = field.Clone() as FieldData;
+                        var newField = field.Clone();
                         if (newField.Name.Contains("#"))
                         {
                             newField.Name = newField.Name + formNo.ToString();

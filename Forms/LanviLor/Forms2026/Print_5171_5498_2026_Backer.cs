@@ -38,8 +38,7 @@ namespace LanviLor.Forms2026
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(IForm5498);
-            var operable = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
-            return operable;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
         }
         
         /// <summary>
@@ -150,7 +149,7 @@ namespace LanviLor.Forms2026
                         foreach (var field in formData)
                         {
                             // Fields are cloned so the renaming does not alter the source records.
-                            var newField = field.Clone() as FieldData;
+                            var newField = field.Clone();
                             if (newField.Name.Contains("#"))
                             {
                                 newField.Name = newField.Name + i.ToString();
@@ -179,7 +178,7 @@ namespace LanviLor.Forms2026
                 {
                     foreach (var field in formData)
                     {
-                        var newField = field.Clone() as FieldData;
+                        var newField = field.Clone();
                         if (newField.Name.Contains("#"))
                         {
                             newField.Name = newField.Name + formNo.ToString();

@@ -24,8 +24,7 @@ namespace LanviLor.Forms2026
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(IForm5498);
-            var result = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q=>(IForm5498)q).ToList();
-            return result;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q=>(IForm5498)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -46,8 +45,8 @@ namespace LanviLor.Forms2026
             // The recipient form kind selects per-recipient pages; any other kind packs different
             // recipients onto shared pages.
             var filledData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Recipient, parameters.DefaultData);
-            var a = Assembly.GetExecutingAssembly();
-            var stream = a.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             Generate generate = new Generate(stream, parameters.IsDraft, parameters.PrintType==PrintParameters.PrintTypeEnum.MultiPages);
             foreach (var data in filledData)
             {
@@ -59,8 +58,7 @@ namespace LanviLor.Forms2026
             var tempPath = Path.GetTempFileName();
             generate.Save(tempPath);
 
-            var fileBytes = File.ReadAllBytes(tempPath);
-            var result = new MemoryStream(fileBytes);
+            var result = new MemoryStream(File.ReadAllBytes(tempPath));
             // Rewound so the caller reads from the first byte.
             result.Position = 0;
             File.Delete(tempPath);
@@ -82,8 +80,8 @@ namespace LanviLor.Forms2026
                 datas.Add(fields);
             }
             var filledData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Recipient, parameters.DefaultData);
-            var a = Assembly.GetExecutingAssembly();
-            var stream = a.GetManifestResourceStream(RESOURCE_NAME);
+            var assembly = Assembly.GetExecutingAssembly();
+            var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
             Generate generate = new Generate(stream, parameters.IsDraft, parameters.PrintType==PrintParameters.PrintTypeEnum.MultiPages);
             foreach (var data in filledData)
             {

@@ -28,12 +28,10 @@ namespace LanviLor.Forms2026
         public List<I_1098_E> ExtractOperableItems(List<object> objects)
         {
             Type operableType = typeof(I_1098_E);
-            List<I_1098_E> result = objects.
+            return objects.
                 Where(q => operableType.IsAssignableFrom(q.GetType())).
                 Select(q => (I_1098_E)q).
                 ToList();
-
-            return result;
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -46,9 +44,9 @@ namespace LanviLor.Forms2026
             }
 
             List<List<FieldData>> data = new List<List<FieldData>>();
-            foreach (FireFormInterfaces.Forms2026.I_1098_E _form in supportedForms)
+            foreach (FireFormInterfaces.Forms2026.I_1098_E item in supportedForms)
             {
-                _1098_E form = _form as _1098_E;
+                _1098_E form = item as _1098_E;
                 List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }
@@ -91,9 +89,9 @@ namespace LanviLor.Forms2026
             }
 
             List<List<FieldData>> data = new List<List<FieldData>>();
-            foreach (FireFormInterfaces.Forms2026.I_1098_E _form in supportedForms)
+            foreach (FireFormInterfaces.Forms2026.I_1098_E item in supportedForms)
             {
-                _1098_E form = _form as _1098_E;
+                _1098_E form = item as _1098_E;
                 List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }

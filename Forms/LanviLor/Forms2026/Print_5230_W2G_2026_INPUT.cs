@@ -35,8 +35,7 @@ namespace  LanviLor.Forms2026
         public List<IW_2G> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(IW_2G);
-            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
-            return found;
+            return objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -143,14 +142,14 @@ namespace  LanviLor.Forms2026
                     {
                         foreach (var fieldData in fieldDatas)
                         {
-                            FieldData nfieldData = fieldData.Clone();
+                            FieldData clone = fieldData.Clone();
                             // Clone first, so the caller's field objects keep their names when the
                             // suffix is added.
-                            if (nfieldData.Name.Contains("#"))
+                            if (clone.Name.Contains("#"))
                             {
-                                nfieldData.Name = nfieldData.Name + i;
+                                clone.Name = clone.Name + i;
                             }
-                            newFieldDatas.Add(nfieldData);
+                            newFieldDatas.Add(clone);
                         }
 
                         // In this mode every slot gets the full default list, so the same default
@@ -171,12 +170,12 @@ namespace  LanviLor.Forms2026
                 {
                     foreach (var fieldData in fieldDatas)
                     {
-                        FieldData nfieldData = fieldData.Clone();
-                        if (nfieldData.Name.Contains("#"))
+                        FieldData clone = fieldData.Clone();
+                        if (clone.Name.Contains("#"))
                         {
-                            nfieldData.Name = nfieldData.Name + formNo;
+                            clone.Name = clone.Name + formNo;
                         }
-                        newRecipientFieldData.Add(nfieldData);
+                        newRecipientFieldData.Add(clone);
                     }
                     
                     if (defaultData.Count > 0)

@@ -26,10 +26,9 @@ namespace LanviLor.Forms2026
         {
             // Items that are not a W_2G are dropped without error. A null item throws,
             // because GetType is called on it.
-            List<IW_2G> ws_2G_s = (from q in objects
-                                   where typeof(IW_2G).IsAssignableFrom(q.GetType()) && q is W_2G
-                                   select (IW_2G)q).ToList();
-            return ws_2G_s;
+            return (from q in objects
+                    where typeof(IW_2G).IsAssignableFrom(q.GetType()) && q is W_2G
+                    select (IW_2G)q).ToList();
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -47,8 +46,8 @@ namespace LanviLor.Forms2026
             {
                 // ToFieldData is reached through the W_2G class, so each item must be a W_2G and
                 // not just any IW_2G.
-                var data = form as W_2G;
-                var formData = data.ToFieldData();
+                var w2g = form as W_2G;
+                var formData = w2g.ToFieldData();
                 allFormsData.Add(formData);
             }
 
@@ -97,8 +96,8 @@ namespace LanviLor.Forms2026
             var allFormsData = new List<List<FieldData>>();
             foreach (var form in formsToPrint)
             {
-                var data = form as W_2G;
-                var formData = data.ToFieldData();
+                var w2g = form as W_2G;
+                var formData = w2g.ToFieldData();
                 allFormsData.Add(formData);
             }
 

@@ -34,8 +34,7 @@ namespace  LanviLor.Forms2026
         public List<IW_2G> ExtractOperableItems(List<object> objects)
         {
             Type type = typeof(IW_2G);
-            List<IW_2G> found = objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
-            return found;
+            return objects.Where(q=> type.IsAssignableFrom(q.GetType()) && q is RalriTo.Forms2026.W_2G).Select(q=>(IW_2G)q).ToList();   
         }
 
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
@@ -141,12 +140,12 @@ namespace  LanviLor.Forms2026
                         foreach (var fieldData in fieldDatas)
                         {
                             // The clone keeps the source field names as they were.
-                            FieldData nfieldData = fieldData.Clone();
-                            if (nfieldData.Name.Contains("#"))
+                            FieldData clone = fieldData.Clone();
+                            if (clone.Name.Contains("#"))
                             {
-                                nfieldData.Name = nfieldData.Name + i;
+                                clone.Name = clone.Name + i;
                             }
-                            newFieldDatas.Add(nfieldData);
+                            newFieldDatas.Add(clone);
                         }
 
                         // Each slot repeats the complete default list.
@@ -166,12 +165,12 @@ namespace  LanviLor.Forms2026
                 {
                     foreach (var fieldData in fieldDatas)
                     {
-                        FieldData nfieldData = fieldData.Clone();
-                        if (nfieldData.Name.Contains("#"))
+                        FieldData clone = fieldData.Clone();
+                        if (clone.Name.Contains("#"))
                         {
-                            nfieldData.Name = nfieldData.Name + formNo;
+                            clone.Name = clone.Name + formNo;
                         }
-                        newRecipientFieldData.Add(nfieldData);
+                        newRecipientFieldData.Add(clone);
                     }
                     
                     if (defaultData.Count > 0)

@@ -23,11 +23,9 @@ namespace LanviLor.Forms2026 {
 
         public List<IW_2G> ExtractOperableItems(List<object> objects) {
             Type type = typeof(IW_2G);
-            List<IW_2G> result =
-                objects.Where(q => type.IsAssignableFrom(q.GetType()) && q is W_2G)
+            return objects.Where(q => type.IsAssignableFrom(q.GetType()) && q is W_2G)
                     .Select(q => (IW_2G) q)
                     .ToList();
-            return result;
         }
 
         public Stream PrintToPDF(List<Object> forms, PrintParameters parameters) {
@@ -65,12 +63,12 @@ namespace LanviLor.Forms2026 {
             // file is deleted before returning.
             string tempFileName = Path.GetTempFileName();
             gen.Save(tempFileName);
-            var _outStream = new MemoryStream(File.ReadAllBytes(tempFileName)) {
+            var outStream = new MemoryStream(File.ReadAllBytes(tempFileName)) {
                 Position = 0
             };
             File.Delete(tempFileName);
             
-            return _outStream;
+            return outStream;
         }
 
         public void Print(List<object> forms, PrintParameters parameters) {
@@ -116,10 +114,10 @@ namespace LanviLor.Forms2026 {
         private List<List<FieldData>> FillFormsData(List<List<FieldData>> data, int numberOfFormsPerPage, bool sameRecipientPerPage, List<FieldData> defaultData) {
             List<List<FieldData>> result = new List<List<FieldData>>();
             if (sameRecipientPerPage) {
-                foreach (var forms in data) {
+                foreach (var formFields in data) {
                     List<FieldData> pageData = new List<FieldData>();
                     for (int i = 1; i <= numberOfFormsPerPage; i++) {
-                        foreach (FieldData fieldData in forms) {
+                        foreach (FieldData fieldData in formFields) {
                             FieldData newFieldData = fieldData.Clone();
                             // Only names holding "#" are per-slot fields; the slot number is
                             // appended so each copy targets its own slot, e.g. "Amount#" becomes
@@ -141,8 +139,8 @@ namespace LanviLor.Forms2026 {
             } else {
                 int formNo = 1;
                 List<FieldData> pageData = new List<FieldData>();
-                foreach (var forms in data) {
-                    foreach (FieldData fieldData in forms) {
+                foreach (var formFields in data) {
+                    foreach (FieldData fieldData in formFields) {
                         FieldData newFieldData = fieldData.Clone();
                         if (newFieldData.Name.Contains("#")) {
                             newFieldData.Name = newFieldData.Name + formNo.ToString();

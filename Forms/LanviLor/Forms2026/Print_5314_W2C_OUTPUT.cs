@@ -35,24 +35,23 @@ namespace LanviLor.Forms2026
             Type type = typeof(IW_2C);
             // Keeps only items whose runtime type implements IW_2C and silently drops the rest, so
             // a mixed list is accepted and order is preserved.
-            List<IW_2C> o = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IW_2C)q).ToList();
-            return o;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IW_2C)q).ToList();
         }
         public Stream PrintToPDF(List<object> forms, PrintParameters parameters)
         {
-            List<IW_2C> o = ExtractOperableItems(forms);
-            if (o.Count == 0)
+            List<IW_2C> items = ExtractOperableItems(forms);
+            if (items.Count == 0)
             {
                 throw new Exception("No printable forms found");
             }
 
             List<List<FieldData>> data = new();
-            foreach (IW_2C iw9 in o)
+            foreach (IW_2C item in items)
             {
                 // The cast assumes every IW_2C here is a W_2C; any other implementation yields
                 // null and the next line throws.
-                W_2C iw9_2020 = iw9 as W_2C;
-                List<FieldData> fields = iw9_2020.ToFieldData();
+                W_2C form = item as W_2C;
+                List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }
 
@@ -62,19 +61,19 @@ namespace LanviLor.Forms2026
             Assembly assembly = Assembly.GetExecutingAssembly();
             // The template is read from an embedded resource by name; if the name does not match a
             // manifest resource this returns null.
-            Stream s = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
-            Generate performPrint = new(s, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrePrinted);
-            foreach (var d in dataLists)
+            Generate generator = new(template, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrePrinted);
+            foreach (var page in dataLists)
             {
 
-                performPrint.ApplyDataToPage(d);
+                generator.ApplyDataToPage(page);
             }
 
             // The document is saved to a temp file and read fully into memory so the file can be
             // deleted before the stream is returned.
             string tempPath = Path.GetTempFileName();
-            performPrint.Save(tempPath);
+            generator.Save(tempPath);
 
             MemoryStream ms = new(File.ReadAllBytes(tempPath));
             ms.Position = 0; // Reset position to the beginning
@@ -91,34 +90,34 @@ namespace LanviLor.Forms2026
         /// <param name="parameters"></param>
         public void Print(List<object> forms, PrintParameters parameters)
         {
-            List<IW_2C> o = ExtractOperableItems(forms);
-            if (o.Count == 0)
+            List<IW_2C> items = ExtractOperableItems(forms);
+            if (items.Count == 0)
             {
                 throw new Exception("No printable forms found");
             }
 
 
             List<List<FieldData>> data = new();
-            foreach (IW_2C iw9 in o)
+            foreach (IW_2C item in items)
             {
-                W_2C iw9_2020 = iw9 as W_2C;
-                List<FieldData> fields = iw9_2020.ToFieldData();
+                W_2C form = item as W_2C;
+                List<FieldData> fields = form.ToFieldData();
                 data.Add(fields);
             }
 
             List<List<FieldData>> dataLists = FillFormsData(data, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Copy1ToRecipient, parameters.DefaultData);
             Assembly assembly = Assembly.GetExecutingAssembly();
-            Stream s = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            Stream template = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
-            Generate performPrint = new(s, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrePrinted);
-            foreach (var d in dataLists)
+            Generate generator = new(template, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrePrinted);
+            foreach (var page in dataLists)
             {
-                performPrint.ApplyDataToPage(d);
+                generator.ApplyDataToPage(page);
             }
 
             // Unlike PrintToPDF, the saved files are handed to Render, which applies the
             // pre-printed offsets before sending to the printer.
-            List<string> files = performPrint.SaveToFiles();
+            List<string> files = generator.SaveToFiles();
             Render render = new(files, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
             render.PrintPdf();
 

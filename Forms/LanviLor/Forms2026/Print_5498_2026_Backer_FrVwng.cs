@@ -40,8 +40,7 @@ namespace LanviLor.Forms2026
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(IForm5498);
-            var operable = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
-            return operable;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
         }
         
         /// <summary>
@@ -158,7 +157,7 @@ namespace LanviLor.Forms2026
                         {
                             // Fields are cloned so that renaming a field never changes the
                             // caller's record data.
-                            var newField = field.Clone() as FieldData;
+                            var newField = field.Clone();
                             if (newField.Name.Contains("#"))
                             {
                                 newField.Name = newField.Name + i.ToString();
@@ -187,7 +186,7 @@ namespace LanviLor.Forms2026
                 {
                     foreach (var field in formData)
                     {
-                        var newField = field.Clone() as FieldData;
+                        var newField = field.Clone();
                         if (newField.Name.Contains("#"))
                         {
                             newField.Name = newField.Name + formNo.ToString();

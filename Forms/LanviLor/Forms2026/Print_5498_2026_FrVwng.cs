@@ -37,8 +37,7 @@ namespace LanviLor.Forms2026
         public List<IForm5498> ExtractOperableItems(List<object> objects)
         {
             var type = typeof(IForm5498);
-            var operable = objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
-            return operable;
+            return objects.Where(q => type.IsAssignableFrom(q.GetType())).Select(q => (IForm5498)q).ToList();
         }
         
         /// <summary>
@@ -147,7 +146,7 @@ namespace LanviLor.Forms2026
                         {
                             // Cloning keeps the renamed copies separate from the record's original
                             // fields.
-                            var newField = field.Clone() as FieldData;
+                            var newField = field.Clone();
                             if (newField.Name.Contains("#"))
                             {
                                 newField.Name = newField.Name + i.ToString();
@@ -175,7 +174,7 @@ namespace LanviLor.Forms2026
                 {
                     foreach (var field in formData)
                     {
-                        var newField = field.Clone() as FieldData;
+                        var newField = field.Clone();
                         if (newField.Name.Contains("#"))
                         {
                             newField.Name = newField.Name + formNo.ToString();
