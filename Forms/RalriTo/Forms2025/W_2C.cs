@@ -172,13 +172,13 @@ namespace RalriTo.Forms2025
             _recipientFields.Add("Employees_email_");
             // The null checks cannot fail because this is never null. They keep the call shape
             // used for the interface views.
-            IFireFormPayer pr = this;
-            if (pr != null)
-                this.PayerValidation(pr);
+            IFireFormPayer payer = this;
+            if (payer != null)
+                this.PayerValidation(payer);
 
-            IFireFormRecipient rc = this;
-            if (rc != null)
-                this.RecipientValidation(rc);
+            IFireFormRecipient recipient = this;
+            if (recipient != null)
+                this.RecipientValidation(recipient);
 
             // Form-wide checks run after the payer and recipient checks, and all of them add to
             // the same error list before grouping.
@@ -197,18 +197,18 @@ namespace RalriTo.Forms2025
             foreach (var error in errorGroups)
             {
                 isValid = false;
-                var _fieldErrors = new List<string>();
+                var fieldMessages = new List<string>();
                 foreach (var item in error.validators.Distinct())
                 {
                     // A message is kept once per field even when several validators report the
                     // same text.
-                    if (!_fieldErrors.Contains(item.Message))
-                        _fieldErrors.Add(item.Message);
+                    if (!fieldMessages.Contains(item.Message))
+                        fieldMessages.Add(item.Message);
                     // The HashSet collects every distinct message across all fields for the
                     // combined "form" entry.
                     formAllErrors.Add(item.Message);
                 }
-                var fieldErrors = string.Join("|", _fieldErrors);
+                var fieldErrors = string.Join("|", fieldMessages);
                 // One error on any registered employer field marks the whole payer part invalid. A
                 // field outside both sets affects only isValid.
                 if (_payerFields.Contains(error.field))
@@ -233,9 +233,7 @@ namespace RalriTo.Forms2025
                 json.Add($"\"{"form"}\":\"{allErrors}\"");
 
             // An empty list still gives a braced string, "{  }".
-            string jsonString = "{ " + string.Join(", ", json) + " }";
-
-            return new ValidationResult(Id, isValid, jsonString);
+            return new ValidationResult(Id, isValid, "{ " + string.Join(", ", json) + " }");
         }
     }
 }

@@ -59,7 +59,7 @@ namespace RalriTo.Forms2025
 
         /// <summary>
         /// Inserts the records in one statement below 1000 of them, otherwise in chunks of 500 on the
-        /// same connection and transaction; the first failed chunk is returned.
+        /// same connection and transaction; a failed chunk's result is returned if any failed.
         /// </summary>
         public DatabaseOperationResult Insert(List<object> dataItems)
         {
@@ -112,8 +112,8 @@ namespace RalriTo.Forms2025
         /// </summary>
         public List<object> ExtractOperableItems(List<object> objects)
         {
-            var convertType = typeof(IW_2C);
-            return objects.Where(q => convertType.IsAssignableFrom(q.GetType())).ToList();
+            var recordType = typeof(IW_2C);
+            return objects.Where(q => recordType.IsAssignableFrom(q.GetType())).ToList();
         }
 
         private void CheckConnection()
@@ -324,7 +324,7 @@ namespace RalriTo.Forms2025
                 _connection.Open();
 
             var colNames = new List<string>();
-            var sqlCommand = @"SELECT c.name AS ColumnName
+            var sql = @"SELECT c.name AS ColumnName
                 FROM sys.table_types tt
                 	INNER JOIN sys.columns c ON c.object_id = tt.type_table_object_id
                 	INNER JOIN sys.schemas s ON tt.schema_id=s.schema_id
@@ -338,7 +338,7 @@ namespace RalriTo.Forms2025
                     cmd.Transaction = _transaction;
                 cmd.Connection = _connection;
                 cmd.CommandType = CommandType.Text;
-                cmd.CommandText = sqlCommand;
+                cmd.CommandText = sql;
                 cmd.Parameters.AddWithValue("tableTypeName", tableTypeName);
                 cmd.Parameters.AddWithValue("schemaName", schemaName);
 

@@ -13,7 +13,7 @@ namespace RalriTo.Forms2025
             ValidateTrue(!Employer_identification_number_.IsEmpty() && !Employer_identification_number_.IsMatch ("^[A-Z0-9]{2}-[A-Z0-9]{7}$"),
                 "Name of ALE Member (Employer) must have an EIN.", nameof(Employer_identification_number_));
 
-            //First Name is empty and Last Name is empty
+            // First name or last name is empty
             ValidateTrue(Contact_Name_First_Name_.IsEmpty() || Contact_Last_Name_.IsEmpty(),
                 "Box 7 Name of person to contact is required, you must enter both First and Last name.", nameof(Contact_Name_First_Name_), nameof (Contact_Last_Name_));
 

@@ -15,7 +15,7 @@ namespace RalriTo.Forms2025;
 /// or written.
 /// </summary>
 [FormType("1099-A")]
-[FormYear((Int16)2025)]
+[FormYear(2025)]
 [DataOperations()]
 public class _1099_A_DatabaseOperations : IDatabaseOperations
 {
@@ -64,18 +64,17 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 			return ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
 		}
 
-		var multiThreadResults = new ConcurrentBag<DatabaseOperationResult>();
+		var chunkResults = new ConcurrentBag<DatabaseOperationResult>();
 		var chunkedList = dataItems.ChunkBy(500);
 
 		foreach (var chunk in chunkedList)
 		{
-			var res = ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction);
-			multiThreadResults.Add(res);
+			chunkResults.Add(ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction));
 		}
 
 		// Every chunk has already run before this check, so chunks after a failed one are still
 		// executed. Only one failed result is returned.
-		foreach (var res in multiThreadResults)
+		foreach (var res in chunkResults)
 		{
 			if (!res.Success)
 			{
@@ -85,7 +84,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 
 		// When no chunk failed, all stored results are successes, so any one of them stands for
 		// the whole insert.
-		multiThreadResults.TryTake(out var result);
+		chunkResults.TryTake(out var result);
 		return result;
 	}
 
@@ -111,23 +110,19 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 
 		// Items that do not implement I_1099_A are dropped without error. A null item throws
 		// NullReferenceException at GetType.
-		List<I_1099_A> data = objects
+		return objects
 			.Where(q => type.IsAssignableFrom(q.GetType()))
 			.Select(q => (I_1099_A)q)
 			.ToList();
-
-		return data;
 	}
 	public List<object> ExtractOperableItems(List<object> objects)
 	{
 		Type type = typeof(I_1099_A);
 
 		// Uses the same filter as ChangeListType but keeps the items typed as object.
-		var data = objects
+		return objects
 			.Where(q => type.IsAssignableFrom(q.GetType()))
 			.ToList();
-
-		return data;
 	}
 
 
@@ -213,10 +208,10 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 	{
 		// The direct cast requires Id to come back as bigint. Any other type throws
 		// InvalidCastException, which becomes a failed result.
-		Int64 Id = (Int64)row["Id"];
-		if (_IdDataObjectDict.ContainsKey(Id))
+		Int64 id = (Int64)row["Id"];
+		if (_IdDataObjectDict.ContainsKey(id))
 		{
-			return _IdDataObjectDict[Id];
+			return _IdDataObjectDict[id];
 		}
 		return null;
 	}
@@ -743,8 +738,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 		// [VOID_]".
 		sql = sql.Substring(0, sql.Length - 2);
 		sqlValues = sqlValues.Substring(0, sqlValues.Length - 2);
-		string sqlJoin = sql + sqlValues + " FROM @rows";
-		return sqlJoin;
+		return sql + sqlValues + " FROM @rows";
 	}
 
 	private string GetUpdateSql()
@@ -882,8 +876,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 		}
 		// Cuts the trailing ", " left by the last SET entry.
 		sql = sql.Substring(0, sql.Length - 2);
-		string sqlJoin = sql + leftSql + rightSql;
-		return sqlJoin;
+		return sql + leftSql + rightSql;
 	}
 
 	private string GetSelectSql()
@@ -1020,8 +1013,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 			sql += "a.[Calendar_year_], ";
 		}
 		sql = sql.Substring(0, sql.Length - 2);
-		string sqlJoin = sql + leftSql + rightSql;
-		return sqlJoin;
+		return sql + leftSql + rightSql;
 	}
 
 	private string GetDeleteSql()
@@ -1031,8 +1023,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 		string sql = "DELETE a ";
 		string leftSql = "FROM [Forms2025].[1099-A] a INNER JOIN @rows b ";
 		string rightSql = "ON a.[Id] = b.Id";
-		string sqlJoin = sql + leftSql + rightSql;
-		return sqlJoin;
+		return sql + leftSql + rightSql;
 	}
 
 	/// <summary>

@@ -343,7 +343,7 @@ namespace RalriTo.Forms2025
             var isPayerValid = true;
             var isRecipientValid = true;
             var jsonEntries = new List<string>();
-            var payerErrorMessages = new HashSet<string>();
+            var formErrorMessages = new HashSet<string>();
             // Only failed results count. They are grouped by field name, so a rule that names four
             // fields adds one entry under each of those four keys. A field hit by several rules
             // gets one key whose messages are joined with "|".
@@ -359,8 +359,8 @@ namespace RalriTo.Forms2025
                 isFormValid = false;
                 var messages = new List<string>();
                 // Messages are de-duplicated per field, because two rules can give the same text
-                // for one field. For example, both Box 11 state-code rules use "You are required
-                // to enter a value in Box 10a if Box 11 is filled out."
+                // for one field. For example, with a blank country both recipient phone rules
+                // report "Please enter a valid phone number." on RECIPIENTS_phone_.
                 foreach (var validator in error.validators.Distinct())
                 {
                     if (!messages.Contains(validator.Message))
@@ -370,7 +370,7 @@ namespace RalriTo.Forms2025
                     // Every distinct message from every field also goes into one form-wide set. It
                     // is joined under the "form" key below, so callers can show a single summary
                     // without walking the per-field keys.
-                    payerErrorMessages.Add(validator.Message);
+                    formErrorMessages.Add(validator.Message);
                 }
                 var stringMessages = string.Join("|", messages);
 
@@ -400,16 +400,15 @@ namespace RalriTo.Forms2025
             {
                 jsonEntries.Add(string.Format("\"{0}\":\"{1}\"", "isRecipientValid", "false"));
             }
-            var payerValidationMessage = string.Join("|", payerErrorMessages);
-            if (payerValidationMessage.Length > 0)
+            var formErrorMessage = string.Join("|", formErrorMessages);
+            if (formErrorMessage.Length > 0)
             {
-                jsonEntries.Add(string.Format("\"{0}\":\"{1}\"", "form", payerValidationMessage));
+                jsonEntries.Add(string.Format("\"{0}\":\"{1}\"", "form", formErrorMessage));
             }
 
             // The summary is always a JSON object, even when nothing failed. In that case it is "{
             // }" (opening brace, two spaces, closing brace), and isFormValid stays true.
-            var errorJson = "{ " + string.Join(", ", jsonEntries) + " }";
-            return new ValidationResult(Id, isFormValid, errorJson);
+            return new ValidationResult(Id, isFormValid, "{ " + string.Join(", ", jsonEntries) + " }");
         }
 
         #region Validation

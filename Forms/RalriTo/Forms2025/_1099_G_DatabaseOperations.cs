@@ -76,31 +76,29 @@ namespace RalriTo.Forms2025
             else
             {
                 // break the items up into chunks to get around the parameter 
-                // limit from SqlAccess
-                string connectionString = _connection.ConnectionString;
+                // limit from SQL Server
                 ConcurrentBag<DatabaseOperationResult> dbResults = new ConcurrentBag<DatabaseOperationResult>();
                 // result will be a list of chunks of at most 500 items
                 IEnumerable<List<object>> chunks = SplitItemsByFormtype.ChunkBy(dataItems, 500);
                 foreach(var chunk in chunks)
                 {
                     // execute each limited list of items
-                    DatabaseOperationResult result = ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction);
-                    dbResults.Add(result);
+                    dbResults.Add(ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction));
                 }
                 // loop through bag of results and return any that threw exception
-                foreach(DatabaseOperationResult results in dbResults)
+                foreach(DatabaseOperationResult result in dbResults)
                 {
-                    if(!results.Success)
+                    if(!result.Success)
                     {
-                        return results;
+                        return result;
                     }
                 }
                 // Reached only when every chunk succeeded, so whichever result TryTake returns is
                 // a success; the bag is filled in chunk order but its enumeration order is not
                 // guaranteed, which is why the earlier loop checks every entry instead of the
                 // first.
-                dbResults.TryTake(out DatabaseOperationResult finalResults);
-                return finalResults;
+                dbResults.TryTake(out DatabaseOperationResult finalResult);
+                return finalResult;
             }
         }
         /// <summary>
@@ -130,8 +128,7 @@ namespace RalriTo.Forms2025
             Type t = typeof(I_1099_G);
             // Items that do not implement I_1099_G are dropped silently, so a mixed list only acts
             // on its 1099-G items and an all-foreign list becomes an empty table parameter.
-            List<I_1099_G> list = objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
-            return list;
+            return objects.Where(q => t.IsAssignableFrom(q.GetType())).Select(q => (I_1099_G)q).ToList();
         }
         /// <summary>
         /// Uses the same type test as ChangeListType, so callers can find out ahead of time which
@@ -140,8 +137,7 @@ namespace RalriTo.Forms2025
         public List<object> ExtractOperableItems(List<object> objects)
         {
             Type t = typeof(I_1099_G);
-            List<object> list = objects.Where(q => t.IsAssignableFrom(q.GetType())).ToList();
-            return list;
+            return objects.Where(q => t.IsAssignableFrom(q.GetType())).ToList();
         }
         #endregion
         #region Generic
@@ -181,7 +177,7 @@ namespace RalriTo.Forms2025
             {
                 _connection.Open();
             }
-            DatabaseOperationResult results;
+            DatabaseOperationResult result;
             using (SqlCommand sqlcmd = new SqlCommand())
             {
                 if (_transaction != null)
@@ -218,24 +214,24 @@ namespace RalriTo.Forms2025
                     }
                     // The empty string is the SQL text slot; it is filled only on failure so the
                     // failing statement can be reported.
-                    results = new DatabaseOperationResult(true, null, "");
+                    result = new DatabaseOperationResult(true, null, "");
                 }
                 catch (Exception e)
                 {
-                    results = new DatabaseOperationResult(false, e, sql);
+                    result = new DatabaseOperationResult(false, e, sql);
                 }
             }
-            return results;
+            return result;
         }
         private I_1099_G FindDataObjectUsingDataRow(DataRow row)
         {
             // The cast assumes the Id column comes back as bigint; a different SQL type would make
             // the unboxing throw, and that throw is caught in ExecuteData and reported as a failed
             // result.
-            long Id = (long)row["Id"];
-            if (_IdDataObjectDict.ContainsKey(Id))
+            long id = (long)row["Id"];
+            if (_IdDataObjectDict.ContainsKey(id))
             {
-                return _IdDataObjectDict[Id];
+                return _IdDataObjectDict[id];
             }
             return null;
         }
@@ -472,7 +468,7 @@ namespace RalriTo.Forms2025
             {
                 connection.Open();
             }
-            DatabaseOperationResult results;
+            DatabaseOperationResult result;
             using (SqlCommand sqlcmd = new SqlCommand())
             {
                 if (transaction != null)
@@ -491,14 +487,14 @@ namespace RalriTo.Forms2025
                 try
                 {
                     sqlcmd.ExecuteNonQuery();
-                    results = new DatabaseOperationResult(true, null, "");
+                    result = new DatabaseOperationResult(true, null, "");
                 }
                 catch (Exception e)
                 {
-                    results = new DatabaseOperationResult(false, e, sql);
+                    result = new DatabaseOperationResult(false, e, sql);
                 }
             }
-            return results;
+            return result;
         }
         /// <summary>
         /// Columns are added untyped as strings and SQL Server converts each value to the table
@@ -526,8 +522,7 @@ namespace RalriTo.Forms2025
 				{
 					if(dataItem.VOID_.HasValue)
 					{
-						// Nullable values go in as DBNull when they have no value, because a null
-						// assigned to a DataRow cell is not treated as database null.
+						// Nullable values with no value are written as DBNull.
 						row["VOID_"] = dataItem.VOID_;
 					}
 					else
@@ -851,242 +846,241 @@ namespace RalriTo.Forms2025
                 propNames.Add(column);
             }
             string sql = "INSERT INTO [Forms2025].[1099-G] (";
-            string final = ") SELECT ";
+            string selectList = ") SELECT ";
             // Id is inserted from the parameter, so callers supply Ids and the table must accept
             // explicit values in that column.
             sql += "[Id], ";
-            final += "[Id], ";
+            selectList += "[Id], ";
 			if(propNames.Contains("VOID_"))
 			{
 				sql += "[VOID_], ";
-				final += "[VOID_], ";
+				selectList += "[VOID_], ";
 			}
 			if(propNames.Contains("PAYERS_city_"))
 			{
 				sql += "[PAYERS_city_], ";
-				final += "[PAYERS_city_], ";
+				selectList += "[PAYERS_city_], ";
 			}
 			if(propNames.Contains("PAYERS_state_"))
 			{
 				sql += "[PAYERS_state_], ";
-				final += "[PAYERS_state_], ";
+				selectList += "[PAYERS_state_], ";
 			}
 			if(propNames.Contains("PAYERS_country_code_"))
 			{
 				sql += "[PAYERS_country_code_], ";
-				final += "[PAYERS_country_code_], ";
+				selectList += "[PAYERS_country_code_], ";
 			}
 			if(propNames.Contains("PAYERS_postal_code_"))
 			{
 				sql += "[PAYERS_postal_code_], ";
-				final += "[PAYERS_postal_code_], ";
+				selectList += "[PAYERS_postal_code_], ";
 			}
 			if(propNames.Contains("PAYERS_TIN_"))
 			{
 				sql += "[PAYERS_TIN_], ";
-				final += "[PAYERS_TIN_], ";
+				selectList += "[PAYERS_TIN_], ";
 				// The TIN check also adds the matching encrypted column, so both must exist in the
 				// target table.
 				sql += "[PAYERS_TIN__enc], ";
-				final += "[PAYERS_TIN__enc], ";
+				selectList += "[PAYERS_TIN__enc], ";
 			}
 			if(propNames.Contains("RECIPIENTS_TIN_"))
 			{
 				sql += "[RECIPIENTS_TIN_], ";
-				final += "[RECIPIENTS_TIN_], ";
+				selectList += "[RECIPIENTS_TIN_], ";
 				sql += "[RECIPIENTS_TIN__enc], ";
-				final += "[RECIPIENTS_TIN__enc], ";
+				selectList += "[RECIPIENTS_TIN__enc], ";
 			}
 			if(propNames.Contains("RECIPIENTS_name_1_"))
 			{
 				sql += "[RECIPIENTS_name_1_], ";
-				final += "[RECIPIENTS_name_1_], ";
+				selectList += "[RECIPIENTS_name_1_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_name_2_"))
 			{
 				sql += "[RECIPIENTS_name_2_], ";
-				final += "[RECIPIENTS_name_2_], ";
+				selectList += "[RECIPIENTS_name_2_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_address_1_"))
 			{
 				sql += "[RECIPIENTS_address_1_], ";
-				final += "[RECIPIENTS_address_1_], ";
+				selectList += "[RECIPIENTS_address_1_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_city_"))
 			{
 				sql += "[RECIPIENTS_city_], ";
-				final += "[RECIPIENTS_city_], ";
+				selectList += "[RECIPIENTS_city_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_state_"))
 			{
 				sql += "[RECIPIENTS_state_], ";
-				final += "[RECIPIENTS_state_], ";
+				selectList += "[RECIPIENTS_state_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_country_"))
 			{
 				sql += "[RECIPIENTS_country_], ";
-				final += "[RECIPIENTS_country_], ";
+				selectList += "[RECIPIENTS_country_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_postal_code_"))
 			{
 				sql += "[RECIPIENTS_postal_code_], ";
-				final += "[RECIPIENTS_postal_code_], ";
+				selectList += "[RECIPIENTS_postal_code_], ";
 			}
 			if(propNames.Contains("Account_number_"))
 			{
 				sql += "[Account_number_], ";
-				final += "[Account_number_], ";
+				selectList += "[Account_number_], ";
 			}
 			if(propNames.Contains("Unemployment_compensation_"))
 			{
 				sql += "[Unemployment_compensation_], ";
-				final += "[Unemployment_compensation_], ";
+				selectList += "[Unemployment_compensation_], ";
 			}
 			if(propNames.Contains("Box2_amount_taxyear_"))
 			{
 				sql += "[Box2_amount_taxyear_], ";
-				final += "[Box2_amount_taxyear_], ";
+				selectList += "[Box2_amount_taxyear_], ";
 			}
 			if(propNames.Contains("Taxable_grants_"))
 			{
 				sql += "[Taxable_grants_], ";
-				final += "[Taxable_grants_], ";
+				selectList += "[Taxable_grants_], ";
 			}
 			if(propNames.Contains("RTAA_payments_"))
 			{
 				sql += "[RTAA_payments_], ";
-				final += "[RTAA_payments_], ";
+				selectList += "[RTAA_payments_], ";
 			}
 			if(propNames.Contains("CORRECTED_"))
 			{
 				sql += "[CORRECTED_], ";
-				final += "[CORRECTED_], ";
+				selectList += "[CORRECTED_], ";
 			}
 			if(propNames.Contains("Agriculture_payments_"))
 			{
 				sql += "[Agriculture_payments_], ";
-				final += "[Agriculture_payments_], ";
+				selectList += "[Agriculture_payments_], ";
 			}
 			if(propNames.Contains("Market_gain_"))
 			{
 				sql += "[Market_gain_], ";
-				final += "[Market_gain_], ";
+				selectList += "[Market_gain_], ";
 			}
 			if(propNames.Contains("State_a1_"))
 			{
 				sql += "[State_a1_], ";
-				final += "[State_a1_], ";
+				selectList += "[State_a1_], ";
 			}
 			if(propNames.Contains("State_identification_a_"))
 			{
 				sql += "[State_identification_a_], ";
-				final += "[State_identification_a_], ";
+				selectList += "[State_identification_a_], ";
 			}
 			if(propNames.Contains("State_tax_withheld_a_"))
 			{
 				sql += "[State_tax_withheld_a_], ";
-				final += "[State_tax_withheld_a_], ";
+				selectList += "[State_tax_withheld_a_], ";
 			}
 			if(propNames.Contains("State_b1_"))
 			{
 				sql += "[State_b1_], ";
-				final += "[State_b1_], ";
+				selectList += "[State_b1_], ";
 			}
 			if(propNames.Contains("State_identification_b_"))
 			{
 				sql += "[State_identification_b_], ";
-				final += "[State_identification_b_], ";
+				selectList += "[State_identification_b_], ";
 			}
 			if(propNames.Contains("State_tax_withheld_b_"))
 			{
 				sql += "[State_tax_withheld_b_], ";
-				final += "[State_tax_withheld_b_], ";
+				selectList += "[State_tax_withheld_b_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_address_2_"))
 			{
 				sql += "[RECIPIENTS_address_2_], ";
-				final += "[RECIPIENTS_address_2_], ";
+				selectList += "[RECIPIENTS_address_2_], ";
 			}
 			if(propNames.Contains("PAYERS_telephone_no_"))
 			{
 				sql += "[PAYERS_telephone_no_], ";
-				final += "[PAYERS_telephone_no_], ";
+				selectList += "[PAYERS_telephone_no_], ";
 			}
 			if(propNames.Contains("PAYERS_Name1_"))
 			{
 				sql += "[PAYERS_Name1_], ";
-				final += "[PAYERS_Name1_], ";
+				selectList += "[PAYERS_Name1_], ";
 			}
 			if(propNames.Contains("PAYERS_address1_"))
 			{
 				sql += "[PAYERS_address1_], ";
-				final += "[PAYERS_address1_], ";
+				selectList += "[PAYERS_address1_], ";
 			}
 			if(propNames.Contains("PAYERS_address2_"))
 			{
 				sql += "[PAYERS_address2_], ";
-				final += "[PAYERS_address2_], ";
+				selectList += "[PAYERS_address2_], ";
 			}
 			if(propNames.Contains("StateLocal_Tax_RefundsCredits_"))
 			{
 				sql += "[StateLocal_Tax_RefundsCredits_], ";
-				final += "[StateLocal_Tax_RefundsCredits_], ";
+				selectList += "[StateLocal_Tax_RefundsCredits_], ";
 			}
 			if(propNames.Contains("Federal_tax_withheld_"))
 			{
 				sql += "[Federal_tax_withheld_], ";
-				final += "[Federal_tax_withheld_], ";
+				selectList += "[Federal_tax_withheld_], ";
 			}
 			if(propNames.Contains("trade_business_income_"))
 			{
 				sql += "[trade_business_income_], ";
-				final += "[trade_business_income_], ";
+				selectList += "[trade_business_income_], ";
 			}
 			if(propNames.Contains("_2nd_TIN_not_"))
 			{
 				sql += "[_2nd_TIN_not_], ";
-				final += "[_2nd_TIN_not_], ";
+				selectList += "[_2nd_TIN_not_], ";
 			}
 			if(propNames.Contains("PAYERS_email_"))
 			{
 				sql += "[PAYERS_email_], ";
-				final += "[PAYERS_email_], ";
+				selectList += "[PAYERS_email_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_email_"))
 			{
 				sql += "[RECIPIENTS_email_], ";
-				final += "[RECIPIENTS_email_], ";
+				selectList += "[RECIPIENTS_email_], ";
 			}
 			if(propNames.Contains("RECIPIENTS_phone_"))
 			{
 				sql += "[RECIPIENTS_phone_], ";
-				final += "[RECIPIENTS_phone_], ";
+				selectList += "[RECIPIENTS_phone_], ";
 			}
 			if(propNames.Contains("Calendar_Year_"))
 			{
 				sql += "[Calendar_Year_], ";
-				final += "[Calendar_Year_], ";
+				selectList += "[Calendar_Year_], ";
 			}
 			if(propNames.Contains("State_filing_a_"))
 			{
 				sql += "[State_filing_a_], ";
-				final += "[State_filing_a_], ";
+				selectList += "[State_filing_a_], ";
 			}
 			if(propNames.Contains("State_filing_b_"))
 			{
 				sql += "[State_filing_b_], ";
-				final += "[State_filing_b_], ";
+				selectList += "[State_filing_b_], ";
 			}
             // Each appended fragment ends with ", ", so cutting two characters removes the
             // trailing separator; Id is always present, so the lists are never empty.
             sql = sql.Substring(0, sql.Length - 2);
-            final = final.Substring(0, final.Length - 2);
+            selectList = selectList.Substring(0, selectList.Length - 2);
             // Example: with only VOID_ present this builds "INSERT INTO [Forms2025].[1099-G]
             // ([Id], [VOID_]) SELECT [Id], [VOID_] FROM @rows".
-            string fullSql = sql 
-                + final 
+            return sql 
+                + selectList 
                 + " FROM @rows";
-            return fullSql;
         }
         private string GetUpdateSql()
         {
@@ -1098,10 +1092,10 @@ namespace RalriTo.Forms2025
             }
             // Id is only used in the join and never set, so updates cannot change a row's key.
             string sql = "UPDATE a SET ";
-            string middle = " FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
+            string fromJoin = " FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
             // Input Ids with no stored row are skipped without error; a duplicate Id in the input
             // would already have failed in FillDictionary.
-            string final = "ON a.[Id] = b.Id";
+            string onClause = "ON a.[Id] = b.Id";
 			if(propNames.Contains("VOID_"))
 			{
 				sql += "a.[VOID_] = b.[VOID_], ";
@@ -1280,8 +1274,7 @@ namespace RalriTo.Forms2025
             // column must exist; otherwise this cut removes part of "UPDATE a SET" and the SQL is
             // invalid.
             sql = sql.Substring(0, sql.Length - 2);
-            string fullSql = sql + middle + final;
-            return fullSql;
+            return sql + fromJoin + onClause;
         }
         private string GetSelectSql()
         {
@@ -1293,8 +1286,8 @@ namespace RalriTo.Forms2025
             }
             // Id is selected first and always, because rows are matched back to objects by it.
             string sql = "SELECT a.[Id], ";
-            string middle = " FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
-            string final = "ON a.[Id] = b.Id";
+            string fromJoin = " FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
+            string onClause = "ON a.[Id] = b.Id";
 			if(propNames.Contains("VOID_"))
 			{
 				sql += "a.[VOID_], ";
@@ -1473,19 +1466,17 @@ namespace RalriTo.Forms2025
             // Id always leads the list, so trimming two characters never leaves an empty select
             // list.
             sql = sql.Substring(0, sql.Length - 2);
-            string fullSql = sql + middle + final;
-            return fullSql;
+            return sql + fromJoin + onClause;
         }
         private string GetDeleteSql()
         {
             // Deletes by Id only; all other columns in the table parameter are ignored.
             string sql = "DELETE a ";
-            string middle = "FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
-            string final = "ON a.[Id] = b.Id";
-            string fullSql = sql
-                + middle
-                + final;
-            return fullSql;
+            string fromJoin = "FROM [Forms2025].[1099-G] a INNER JOIN @rows b ";
+            string onClause = "ON a.[Id] = b.Id";
+            return sql
+                + fromJoin
+                + onClause;
         }
         /// <summary>
         /// The result is cached in a static list for the whole process after the first call, and
@@ -1504,7 +1495,7 @@ namespace RalriTo.Forms2025
             {
                 _connection.Open();
             }
-            List<string> results = new List<string>();
+            List<string> columnNames = new List<string>();
             string sql = @"SELECT c.name AS ColumnName
                 FROM sys.table_types tt
                 	INNER JOIN sys.columns c ON c.object_id = tt.type_table_object_id
@@ -1532,14 +1523,14 @@ namespace RalriTo.Forms2025
                     DataTable returnedTable = ds.Tables[0];
                     foreach (DataRow row in returnedTable.Rows)
                     {
-                        results.Add(row["ColumnName"].ToString());
+                        columnNames.Add(row["ColumnName"].ToString());
                     }
                 }
             }
             // The list is replaced, not locked; concurrent first calls may each run the query, and
             // the last assignment wins.
-            _tableColumnNames = results;
-            return results;
+            _tableColumnNames = columnNames;
+            return columnNames;
         }
         #endregion
         #endregion

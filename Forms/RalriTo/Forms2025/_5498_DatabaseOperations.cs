@@ -11,7 +11,7 @@ using IForm = FireFormInterfaces.Forms2025.IForm5498;
 namespace RalriTo.Forms2025
 {
 	[FormType("5498")]
-	[FormYear((short)2025)]
+	[FormYear(2025)]
 	[DataOperations]
 	public class _5498_DatabaseOperations : IDatabaseOperations
 	{
@@ -74,27 +74,25 @@ namespace RalriTo.Forms2025
 			if(dataItems.Count < 1000) {
 					return ExecuteSql(ChangeListType(dataItems), sql, _connection, _transaction);
 				}
-			var connectionString = _connection.ConnectionString;
-			var result = new ConcurrentBag<DatabaseOperationResult>();
-			var items = SplitItemsByFormtype.ChunkBy(dataItems, 500);
+			var chunkResults = new ConcurrentBag<DatabaseOperationResult>();
+			var chunks = SplitItemsByFormtype.ChunkBy(dataItems, 500);
 
-			foreach(var chunk in items) {
-				var r = ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction);
-				result.Add(r);
+			foreach(var chunk in chunks) {
+				chunkResults.Add(ExecuteSql(ChangeListType(chunk), sql, _connection, _transaction));
 			}
 
 			// The first failed chunk found is returned. Chunks before it, and any after it, have
 			// already been executed, so this does not undo work unless the caller rolls back the
 			// transaction.
-			foreach(var items2 in result) {
-				if(!items2.Success) {
-					return items2;
+			foreach(var chunkResult in chunkResults) {
+				if(!chunkResult.Success) {
+					return chunkResult;
 				}
 			}
 
 			// When every chunk succeeded, any one success result stands for the whole batch.
-			result.TryTake(out var final);
-			return final;
+			chunkResults.TryTake(out var result);
+			return result;
 		}
 
 		// Do not modify - Inserted by TranslateService
@@ -125,23 +123,19 @@ namespace RalriTo.Forms2025
 			Type targetType = typeof(IForm);
 			// Items that are not the form interface are dropped without error, so a mixed list is
 			// processed only for its matching entries.
-			var dataItems = objects
+			return objects
 				.Where(q => targetType.IsAssignableFrom(q.GetType()))
 				.Select(q => (IForm)q)
 				.ToList();
-
-			return dataItems;
 		}
 
 		// Do not modify - Inserted by TranslateService
 		public List<object> ExtractOperableItems(List<object> objects)
 		{
 			Type targetType = typeof(IForm);
-			var dataItems = objects
+			return objects
 				.Where(q => targetType.IsAssignableFrom(q.GetType()))
 				.ToList();
-
-			return dataItems;
 		}
 
 		// Do not modify - Inserted by TranslateService
@@ -191,10 +185,10 @@ namespace RalriTo.Forms2025
 
 					// The table-valued parameter type name must match the schema and type whose
 					// columns are read, since the DataTable columns are built from that same type.
-					var param1 = new SqlParameter("@rows", SqlDbType.Structured);
-					param1.Value = dataTable;
-					param1.TypeName = "Forms2025.5498_tbl";
-					cmd.Parameters.Add(param1);
+					var rowsParameter = new SqlParameter("@rows", SqlDbType.Structured);
+					rowsParameter.Value = dataTable;
+					rowsParameter.TypeName = "Forms2025.5498_tbl";
+					cmd.Parameters.Add(rowsParameter);
 
 					// Errors from the query or from mapping the rows are turned into a failed
 					// result carrying the SQL text rather than thrown. Rows mapped before the
@@ -468,10 +462,10 @@ namespace RalriTo.Forms2025
 					cmd.CommandText = sql;
 					var dataTable = GetDataIntoTableValue(dataItems);
 
-					var param1 = new SqlParameter("@rows", SqlDbType.Structured);
-					param1.Value = dataTable;
-					param1.TypeName = "Forms2025.5498_tbl";
-					cmd.Parameters.Add(param1);
+					var rowsParameter = new SqlParameter("@rows", SqlDbType.Structured);
+					rowsParameter.Value = dataTable;
+					rowsParameter.TypeName = "Forms2025.5498_tbl";
+					cmd.Parameters.Add(rowsParameter);
 
 					try {
 							cmd.ExecuteNonQuery();
@@ -771,209 +765,208 @@ namespace RalriTo.Forms2025
 			foreach(var item in dbColumns) {
 				dbColumnTable.Add(item);
 			}
-			var sql1Start = "INSERT INTO [Forms2025].[5498] (";
-			var sql2Start = ") SELECT ";
-			sql1Start += "[Id], ";
-			sql2Start += "[Id], ";
+			var columnList = "INSERT INTO [Forms2025].[5498] (";
+			var selectList = ") SELECT ";
+			columnList += "[Id], ";
+			selectList += "[Id], ";
 			if(dbColumnTable.Contains("VOID_")) {
-					sql1Start += "[VOID_], ";
-					sql2Start += "[VOID_], ";
+					columnList += "[VOID_], ";
+					selectList += "[VOID_], ";
 				}
 			if(dbColumnTable.Contains("CORRECTED_")) {
-					sql1Start += "[CORRECTED_], ";
-					sql2Start += "[CORRECTED_], ";
+					columnList += "[CORRECTED_], ";
+					selectList += "[CORRECTED_], ";
 				}
 			if(dbColumnTable.Contains("RMD_for_2019_")) {
-					sql1Start += "[RMD_for_2019_], ";
-					sql2Start += "[RMD_for_2019_], ";
+					columnList += "[RMD_for_2019_], ";
+					selectList += "[RMD_for_2019_], ";
 				}
 			if(dbColumnTable.Contains("IRA_contributions_")) {
-					sql1Start += "[IRA_contributions_], ";
-					sql2Start += "[IRA_contributions_], ";
+					columnList += "[IRA_contributions_], ";
+					selectList += "[IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("Rollover_contributions_")) {
-					sql1Start += "[Rollover_contributions_], ";
-					sql2Start += "[Rollover_contributions_], ";
+					columnList += "[Rollover_contributions_], ";
+					selectList += "[Rollover_contributions_], ";
 				}
 			if(dbColumnTable.Contains("FMV_of_account_")) {
-					sql1Start += "[FMV_of_account_], ";
-					sql2Start += "[FMV_of_account_], ";
+					columnList += "[FMV_of_account_], ";
+					selectList += "[FMV_of_account_], ";
 				}
 			if(dbColumnTable.Contains("Life_insurance_cost_")) {
-					sql1Start += "[Life_insurance_cost_], ";
-					sql2Start += "[Life_insurance_cost_], ";
+					columnList += "[Life_insurance_cost_], ";
+					selectList += "[Life_insurance_cost_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_conversion_amt_")) {
-					sql1Start += "[Roth_IRA_conversion_amt_], ";
-					sql2Start += "[Roth_IRA_conversion_amt_], ";
+					columnList += "[Roth_IRA_conversion_amt_], ";
+					selectList += "[Roth_IRA_conversion_amt_], ";
 				}
 			if(dbColumnTable.Contains("Recharacterized_contrib_")) {
-					sql1Start += "[Recharacterized_contrib_], ";
-					sql2Start += "[Recharacterized_contrib_], ";
+					columnList += "[Recharacterized_contrib_], ";
+					selectList += "[Recharacterized_contrib_], ";
 				}
 			if(dbColumnTable.Contains("SEP_contributions_")) {
-					sql1Start += "[SEP_contributions_], ";
-					sql2Start += "[SEP_contributions_], ";
+					columnList += "[SEP_contributions_], ";
+					selectList += "[SEP_contributions_], ";
 				}
 			if(dbColumnTable.Contains("SIMPLE_contributions_")) {
-					sql1Start += "[SIMPLE_contributions_], ";
-					sql2Start += "[SIMPLE_contributions_], ";
+					columnList += "[SIMPLE_contributions_], ";
+					selectList += "[SIMPLE_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_amount_")) {
-					sql1Start += "[RMD_amount_], ";
-					sql2Start += "[RMD_amount_], ";
+					columnList += "[RMD_amount_], ";
+					selectList += "[RMD_amount_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_contributions_")) {
-					sql1Start += "[Roth_IRA_contributions_], ";
-					sql2Start += "[Roth_IRA_contributions_], ";
+					columnList += "[Roth_IRA_contributions_], ";
+					selectList += "[Roth_IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_date_")) {
-					sql1Start += "[RMD_date_], ";
-					sql2Start += "[RMD_date_], ";
+					columnList += "[RMD_date_], ";
+					selectList += "[RMD_date_], ";
 				}
 			if(dbColumnTable.Contains("Late_contrib_")) {
-					sql1Start += "[Late_contrib_], ";
-					sql2Start += "[Late_contrib_], ";
+					columnList += "[Late_contrib_], ";
+					selectList += "[Late_contrib_], ";
 				}
 			if(dbColumnTable.Contains("Repayments_")) {
-					sql1Start += "[Repayments_], ";
-					sql2Start += "[Repayments_], ";
+					columnList += "[Repayments_], ";
+					selectList += "[Repayments_], ";
 				}
 			if(dbColumnTable.Contains("FMV_specified_assets_")) {
-					sql1Start += "[FMV_specified_assets_], ";
-					sql2Start += "[FMV_specified_assets_], ";
+					columnList += "[FMV_specified_assets_], ";
+					selectList += "[FMV_specified_assets_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Year_")) {
-					sql1Start += "[Late_Contrib_Year_], ";
-					sql2Start += "[Late_Contrib_Year_], ";
+					columnList += "[Late_Contrib_Year_], ";
+					selectList += "[Late_Contrib_Year_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Code_")) {
-					sql1Start += "[Late_Contrib_Code_], ";
-					sql2Start += "[Late_Contrib_Code_], ";
+					columnList += "[Late_Contrib_Code_], ";
+					selectList += "[Late_Contrib_Code_], ";
 				}
 			if(dbColumnTable.Contains("Repayment_Code_")) {
-					sql1Start += "[Repayment_Code_], ";
-					sql2Start += "[Repayment_Code_], ";
+					columnList += "[Repayment_Code_], ";
+					selectList += "[Repayment_Code_], ";
 				}
 			if(dbColumnTable.Contains("specified_asset_codes_")) {
-					sql1Start += "[specified_asset_codes_], ";
-					sql2Start += "[specified_asset_codes_], ";
+					columnList += "[specified_asset_codes_], ";
+					selectList += "[specified_asset_codes_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_name1_")) {
-					sql1Start += "[TRUSTEES_name1_], ";
-					sql2Start += "[TRUSTEES_name1_], ";
+					columnList += "[TRUSTEES_name1_], ";
+					selectList += "[TRUSTEES_name1_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_city_")) {
-					sql1Start += "[TRUSTEES_city_], ";
-					sql2Start += "[TRUSTEES_city_], ";
+					columnList += "[TRUSTEES_city_], ";
+					selectList += "[TRUSTEES_city_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_state_")) {
-					sql1Start += "[TRUSTEES_state_], ";
-					sql2Start += "[TRUSTEES_state_], ";
+					columnList += "[TRUSTEES_state_], ";
+					selectList += "[TRUSTEES_state_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_country_")) {
-					sql1Start += "[TRUSTEES_country_], ";
-					sql2Start += "[TRUSTEES_country_], ";
+					columnList += "[TRUSTEES_country_], ";
+					selectList += "[TRUSTEES_country_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_postal_code_")) {
-					sql1Start += "[TRUSTEES_postal_code_], ";
-					sql2Start += "[TRUSTEES_postal_code_], ";
+					columnList += "[TRUSTEES_postal_code_], ";
+					selectList += "[TRUSTEES_postal_code_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_telephone_number_")) {
-					sql1Start += "[TRUSTEES_telephone_number_], ";
-					sql2Start += "[TRUSTEES_telephone_number_], ";
+					columnList += "[TRUSTEES_telephone_number_], ";
+					selectList += "[TRUSTEES_telephone_number_], ";
 				}
 			// The encrypted column is only listed when the plain TIN column exists in the table
 			// type, so both must exist together in the type and in the target table or the
 			// statement fails.
 			if(dbColumnTable.Contains("TRUSTEES_TIN_")) {
-					sql1Start += "[TRUSTEES_TIN_], ";
-					sql2Start += "[TRUSTEES_TIN_], ";
-					sql1Start += "[TRUSTEES_TIN__enc], ";
-					sql2Start += "[TRUSTEES_TIN__enc], ";
+					columnList += "[TRUSTEES_TIN_], ";
+					selectList += "[TRUSTEES_TIN_], ";
+					columnList += "[TRUSTEES_TIN__enc], ";
+					selectList += "[TRUSTEES_TIN__enc], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_TIN_")) {
-					sql1Start += "[PARTICIPANTS_TIN_], ";
-					sql2Start += "[PARTICIPANTS_TIN_], ";
+					columnList += "[PARTICIPANTS_TIN_], ";
+					selectList += "[PARTICIPANTS_TIN_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name1_")) {
-					sql1Start += "[PARTICIPANTS_name1_], ";
-					sql2Start += "[PARTICIPANTS_name1_], ";
+					columnList += "[PARTICIPANTS_name1_], ";
+					selectList += "[PARTICIPANTS_name1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name2_")) {
-					sql1Start += "[PARTICIPANTS_name2_], ";
-					sql2Start += "[PARTICIPANTS_name2_], ";
+					columnList += "[PARTICIPANTS_name2_], ";
+					selectList += "[PARTICIPANTS_name2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address1_")) {
-					sql1Start += "[PARTICIPANTS_address1_], ";
-					sql2Start += "[PARTICIPANTS_address1_], ";
+					columnList += "[PARTICIPANTS_address1_], ";
+					selectList += "[PARTICIPANTS_address1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address2_")) {
-					sql1Start += "[PARTICIPANTS_address2_], ";
-					sql2Start += "[PARTICIPANTS_address2_], ";
+					columnList += "[PARTICIPANTS_address2_], ";
+					selectList += "[PARTICIPANTS_address2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_city_")) {
-					sql1Start += "[PARTICIPANTS_city_], ";
-					sql2Start += "[PARTICIPANTS_city_], ";
+					columnList += "[PARTICIPANTS_city_], ";
+					selectList += "[PARTICIPANTS_city_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_state_")) {
-					sql1Start += "[PARTICIPANTS_state_], ";
-					sql2Start += "[PARTICIPANTS_state_], ";
+					columnList += "[PARTICIPANTS_state_], ";
+					selectList += "[PARTICIPANTS_state_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_country_")) {
-					sql1Start += "[PARTICIPANTS_country_], ";
-					sql2Start += "[PARTICIPANTS_country_], ";
+					columnList += "[PARTICIPANTS_country_], ";
+					selectList += "[PARTICIPANTS_country_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_ZIP_")) {
-					sql1Start += "[PARTICIPANTS_ZIP_], ";
-					sql2Start += "[PARTICIPANTS_ZIP_], ";
+					columnList += "[PARTICIPANTS_ZIP_], ";
+					selectList += "[PARTICIPANTS_ZIP_], ";
 				}
 			if(dbColumnTable.Contains("Account_number_")) {
-					sql1Start += "[Account_number_], ";
-					sql2Start += "[Account_number_], ";
+					columnList += "[Account_number_], ";
+					selectList += "[Account_number_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_email_")) {
-					sql1Start += "[TRUSTEES_email_], ";
-					sql2Start += "[TRUSTEES_email_], ";
+					columnList += "[TRUSTEES_email_], ";
+					selectList += "[TRUSTEES_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_email_")) {
-					sql1Start += "[PARTICIPANTS_email_], ";
-					sql2Start += "[PARTICIPANTS_email_], ";
+					columnList += "[PARTICIPANTS_email_], ";
+					selectList += "[PARTICIPANTS_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_phone_")) {
-					sql1Start += "[PARTICIPANTS_phone_], ";
-					sql2Start += "[PARTICIPANTS_phone_], ";
+					columnList += "[PARTICIPANTS_phone_], ";
+					selectList += "[PARTICIPANTS_phone_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address2_")) {
-					sql1Start += "[TRUSTEES_street_address2_], ";
-					sql2Start += "[TRUSTEES_street_address2_], ";
+					columnList += "[TRUSTEES_street_address2_], ";
+					selectList += "[TRUSTEES_street_address2_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address1_")) {
-					sql1Start += "[TRUSTEES_street_address1_], ";
-					sql2Start += "[TRUSTEES_street_address1_], ";
+					columnList += "[TRUSTEES_street_address1_], ";
+					selectList += "[TRUSTEES_street_address1_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_Roth_IRA_")) {
-					sql1Start += "[Type_of_account_Roth_IRA_], ";
-					sql2Start += "[Type_of_account_Roth_IRA_], ";
+					columnList += "[Type_of_account_Roth_IRA_], ";
+					selectList += "[Type_of_account_Roth_IRA_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SIMPLE_")) {
-					sql1Start += "[Type_of_account_SIMPLE_], ";
-					sql2Start += "[Type_of_account_SIMPLE_], ";
+					columnList += "[Type_of_account_SIMPLE_], ";
+					selectList += "[Type_of_account_SIMPLE_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SEP_")) {
-					sql1Start += "[Type_of_account_SEP_], ";
-					sql2Start += "[Type_of_account_SEP_], ";
+					columnList += "[Type_of_account_SEP_], ";
+					selectList += "[Type_of_account_SEP_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_IRA_")) {
-					sql1Start += "[Type_of_account_IRA_], ";
-					sql2Start += "[Type_of_account_IRA_], ";
+					columnList += "[Type_of_account_IRA_], ";
+					selectList += "[Type_of_account_IRA_], ";
 				}
 			// Every column fragment ends in ", ", so the last two characters are cut off. The Id
 			// column is always added first, so the list is never empty here.
-			sql1Start = sql1Start.Substring(0, sql1Start.Length - 2);
-			sql2Start = sql2Start.Substring(0, sql2Start.Length - 2);
-			var sql = sql1Start + sql2Start + " FROM @rows";
-			return sql;
+			columnList = columnList.Substring(0, columnList.Length - 2);
+			selectList = selectList.Substring(0, selectList.Length - 2);
+			return columnList + selectList + " FROM @rows";
 		}
 
 		// Do not modify - Inserted by TranslateService
@@ -985,156 +978,155 @@ namespace RalriTo.Forms2025
 			foreach(var item in dbColumns) {
 				dbColumnTable.Add(item);
 			}
-			var sql1Start = "UPDATE a SET ";
-			var sql2Start = " FROM [Forms2025].[5498] a INNER JOIN @rows b ";
-			var sql3Start = "ON a.[Id] = b.Id";
+			var sql = "UPDATE a SET ";
+			var fromJoin = " FROM [Forms2025].[5498] a INNER JOIN @rows b ";
+			var onClause = "ON a.[Id] = b.Id";
 			if(dbColumnTable.Contains("VOID_")) {
-					sql1Start += "a.[VOID_] = b.[VOID_], ";
+					sql += "a.[VOID_] = b.[VOID_], ";
 				}
 			if(dbColumnTable.Contains("CORRECTED_")) {
-					sql1Start += "a.[CORRECTED_] = b.[CORRECTED_], ";
+					sql += "a.[CORRECTED_] = b.[CORRECTED_], ";
 				}
 			if(dbColumnTable.Contains("RMD_for_2019_")) {
-					sql1Start += "a.[RMD_for_2019_] = b.[RMD_for_2019_], ";
+					sql += "a.[RMD_for_2019_] = b.[RMD_for_2019_], ";
 				}
 			if(dbColumnTable.Contains("IRA_contributions_")) {
-					sql1Start += "a.[IRA_contributions_] = b.[IRA_contributions_], ";
+					sql += "a.[IRA_contributions_] = b.[IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("Rollover_contributions_")) {
-					sql1Start += "a.[Rollover_contributions_] = b.[Rollover_contributions_], ";
+					sql += "a.[Rollover_contributions_] = b.[Rollover_contributions_], ";
 				}
 			if(dbColumnTable.Contains("FMV_of_account_")) {
-					sql1Start += "a.[FMV_of_account_] = b.[FMV_of_account_], ";
+					sql += "a.[FMV_of_account_] = b.[FMV_of_account_], ";
 				}
 			if(dbColumnTable.Contains("Life_insurance_cost_")) {
-					sql1Start += "a.[Life_insurance_cost_] = b.[Life_insurance_cost_], ";
+					sql += "a.[Life_insurance_cost_] = b.[Life_insurance_cost_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_conversion_amt_")) {
-					sql1Start += "a.[Roth_IRA_conversion_amt_] = b.[Roth_IRA_conversion_amt_], ";
+					sql += "a.[Roth_IRA_conversion_amt_] = b.[Roth_IRA_conversion_amt_], ";
 				}
 			if(dbColumnTable.Contains("Recharacterized_contrib_")) {
-					sql1Start += "a.[Recharacterized_contrib_] = b.[Recharacterized_contrib_], ";
+					sql += "a.[Recharacterized_contrib_] = b.[Recharacterized_contrib_], ";
 				}
 			if(dbColumnTable.Contains("SEP_contributions_")) {
-					sql1Start += "a.[SEP_contributions_] = b.[SEP_contributions_], ";
+					sql += "a.[SEP_contributions_] = b.[SEP_contributions_], ";
 				}
 			if(dbColumnTable.Contains("SIMPLE_contributions_")) {
-					sql1Start += "a.[SIMPLE_contributions_] = b.[SIMPLE_contributions_], ";
+					sql += "a.[SIMPLE_contributions_] = b.[SIMPLE_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_amount_")) {
-					sql1Start += "a.[RMD_amount_] = b.[RMD_amount_], ";
+					sql += "a.[RMD_amount_] = b.[RMD_amount_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_contributions_")) {
-					sql1Start += "a.[Roth_IRA_contributions_] = b.[Roth_IRA_contributions_], ";
+					sql += "a.[Roth_IRA_contributions_] = b.[Roth_IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_date_")) {
-					sql1Start += "a.[RMD_date_] = b.[RMD_date_], ";
+					sql += "a.[RMD_date_] = b.[RMD_date_], ";
 				}
 			if(dbColumnTable.Contains("Late_contrib_")) {
-					sql1Start += "a.[Late_contrib_] = b.[Late_contrib_], ";
+					sql += "a.[Late_contrib_] = b.[Late_contrib_], ";
 				}
 			if(dbColumnTable.Contains("Repayments_")) {
-					sql1Start += "a.[Repayments_] = b.[Repayments_], ";
+					sql += "a.[Repayments_] = b.[Repayments_], ";
 				}
 			if(dbColumnTable.Contains("FMV_specified_assets_")) {
-					sql1Start += "a.[FMV_specified_assets_] = b.[FMV_specified_assets_], ";
+					sql += "a.[FMV_specified_assets_] = b.[FMV_specified_assets_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Year_")) {
-					sql1Start += "a.[Late_Contrib_Year_] = b.[Late_Contrib_Year_], ";
+					sql += "a.[Late_Contrib_Year_] = b.[Late_Contrib_Year_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Code_")) {
-					sql1Start += "a.[Late_Contrib_Code_] = b.[Late_Contrib_Code_], ";
+					sql += "a.[Late_Contrib_Code_] = b.[Late_Contrib_Code_], ";
 				}
 			if(dbColumnTable.Contains("Repayment_Code_")) {
-					sql1Start += "a.[Repayment_Code_] = b.[Repayment_Code_], ";
+					sql += "a.[Repayment_Code_] = b.[Repayment_Code_], ";
 				}
 			if(dbColumnTable.Contains("specified_asset_codes_")) {
-					sql1Start += "a.[specified_asset_codes_] = b.[specified_asset_codes_], ";
+					sql += "a.[specified_asset_codes_] = b.[specified_asset_codes_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_name1_")) {
-					sql1Start += "a.[TRUSTEES_name1_] = b.[TRUSTEES_name1_], ";
+					sql += "a.[TRUSTEES_name1_] = b.[TRUSTEES_name1_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_city_")) {
-					sql1Start += "a.[TRUSTEES_city_] = b.[TRUSTEES_city_], ";
+					sql += "a.[TRUSTEES_city_] = b.[TRUSTEES_city_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_state_")) {
-					sql1Start += "a.[TRUSTEES_state_] = b.[TRUSTEES_state_], ";
+					sql += "a.[TRUSTEES_state_] = b.[TRUSTEES_state_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_country_")) {
-					sql1Start += "a.[TRUSTEES_country_] = b.[TRUSTEES_country_], ";
+					sql += "a.[TRUSTEES_country_] = b.[TRUSTEES_country_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_postal_code_")) {
-					sql1Start += "a.[TRUSTEES_postal_code_] = b.[TRUSTEES_postal_code_], ";
+					sql += "a.[TRUSTEES_postal_code_] = b.[TRUSTEES_postal_code_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_telephone_number_")) {
-					sql1Start += "a.[TRUSTEES_telephone_number_] = b.[TRUSTEES_telephone_number_], ";
+					sql += "a.[TRUSTEES_telephone_number_] = b.[TRUSTEES_telephone_number_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_TIN_")) {
-					sql1Start += "a.[TRUSTEES_TIN_] = b.[TRUSTEES_TIN_], ";
-					sql1Start += "a.[TRUSTEES_TIN__enc] = b.[TRUSTEES_TIN__enc], ";
+					sql += "a.[TRUSTEES_TIN_] = b.[TRUSTEES_TIN_], ";
+					sql += "a.[TRUSTEES_TIN__enc] = b.[TRUSTEES_TIN__enc], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_TIN_")) {
-					sql1Start += "a.[PARTICIPANTS_TIN_] = b.[PARTICIPANTS_TIN_], ";
+					sql += "a.[PARTICIPANTS_TIN_] = b.[PARTICIPANTS_TIN_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name1_")) {
-					sql1Start += "a.[PARTICIPANTS_name1_] = b.[PARTICIPANTS_name1_], ";
+					sql += "a.[PARTICIPANTS_name1_] = b.[PARTICIPANTS_name1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name2_")) {
-					sql1Start += "a.[PARTICIPANTS_name2_] = b.[PARTICIPANTS_name2_], ";
+					sql += "a.[PARTICIPANTS_name2_] = b.[PARTICIPANTS_name2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address1_")) {
-					sql1Start += "a.[PARTICIPANTS_address1_] = b.[PARTICIPANTS_address1_], ";
+					sql += "a.[PARTICIPANTS_address1_] = b.[PARTICIPANTS_address1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address2_")) {
-					sql1Start += "a.[PARTICIPANTS_address2_] = b.[PARTICIPANTS_address2_], ";
+					sql += "a.[PARTICIPANTS_address2_] = b.[PARTICIPANTS_address2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_city_")) {
-					sql1Start += "a.[PARTICIPANTS_city_] = b.[PARTICIPANTS_city_], ";
+					sql += "a.[PARTICIPANTS_city_] = b.[PARTICIPANTS_city_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_state_")) {
-					sql1Start += "a.[PARTICIPANTS_state_] = b.[PARTICIPANTS_state_], ";
+					sql += "a.[PARTICIPANTS_state_] = b.[PARTICIPANTS_state_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_country_")) {
-					sql1Start += "a.[PARTICIPANTS_country_] = b.[PARTICIPANTS_country_], ";
+					sql += "a.[PARTICIPANTS_country_] = b.[PARTICIPANTS_country_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_ZIP_")) {
-					sql1Start += "a.[PARTICIPANTS_ZIP_] = b.[PARTICIPANTS_ZIP_], ";
+					sql += "a.[PARTICIPANTS_ZIP_] = b.[PARTICIPANTS_ZIP_], ";
 				}
 			if(dbColumnTable.Contains("Account_number_")) {
-					sql1Start += "a.[Account_number_] = b.[Account_number_], ";
+					sql += "a.[Account_number_] = b.[Account_number_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_email_")) {
-					sql1Start += "a.[TRUSTEES_email_] = b.[TRUSTEES_email_], ";
+					sql += "a.[TRUSTEES_email_] = b.[TRUSTEES_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_email_")) {
-					sql1Start += "a.[PARTICIPANTS_email_] = b.[PARTICIPANTS_email_], ";
+					sql += "a.[PARTICIPANTS_email_] = b.[PARTICIPANTS_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_phone_")) {
-					sql1Start += "a.[PARTICIPANTS_phone_] = b.[PARTICIPANTS_phone_], ";
+					sql += "a.[PARTICIPANTS_phone_] = b.[PARTICIPANTS_phone_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address2_")) {
-					sql1Start += "a.[TRUSTEES_street_address2_] = b.[TRUSTEES_street_address2_], ";
+					sql += "a.[TRUSTEES_street_address2_] = b.[TRUSTEES_street_address2_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address1_")) {
-					sql1Start += "a.[TRUSTEES_street_address1_] = b.[TRUSTEES_street_address1_], ";
+					sql += "a.[TRUSTEES_street_address1_] = b.[TRUSTEES_street_address1_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_Roth_IRA_")) {
-					sql1Start += "a.[Type_of_account_Roth_IRA_] = b.[Type_of_account_Roth_IRA_], ";
+					sql += "a.[Type_of_account_Roth_IRA_] = b.[Type_of_account_Roth_IRA_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SIMPLE_")) {
-					sql1Start += "a.[Type_of_account_SIMPLE_] = b.[Type_of_account_SIMPLE_], ";
+					sql += "a.[Type_of_account_SIMPLE_] = b.[Type_of_account_SIMPLE_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SEP_")) {
-					sql1Start += "a.[Type_of_account_SEP_] = b.[Type_of_account_SEP_], ";
+					sql += "a.[Type_of_account_SEP_] = b.[Type_of_account_SEP_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_IRA_")) {
-					sql1Start += "a.[Type_of_account_IRA_] = b.[Type_of_account_IRA_], ";
+					sql += "a.[Type_of_account_IRA_] = b.[Type_of_account_IRA_], ";
 				}
 			// Unlike insert, Id is not part of the SET list, so if the table type held only Id the
 			// SET list would be empty and this cut would damage the statement text.
-			sql1Start = sql1Start.Substring(0, sql1Start.Length - 2);
-			var sql = sql1Start + sql2Start + sql3Start;
-			return sql;
+			sql = sql.Substring(0, sql.Length - 2);
+			return sql + fromJoin + onClause;
 		}
 
 		// Do not modify - Inserted by TranslateService
@@ -1148,154 +1140,153 @@ namespace RalriTo.Forms2025
 			}
 			// Id is always selected first so each returned row can be matched back to its object
 			// before the other fields are filled.
-			var sql1Start = "SELECT a.[Id], ";
-			var sql2Start = " FROM [Forms2025].[5498] a INNER JOIN @rows b ";
-			var sql3Start = "ON a.[Id] = b.Id";
+			var sql = "SELECT a.[Id], ";
+			var fromJoin = " FROM [Forms2025].[5498] a INNER JOIN @rows b ";
+			var onClause = "ON a.[Id] = b.Id";
 			if(dbColumnTable.Contains("VOID_")) {
-					sql1Start += "a.[VOID_], ";
+					sql += "a.[VOID_], ";
 				}
 			if(dbColumnTable.Contains("CORRECTED_")) {
-					sql1Start += "a.[CORRECTED_], ";
+					sql += "a.[CORRECTED_], ";
 				}
 			if(dbColumnTable.Contains("RMD_for_2019_")) {
-					sql1Start += "a.[RMD_for_2019_], ";
+					sql += "a.[RMD_for_2019_], ";
 				}
 			if(dbColumnTable.Contains("IRA_contributions_")) {
-					sql1Start += "a.[IRA_contributions_], ";
+					sql += "a.[IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("Rollover_contributions_")) {
-					sql1Start += "a.[Rollover_contributions_], ";
+					sql += "a.[Rollover_contributions_], ";
 				}
 			if(dbColumnTable.Contains("FMV_of_account_")) {
-					sql1Start += "a.[FMV_of_account_], ";
+					sql += "a.[FMV_of_account_], ";
 				}
 			if(dbColumnTable.Contains("Life_insurance_cost_")) {
-					sql1Start += "a.[Life_insurance_cost_], ";
+					sql += "a.[Life_insurance_cost_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_conversion_amt_")) {
-					sql1Start += "a.[Roth_IRA_conversion_amt_], ";
+					sql += "a.[Roth_IRA_conversion_amt_], ";
 				}
 			if(dbColumnTable.Contains("Recharacterized_contrib_")) {
-					sql1Start += "a.[Recharacterized_contrib_], ";
+					sql += "a.[Recharacterized_contrib_], ";
 				}
 			if(dbColumnTable.Contains("SEP_contributions_")) {
-					sql1Start += "a.[SEP_contributions_], ";
+					sql += "a.[SEP_contributions_], ";
 				}
 			if(dbColumnTable.Contains("SIMPLE_contributions_")) {
-					sql1Start += "a.[SIMPLE_contributions_], ";
+					sql += "a.[SIMPLE_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_amount_")) {
-					sql1Start += "a.[RMD_amount_], ";
+					sql += "a.[RMD_amount_], ";
 				}
 			if(dbColumnTable.Contains("Roth_IRA_contributions_")) {
-					sql1Start += "a.[Roth_IRA_contributions_], ";
+					sql += "a.[Roth_IRA_contributions_], ";
 				}
 			if(dbColumnTable.Contains("RMD_date_")) {
-					sql1Start += "a.[RMD_date_], ";
+					sql += "a.[RMD_date_], ";
 				}
 			if(dbColumnTable.Contains("Late_contrib_")) {
-					sql1Start += "a.[Late_contrib_], ";
+					sql += "a.[Late_contrib_], ";
 				}
 			if(dbColumnTable.Contains("Repayments_")) {
-					sql1Start += "a.[Repayments_], ";
+					sql += "a.[Repayments_], ";
 				}
 			if(dbColumnTable.Contains("FMV_specified_assets_")) {
-					sql1Start += "a.[FMV_specified_assets_], ";
+					sql += "a.[FMV_specified_assets_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Year_")) {
-					sql1Start += "a.[Late_Contrib_Year_], ";
+					sql += "a.[Late_Contrib_Year_], ";
 				}
 			if(dbColumnTable.Contains("Late_Contrib_Code_")) {
-					sql1Start += "a.[Late_Contrib_Code_], ";
+					sql += "a.[Late_Contrib_Code_], ";
 				}
 			if(dbColumnTable.Contains("Repayment_Code_")) {
-					sql1Start += "a.[Repayment_Code_], ";
+					sql += "a.[Repayment_Code_], ";
 				}
 			if(dbColumnTable.Contains("specified_asset_codes_")) {
-					sql1Start += "a.[specified_asset_codes_], ";
+					sql += "a.[specified_asset_codes_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_name1_")) {
-					sql1Start += "a.[TRUSTEES_name1_], ";
+					sql += "a.[TRUSTEES_name1_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_city_")) {
-					sql1Start += "a.[TRUSTEES_city_], ";
+					sql += "a.[TRUSTEES_city_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_state_")) {
-					sql1Start += "a.[TRUSTEES_state_], ";
+					sql += "a.[TRUSTEES_state_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_country_")) {
-					sql1Start += "a.[TRUSTEES_country_], ";
+					sql += "a.[TRUSTEES_country_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_postal_code_")) {
-					sql1Start += "a.[TRUSTEES_postal_code_], ";
+					sql += "a.[TRUSTEES_postal_code_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_telephone_number_")) {
-					sql1Start += "a.[TRUSTEES_telephone_number_], ";
+					sql += "a.[TRUSTEES_telephone_number_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_TIN_")) {
-					sql1Start += "a.[TRUSTEES_TIN_], ";
-					sql1Start += "a.[TRUSTEES_TIN__enc], ";
+					sql += "a.[TRUSTEES_TIN_], ";
+					sql += "a.[TRUSTEES_TIN__enc], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_TIN_")) {
-					sql1Start += "a.[PARTICIPANTS_TIN_], ";
+					sql += "a.[PARTICIPANTS_TIN_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name1_")) {
-					sql1Start += "a.[PARTICIPANTS_name1_], ";
+					sql += "a.[PARTICIPANTS_name1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_name2_")) {
-					sql1Start += "a.[PARTICIPANTS_name2_], ";
+					sql += "a.[PARTICIPANTS_name2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address1_")) {
-					sql1Start += "a.[PARTICIPANTS_address1_], ";
+					sql += "a.[PARTICIPANTS_address1_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_address2_")) {
-					sql1Start += "a.[PARTICIPANTS_address2_], ";
+					sql += "a.[PARTICIPANTS_address2_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_city_")) {
-					sql1Start += "a.[PARTICIPANTS_city_], ";
+					sql += "a.[PARTICIPANTS_city_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_state_")) {
-					sql1Start += "a.[PARTICIPANTS_state_], ";
+					sql += "a.[PARTICIPANTS_state_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_country_")) {
-					sql1Start += "a.[PARTICIPANTS_country_], ";
+					sql += "a.[PARTICIPANTS_country_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_ZIP_")) {
-					sql1Start += "a.[PARTICIPANTS_ZIP_], ";
+					sql += "a.[PARTICIPANTS_ZIP_], ";
 				}
 			if(dbColumnTable.Contains("Account_number_")) {
-					sql1Start += "a.[Account_number_], ";
+					sql += "a.[Account_number_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_email_")) {
-					sql1Start += "a.[TRUSTEES_email_], ";
+					sql += "a.[TRUSTEES_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_email_")) {
-					sql1Start += "a.[PARTICIPANTS_email_], ";
+					sql += "a.[PARTICIPANTS_email_], ";
 				}
 			if(dbColumnTable.Contains("PARTICIPANTS_phone_")) {
-					sql1Start += "a.[PARTICIPANTS_phone_], ";
+					sql += "a.[PARTICIPANTS_phone_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address2_")) {
-					sql1Start += "a.[TRUSTEES_street_address2_], ";
+					sql += "a.[TRUSTEES_street_address2_], ";
 				}
 			if(dbColumnTable.Contains("TRUSTEES_street_address1_")) {
-					sql1Start += "a.[TRUSTEES_street_address1_], ";
+					sql += "a.[TRUSTEES_street_address1_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_Roth_IRA_")) {
-					sql1Start += "a.[Type_of_account_Roth_IRA_], ";
+					sql += "a.[Type_of_account_Roth_IRA_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SIMPLE_")) {
-					sql1Start += "a.[Type_of_account_SIMPLE_], ";
+					sql += "a.[Type_of_account_SIMPLE_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_SEP_")) {
-					sql1Start += "a.[Type_of_account_SEP_], ";
+					sql += "a.[Type_of_account_SEP_], ";
 				}
 			if(dbColumnTable.Contains("Type_of_account_IRA_")) {
-					sql1Start += "a.[Type_of_account_IRA_], ";
+					sql += "a.[Type_of_account_IRA_], ";
 				}
-			sql1Start = sql1Start.Substring(0, sql1Start.Length - 2);
-			var sql = sql1Start + sql2Start + sql3Start;
-			return sql;
+			sql = sql.Substring(0, sql.Length - 2);
+			return sql + fromJoin + onClause;
 		}
 
 		// Do not modify - Inserted by TranslateService
@@ -1303,12 +1294,11 @@ namespace RalriTo.Forms2025
 		{
 			// Deletes by Id alone, so only the Id column of each sent row matters; the other
 			// columns are still filled and sent.
-			var sql1Start = "DELETE a ";
-			var sql2Start = "FROM [Forms2025].[5498] a INNER JOIN @rows b ";
-			var sql3Start = "ON a.[Id] = b.Id";
+			var sql = "DELETE a ";
+			var fromJoin = "FROM [Forms2025].[5498] a INNER JOIN @rows b ";
+			var onClause = "ON a.[Id] = b.Id";
 
-			var sql = sql1Start + sql2Start + sql3Start;
-			return sql;
+			return sql + fromJoin + onClause;
 		}
 
 		// Do not modify - Inserted by TranslateService
