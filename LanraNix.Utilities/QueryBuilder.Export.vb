@@ -356,12 +356,12 @@ Partial Public Class QueryBuilder
     End Function
 
     ''' <summary>
-    ''' formId is compared with Filer.Id, so it takes a filer id and yields one row per recipient of
+    ''' filerId is compared with Filer.Id, so it yields one row per recipient of
     ''' that filer. PName joins EntityName1 and EntityName2 with a space, so 'Acme' and 'Inc' give
     ''' 'Acme Inc'. A NULL in either part makes PName NULL. The aliases PId, PName, RFIN, RName1 and
     ''' RName2 are the names the TempExportPayer queries above read.
     ''' </summary>
-    Public Shared Function CollectRecipientsOfPayerToExport(formId As Integer) As String
+    Public Shared Function CollectRecipientsOfPayerToExport(filerId As Integer) As String
         Return "SELECT rbus.Id, pbus.Id as PId, 'Payers_Recipients' as FormType, pbus.TaxId as PFIN, 
                 pbus.EntityName1 || ' ' || pbus.EntityName2 as PName, 
 	            pbus.AddressStreetLine1 as PAddress1, pbus.AddressStreetLine2 as PAddress2, 
@@ -376,14 +376,14 @@ Partial Public Class QueryBuilder
                          Recipient r ON r.RecipientEntityId = rbus.id INNER JOIN
                          Filer f ON r.FilerId = f.Id INNER JOIN
                          BusinessEntity pbus ON f.FilerEntityId = pbus.Id    
-                         WHERE f.id = " & formId
+                         WHERE f.id = " & filerId
     End Function
 
     ''' <summary>
-    ''' Same columns as CollectRecipientsOfPayerToExport, but formId is compared with Recipient.Id,
+    ''' Same columns as CollectRecipientsOfPayerToExport, but recipientId is compared with Recipient.Id,
     ''' so it selects by recipient rather than by filer.
     ''' </summary>
-    Public Shared Function CollectRecipientsToExport(formId As Integer) As String
+    Public Shared Function CollectRecipientsToExport(recipientId As Integer) As String
         Return "SELECT rbus.Id, pbus.Id as PId, 'Payers_Recipients' as FormType, pbus.TaxId as PFIN, 
                 pbus.EntityName1 || ' ' || pbus.EntityName2 as PName, 
 	            pbus.AddressStreetLine1 as PAddress1, pbus.AddressStreetLine2 as PAddress2, 
@@ -398,51 +398,51 @@ Partial Public Class QueryBuilder
                          Recipient r ON r.RecipientEntityId = rbus.id INNER JOIN
                          Filer f ON r.FilerId = f.Id INNER JOIN
                          BusinessEntity pbus ON f.FilerEntityId = pbus.Id    
-                         WHERE r.id = " & formId
+                         WHERE r.id = " & recipientId
     End Function
 
     ''' <summary>
     ''' id is the Id of the form row in the chosen table, not a recipient or filer id. An unlisted
-    ''' formType leaves table1 empty, and the statement then names no table.
+    ''' formType leaves tableName empty, and the statement then names no table.
     ''' </summary>
     Public Shared Function UpdateFormToEfile(ByRef formType As String, ByRef id As Integer, ByRef isEfile As Integer, ByRef filerId As Integer) As String
-        Dim table1 As String = String.Empty
+        Dim tableName As String = String.Empty
         Select Case formType
             Case "W-2"
-                table1 = "IrsFormDataW2 "
+                tableName = "IrsFormDataW2 "
             Case "1099-MISC"
-                table1 = "IrsFormData1099Misc "
+                tableName = "IrsFormData1099Misc "
             Case "1099-NEC"
-                table1 = "IrsFormData1099Nec "
+                tableName = "IrsFormData1099Nec "
             Case "1099-DIV"
-                table1 = "IrsFormData1099Div "
+                tableName = "IrsFormData1099Div "
             Case "1099-INT"
-                table1 = "IrsFormData1099Int "
+                tableName = "IrsFormData1099Int "
             Case "1099-B"
-                table1 = "IrsFormData1099B "
+                tableName = "IrsFormData1099B "
             Case "1099-C"
-                table1 = "IrsFormData1099C "
+                tableName = "IrsFormData1099C "
             Case "1099-R"
-                table1 = "IrsFormData1099R "
+                tableName = "IrsFormData1099R "
             Case "1099-S"
-                table1 = "IrsFormData1099S "
+                tableName = "IrsFormData1099S "
             Case "1098"
-                table1 = "IrsFormData1098 "
+                tableName = "IrsFormData1098 "
             Case "1098-E"
-                table1 = "IrsFormData1098E "
+                tableName = "IrsFormData1098E "
             Case "1098-T"
-                table1 = "IrsFormData1098T "
+                tableName = "IrsFormData1098T "
 			Case "1099-G"
-				table1 = "IrsFormData1099G "
+				tableName = "IrsFormData1099G "
 			Case "5498"
-                table1 = "IrsFormData5498 "
+                tableName = "IrsFormData5498 "
 			Case "1095-B"
-				table1 = "IrsFormData1095B "
+				tableName = "IrsFormData1095B "
 			Case "1095-C"
-                table1 = "IrsFormData1095C "
+                tableName = "IrsFormData1095C "
 
 		End Select
-        Return "Update " & table1 & " SET IsEfile = " & isEfile & " WHERE Id = " & id
+        Return "Update " & tableName & " SET IsEfile = " & isEfile & " WHERE Id = " & id
     End Function
 
     ''' <summary>

@@ -22,7 +22,7 @@ Partial Public Class QueryBuilder
         Select Case (taxForm)
 
             Case "IrsFormData1098"
-                ' Every branch returns the same four columns (Id, TotalFormCount,
+                ' Every branch returns the same five columns (Id, TotalFormCount,
                 ' FederalTaxWithheld, TotalReportedAmount, WithNEC), so the outer SELECT works for
                 ' any form. Forms with no withholding or no reported amount use SUM(IfNull(0, 0)),
                 ' which is 0 for each counted row.
@@ -236,7 +236,7 @@ Partial Public Class QueryBuilder
         End If
         ' Any value other than 2 is compared directly with frm.IsEFile, so the caller's value must
         ' use the same coding as that column.
-        If isEfiled <> 2 Then ' 2 is overall,0 is efile, 1 is not efile
+        If isEfiled <> 2 Then ' 2 is overall, 1 is e-filed, 0 is not e-filed
             query = query & " And frm.IsEFile = " & isEfiled
         End If
         ' The WHERE already limits the inner query to one filer, so grouping by f.Id yields at
@@ -257,10 +257,9 @@ Partial Public Class QueryBuilder
         ' 1 to mark which form it summarizes. Every TEMP1096 row becomes a new 'P' row, and no
         ' existing row is checked or replaced. SQLite matches table names without regard to case,
         ' so TEMP1096 here and Temp1096 in Update1096 are the same table.
-        Dim query As String = "INSERT INTO IrsFormData1096 (TotalFormCount, FederalTaxWithheld, TotalReportedAmount, IsNonEeCompensationOn1099Misc, 
+        Return "INSERT INTO IrsFormData1096 (TotalFormCount, FederalTaxWithheld, TotalReportedAmount, IsNonEeCompensationOn1099Misc, 
                 FilerId, " & taxForm & ", FILING) 
                 SELECT totalForms, FederalIncomeTaxWithheld, TotalAmount, 0, FilerId, 1, 'P' FROM TEMP1096;"
-        Return query
     End Function
     Public Shared Function Update1096(ByRef taxForm As String) As String
         If Not Regex.IsMatch(If(taxForm, ""), "\A\w*\z") Then
@@ -270,7 +269,7 @@ Partial Public Class QueryBuilder
         ' rows gets values from whichever row SQLite returns first. The outer WHERE touches only
         ' 'P' rows flagged for this form whose filer appears in Temp1096. Rows for other forms and
         ' other filers keep their totals.
-        Dim query As String = "UPDATE IrsFormData1096 SET TotalFormCount = (SELECT t2.totalForms FROM Temp1096 t2 
+        Return "UPDATE IrsFormData1096 SET TotalFormCount = (SELECT t2.totalForms FROM Temp1096 t2 
                 WHERE t2.filerid = IrsFormData1096.FilerId),
                 TotalReportedAmount = (SELECT t2.TotalAmount FROM Temp1096 t2 
                 WHERE t2.filerid = IrsFormData1096.FilerId),
@@ -279,7 +278,6 @@ Partial Public Class QueryBuilder
                 WHERE FilerId IN (SELECT filerId FROM Temp1096 t2 
                 WHERE t2.filerid= IrsFormData1096.FilerId 
                 AND IrsFormData1096." & taxForm & " = 1 and IrsFormData1096.FILING='P');"
-        Return query
     End Function
 
     ''' <summary>
@@ -292,18 +290,16 @@ Partial Public Class QueryBuilder
         End If
         ' filerId is an Integer and taxForm has passed the word-character check, so neither can
         ' add SQL beyond a number and a column name.
-        Dim query As String = "DELETE From IrsFormData1096 WHERE FilerId = " & filerId & " AND FILING = 'P' AND " & taxForm & " = 1;"
-        Return query
+        Return "DELETE From IrsFormData1096 WHERE FilerId = " & filerId & " AND FILING = 'P' AND " & taxForm & " = 1;"
     End Function
 
     Public Shared Function AddNewFieldsToTableW2() As String
         ' ADD COLUMN fails when the column already exists, so this script can succeed only once
         ' per database.
-        Dim query As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 ALTER TABLE IrsFormDataW2 ADD COLUMN TTOC1 VARCHAR (3);
                 ALTER TABLE IrsFormDataW2 ADD COLUMN TTOC2 VARCHAR (3);
                COMMIT;"
-        Return query
     End Function
     ''' <summary>
     ''' Rebuilds IrsFormDataW3 with the column definitions below while keeping its rows.
@@ -314,7 +310,7 @@ Partial Public Class QueryBuilder
         ' clears a copy left by an earlier run. The SELECT names every column, so the existing
         ' table must already have all of them. Id is copied explicitly, so each row keeps its Id
         ' and rows that refer to it still match.
-        Dim query As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
 				DROP TABLE IF EXISTS sqlitestudio_temp_table;
 				PRAGMA foreign_keys = 0;
 				CREATE TABLE sqlitestudio_temp_table AS SELECT * FROM IrsFormDataW3;
@@ -377,8 +373,6 @@ Partial Public Class QueryBuilder
 				DROP TABLE sqlitestudio_temp_table;
 				PRAGMA foreign_keys = 1;
 				COMMIT;"
-
-        Return query
     End Function
 
 End Class

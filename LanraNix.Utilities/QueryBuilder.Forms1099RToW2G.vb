@@ -91,13 +91,13 @@ Partial Public Class QueryBuilder
     ''' </summary>
     ''' <returns>string</returns>
     Public Shared Function Get1099RDataForAll(ByRef filingMethod As String) As String
-        Dim sqlCommand As String = String.Empty
+        Dim filingMethodWhere As String = String.Empty
 
         ' The query has no GROUP BY, so it always returns exactly one row. When no form matches,
         ' totalForms is 0 while Id and both sums are NULL, because SUM over zero rows is NULL.
         ' WithNEC is a constant so every form type returns the same column shape. The caller must
         ' bind @FilerId.
-        Dim querty As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
+        Dim sql As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
                                             SUM(IfNull(frm.AmtFederalTax, 0)) AS FederalIncomeTaxWithheld,
                                             SUM(IfNull(frm.AmtGrossDistribution, 0)) AS TotalAmount,
                                             0 AS WithNEC
@@ -110,14 +110,14 @@ Partial Public Class QueryBuilder
         ' Nothing, adds no filter and counts all forms. Only these fixed fragments reach the SQL,
         ' never the argument text, and the argument is never modified despite ByRef.
         If filingMethod = "0" Then
-            sqlCommand = " and frm.IsEFile = 1 "
+            filingMethodWhere = " and frm.IsEFile = 1 "
         ElseIf filingMethod = "1" Then
-            sqlCommand = " and frm.IsEFile = 0 "
+            filingMethodWhere = " and frm.IsEFile = 0 "
         End If
 
         ' The filter is appended after the WHERE clause, so nothing may follow it in the base
         ' query.
-        Return querty & sqlCommand
+        Return sql & filingMethodWhere
     End Function
 
     ''' <summary>
@@ -205,11 +205,11 @@ Partial Public Class QueryBuilder
     ''' </summary>
     ''' <returns>string</returns>
     Public Shared Function Get1099SDataForAll(ByRef filingMethod As String) As String
-        Dim sqlCommand As String = String.Empty
+        Dim filingMethodWhere As String = String.Empty
 
         ' SUM(IfNull(0, 0)) yields 0 whenever at least one form matches, and NULL when none do. It
         ' only keeps the column shared with the other form queries.
-        Dim querty As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
+        Dim sql As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
                                             SUM(IfNull(0, 0)) AS FederalIncomeTaxWithheld,
                                             SUM(IfNull(frm.AmtGrossProceeds, 0)) AS TotalAmount,
                                             0 AS WithNEC
@@ -221,12 +221,12 @@ Partial Public Class QueryBuilder
         ' "0" keeps e-filed forms only, "1" keeps paper forms only, and any other value counts all
         ' forms.
         If filingMethod = "0" Then
-            sqlCommand = " and frm.IsEFile = 1 "
+            filingMethodWhere = " and frm.IsEFile = 1 "
         ElseIf filingMethod = "1" Then
-            sqlCommand = " and frm.IsEFile = 0 "
+            filingMethodWhere = " and frm.IsEFile = 0 "
         End If
 
-        Return querty & sqlCommand
+        Return sql & filingMethodWhere
     End Function
 
     ''' <summary>
@@ -263,12 +263,12 @@ Partial Public Class QueryBuilder
     ''' </summary>
     ''' <returns>string</returns>
     Public Shared Function Get5498DataForAll(ByRef filingMethod As String) As String
-        Dim sqlCommand As String = String.Empty
+        Dim filingMethodWhere As String = String.Empty
 
         ' TotalAmount adds the per-column sums, with NULL amounts counted as 0. Example: two forms
         ' with contributions 100 and NULL and one rollover of 50 give 150. AmtLifeInsurance and
         ' AmtAssetFairMarket are not part of this total, although the view below sums them.
-        Dim querty As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
+        Dim sql As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
                                             SUM(IfNull(0, 0)) AS FederalIncomeTaxWithheld,
                                             SUM(IfNull(frm.AmtIraContributions, 0)) +
                                             SUM(IfNull(frm.AmtRollover, 0)) +
@@ -290,12 +290,12 @@ Partial Public Class QueryBuilder
         ' "0" keeps e-filed forms only, "1" keeps paper forms only, and any other value counts all
         ' forms.
         If filingMethod = "0" Then
-            sqlCommand = " and frm.IsEFile = 1 "
+            filingMethodWhere = " and frm.IsEFile = 1 "
         ElseIf filingMethod = "1" Then
-            sqlCommand = " and frm.IsEFile = 0 "
+            filingMethodWhere = " and frm.IsEFile = 0 "
         End If
 
-        Return querty & sqlCommand
+        Return sql & filingMethodWhere
     End Function
 
     ''' <summary>
@@ -338,9 +338,9 @@ Partial Public Class QueryBuilder
     ''' </summary>
     ''' <returns>string</returns>
     Public Shared Function GetW2GDataForAll(ByRef filingMethod As String) As String
-        Dim sqlCommand As String = String.Empty
+        Dim filingMethodWhere As String = String.Empty
 
-        Dim querty As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
+        Dim sql As String = "SELECT f.Id As Id, COUNT(1) AS totalForms,
                                             SUM(IfNull(frm.AmtFederalTax, 0)) AS FederalIncomeTaxWithheld,
                                             SUM(IfNull(frm.AmtReportWinnings, 0)) AS TotalAmount,
                                             0 AS WithNEC
@@ -352,12 +352,12 @@ Partial Public Class QueryBuilder
         ' "0" keeps e-filed forms only, "1" keeps paper forms only, and any other value counts all
         ' forms.
         If filingMethod = "0" Then
-            sqlCommand = " and frm.IsEFile = 1 "
+            filingMethodWhere = " and frm.IsEFile = 1 "
         ElseIf filingMethod = "1" Then
-            sqlCommand = " and frm.IsEFile = 0 "
+            filingMethodWhere = " and frm.IsEFile = 0 "
         End If
 
-        Return querty & sqlCommand
+        Return sql & filingMethodWhere
     End Function
 
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports System.Text
-
 Partial Public Class QueryBuilder
 
 #Region " Modifiers DetailsW2c "
@@ -10,8 +8,6 @@ Partial Public Class QueryBuilder
     ''' column names that readers of the view see, so renaming one changes what the view exposes.
     ''' </summary>
     Public Shared Function ModifyViewDetailsW2C() As String
-        Dim sb As New StringBuilder
-
         ' The join to lkupCountry selects no column, but it drops every recipient whose
         ' AddressCountryCode has no matching Code. Each CASE falls back to the recipient value
         ' only when the W2c column is NULL, so an empty string in a Corr_ or address column still
@@ -21,7 +17,7 @@ Partial Public Class QueryBuilder
         ' but no postal code gives NULL rather than the recipient's zip. DROP VIEW has no IF
         ' EXISTS, so the view must already exist. The drop and the create share one transaction so
         ' that they commit together.
-        sb.Append("BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                     DROP VIEW viewFormW2CPerRecipientPerFiler;
                     CREATE VIEW viewFormW2CPerRecipientPerFiler AS
                         SELECT Filer.Id AS COMPFEDID, FilerEntity.EntityName1 AS P_NAME, FilerEntity.EntityName2 AS P_NAME2, FilerEntity.CompOfficeCode AS Location, 
@@ -69,8 +65,7 @@ Partial Public Class QueryBuilder
                         INNER JOIN IrsFormDataW2c AS W2c ON Recipient.Id = W2c.RecipientId 
                         WHERE W2c.IsFinished = 1 
                         ORDER BY P_NAME, R_SSN, R_FNAME;
-                COMMIT;")
-        Return sb.ToString
+                COMMIT;"
     End Function
 
     ''' <summary>
@@ -78,12 +73,10 @@ Partial Public Class QueryBuilder
     ''' are literal, so a new form type needs the next free Id.
     ''' </summary>
     Public Shared Function CreateAlignmentList() As String
-        Dim sb As New StringBuilder
-
         ' AlignmentMeasure holds four fields split by ';': the form name, then three offsets with
         ' their unit, e.g. '1099-NEC;0.00 Line;0.00 Column;0.00 Line'. Every form starts at zero
         ' offset.
-        sb.Append("BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (1,'1096;0.00 Line;0.00 Column;0.00 Line');
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (2,'1098;0.00 Line;0.00 Column;0.00 Line');
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (3,'1098-E;0.00 Line;0.00 Column;0.00 Line');
@@ -118,10 +111,7 @@ Partial Public Class QueryBuilder
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (32,'1094-B;0.00 Line;0.00 Column;0.00 Line');
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (33,'1094-C;0.00 Line;0.00 Column;0.00 Line');
 			        INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (34,'1099-NEC;0.00 Line;0.00 Column;0.00 Line');
-                    COMMIT;")
-
-
-        Return sb.ToString
+                    COMMIT;"
     End Function
 
     ''' <summary>
@@ -129,13 +119,9 @@ Partial Public Class QueryBuilder
     ''' against one table inserts Id 34 twice.
     ''' </summary>
     Public Shared Function Create1099NecAlignment() As String
-        Dim sb As New StringBuilder
-
-        sb.Append("BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                     INSERT INTO FormAlignment (Id, AlignmentMeasure) VALUES (34,'1099-NEC;0.00 Line;0.00 Column;0.00 Line');
-                    COMMIT;")
-
-        Return sb.ToString
+                    COMMIT;"
     End Function
 
 #End Region

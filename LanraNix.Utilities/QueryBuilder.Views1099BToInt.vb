@@ -14,7 +14,7 @@ Partial Public Class QueryBuilder
 		' spaces, so 'US' and '12345' give 'US,  12345'. ifnull returns missing dates as empty
 		' text instead of NULL. Amounts pass through unformatted, unlike the Printf text in the
 		' totals views.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 Drop View viewForm1099bPerRecipientPerFiler;
                 CREATE VIEW viewForm1099bPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID,
@@ -64,8 +64,6 @@ Partial Public Class QueryBuilder
                      WHERE b99.IsFinished = 1 
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                COMMIT;"
-
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces IrsForm1099bTotals with one row per filer, summing the
@@ -81,7 +79,7 @@ Partial Public Class QueryBuilder
 		' and only where the filer phone is non-NULL. For example, three forms give 3 with a phone
 		' on file and 0 without one. This view has no lkupCountry join, so its totals can include
 		' forms that the details view leaves out.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099bTotals;
                 CREATE VIEW IrsForm1099bTotals AS
                     SELECT Filer.Id,
@@ -113,8 +111,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, b99.IsFinished, Filer.Id
                     HAVING b99.IsFinished = 1;
                COMMIT;"
-
-		Return result
 	End Function
 	''' <summary>
 	''' This Drop and Create View is a bit simpler than some of the more complex ones, so just mirror the fields you need
@@ -124,7 +120,7 @@ Partial Public Class QueryBuilder
 		' Uses the same joins, filter and ordering as the brokerage details view. The view must
 		' already exist, recipients with a country code absent from lkupCountry are left out, and
 		' missing event dates come back as empty text.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 Drop View viewForm1099cPerRecipientPerFiler;
                 CREATE VIEW viewForm1099cPerRecipientPerFiler AS
                 SELECT Filer.Id AS COMPFEDID,
@@ -161,7 +157,6 @@ Partial Public Class QueryBuilder
                  WHERE c99.IsFinished = 1 
                  ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
             COMMIT;"
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces IrsForm1099cTotals with summed cancelled-debt amounts per
@@ -171,7 +166,7 @@ Partial Public Class QueryBuilder
 	Public Shared Function ModifyViewTotals1099C() As String
 		' Debt, Interest and FairMarket come out as formatted text, while the details view returns
 		' AmtDebt and the other amounts as stored.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099cTotals;
 
                 CREATE VIEW IrsForm1099cTotals AS
@@ -195,8 +190,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, c99.IsFinished, Filer.Id
                     HAVING c99.IsFinished = 1;
                 COMMIT;"
-
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces viewForm1099divPerRecipientPerFiler with one row per finished
@@ -206,7 +199,7 @@ Partial Public Class QueryBuilder
 		' The inner join on lkupCountry leaves out recipients with unlisted country codes, as in
 		' the other details views. Amounts keep their table column names, so readers use names
 		' such as AmtTotalDividends here.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 Drop View viewForm1099divPerRecipientPerFiler;
                 CREATE VIEW viewForm1099divPerRecipientPerFiler AS
                        SELECT Filer.Id AS COMPFEDID,
@@ -250,7 +243,6 @@ Partial Public Class QueryBuilder
                      WHERE d99.IsFinished = 1 
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
             COMMIT;"
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces IrsForm1099DivTotals with summed dividend amounts per filer.
@@ -261,7 +253,7 @@ Partial Public Class QueryBuilder
 		' HAVING, every sum is Printf text, and CountOfCOMPFEDID is 0 for a filer whose phone is
 		' NULL. The output column names are shortened, so AmtCashLiquidation becomes Cash and
 		' AmtNonCashLiquidation becomes NonCash.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099DivTotals;
                 CREATE VIEW IrsForm1099DivTotals AS
                     SELECT Filer.Id, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME, FilerEntity.EntityName1 AS P_NAME2, 
@@ -283,8 +275,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, div.IsFinished, Filer.Id
                     HAVING div.IsFinished = 1;
                COMMIT;"
-
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces viewForm1099gPerRecipientPerFiler. This script has no BEGIN
@@ -295,7 +285,7 @@ Partial Public Class QueryBuilder
 	Public Shared Function ModifyViewDetails1099G() As String
 		' Only forms with IsFinished = 1 appear. Recipients whose country code has no lkupCountry
 		' row are left out, and NULL filer name parts make P_NAME NULL.
-		Dim result As String = "Drop View viewForm1099gPerRecipientPerFiler;
+		Return "Drop View viewForm1099gPerRecipientPerFiler;
                 CREATE VIEW viewForm1099gPerRecipientPerFiler AS
                 SELECT Filer.Id AS COMPFEDID, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME,  
                  FilerEntity.EntityName1 AS P_NAME2, FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
@@ -322,7 +312,6 @@ Partial Public Class QueryBuilder
                  IrsFormData1099G AS g99 ON Recipient.Id = g99.RecipientId
                 WHERE g99.IsFinished = 1
                 ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;"
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces IrsForm1099GTotals with summed government-payment amounts per
@@ -332,7 +321,7 @@ Partial Public Class QueryBuilder
 		' The grouping, HAVING filter and phone-dependent count follow the brokerage totals. The
 		' state columns keep the names StateTaxWithheld1 and StateTaxWithheld2, not the StateTax1
 		' and StateTax2 used by the brokerage and dividend totals.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 DROP VIEW IrsForm1099GTotals;
                 CREATE VIEW IrsForm1099GTotals AS
                     SELECT Filer.Id,
@@ -362,8 +351,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, g99.IsFinished, Filer.Id
                     HAVING g99.IsFinished = 1;
                 COMMIT;"
-
-		Return result
 	End Function
 	''' <summary>
 	''' Returns a script that replaces viewForm1099intPerRecipientPerFiler with one row per finished
@@ -373,7 +360,7 @@ Partial Public Class QueryBuilder
 		' The interest amount columns have no Amt prefix and no alias, so readers use the table
 		' names such as InterestIncome and BondPremium. Recipients with a country code missing
 		' from lkupCountry are left out, and rows with a NULL P_NAME sort first.
-		Dim result As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 Drop View viewForm1099intPerRecipientPerFiler;
                 CREATE VIEW viewForm1099intPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID,
@@ -416,8 +403,6 @@ Partial Public Class QueryBuilder
                  WHERE i99.IsFinished = 1 
                  ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
             COMMIT;"
-
-		Return result
 	End Function
 
 End Class

@@ -18,7 +18,7 @@ Partial Public Class QueryBuilder
         ' however many forms it has. The script opens its own BEGIN, and SQLite does not nest
         ' transactions, so it must run on a connection with no transaction already open. DROP
         ' VIEW has no IF EXISTS, so the view must already exist.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 DROP VIEW IrsForm1099IntTotals;
                 CREATE VIEW IrsForm1099IntTotals AS
                     SELECT Filer.Id,
@@ -51,7 +51,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, int99.IsFinished, Filer.Id
                     HAVING int99.IsFinished = 1;
                 COMMIT;"
-        Return ModifyView
     End Function
 
 #End Region
@@ -68,7 +67,7 @@ Partial Public Class QueryBuilder
         ' Lee', and 'US' and '12345' give 'US,  12345' with two spaces. MaskedTin holds the
         ' same TaxId value as R_SSN. The ORDER BY sorts by the computed P_NAME alias, and the
         ' order holds only for plain reads of the view.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 Drop View viewForm1099miscPerRecipientPerFiler;
                 CREATE VIEW viewForm1099miscPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME, 
@@ -115,7 +114,6 @@ Partial Public Class QueryBuilder
                      WHERE Misc.IsFinished = 1
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                 COMMIT;"
-        Return ModifyView
     End Function
 
     ''' <summary>
@@ -129,7 +127,7 @@ Partial Public Class QueryBuilder
         ' with AmtRent 100.1 and 200.25 give RENTS of 300.35 under a two-decimal format. The
         ' totals list omits the flag columns and TTOC1/TTOC2, which appear only in the detail
         ' view.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 DROP VIEW IrsForm1099miscTotals;
                 CREATE VIEW IrsForm1099miscTotals AS
                     SELECT Filer.Id,
@@ -166,7 +164,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, Misc.IsFinished, Filer.Id
                     HAVING Misc.IsFinished = 1;
                 COMMIT;"
-        Return ModifyView
     End Function
 #End Region
 
@@ -181,7 +178,7 @@ Partial Public Class QueryBuilder
         ' is the only NEC-specific amount, apart from PARACHUTE, that does not also appear in
         ' the MISC view. The script carries its own BEGIN/COMMIT, so the drop and the create
         ' commit together.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 Drop View viewForm1099NecPerRecipientPerFiler;
                 CREATE VIEW viewForm1099NecPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID,
@@ -227,7 +224,6 @@ Partial Public Class QueryBuilder
                      WHERE Nec.IsFinished = 1
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                 COMMIT;"
-        Return ModifyView
     End Function
 
     ''' <summary>
@@ -236,7 +232,7 @@ Partial Public Class QueryBuilder
     ''' when the filer phone is not NULL, as in the INT totals view.
     ''' </summary>
     Public Shared Function ModifyViewTotals1099Nec() As String
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 DROP VIEW IrsForm1099NecTotals;
                 CREATE VIEW IrsForm1099NecTotals AS
                     SELECT Filer.Id,
@@ -264,14 +260,13 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, Nec.IsFinished, Filer.Id
                     HAVING Nec.IsFinished = 1;
                 COMMIT;"
-        Return ModifyView
     End Function
 #End Region
 #Region "1099Patr"
 
     ''' <summary>
-    ''' Builds the script that replaces the 1099-PATR detail view. Unlike the other scripts in
-    ''' this class, it has no BEGIN/COMMIT. It can run inside a transaction the caller already
+    ''' Builds the script that replaces the 1099-PATR detail view. Like ModifyViewDetails1099G, it
+    ''' has no BEGIN/COMMIT. It can run inside a transaction the caller already
     ''' holds, and outside one the drop and the create commit separately.
     ''' </summary>
     Public Shared Function ModifyViewDetails1099Patr() As String
@@ -279,7 +274,7 @@ Partial Public Class QueryBuilder
         ' and IsSecondNoticed, which the MISC and NEC views do not. Readers written for those
         ' views cannot use this one unchanged. OtherDesc is the OtherCredits text column,
         ' while OtherCredits here is the amount.
-        Dim ModifyView As String = "Drop View viewForm1099PatrPerRecipientPerFiler;
+        Return "Drop View viewForm1099PatrPerRecipientPerFiler;
                 CREATE VIEW viewForm1099PatrPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME, 
                        FilerEntity.EntityName1 AS P_NAME2, FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID,
@@ -314,7 +309,6 @@ Partial Public Class QueryBuilder
                        IrsFormData1099Patr AS p99 ON Recipient.Id = p99.RecipientId
                  WHERE p99.IsFinished = 1 
                  ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;"
-        Return ModifyView
     End Function
 
     ''' <summary>
@@ -326,7 +320,7 @@ Partial Public Class QueryBuilder
     Public Shared Function ModifyViewTotals1099Patr() As String
         ' The first DROP line is indented with a tab, which SQLite treats as whitespace, so it
         ' does not affect the statement.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099PatrTotals;
                 CREATE VIEW IrsForm1099PatrTotals AS
                     SELECT Filer.Id, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME, FilerEntity.EntityName1 AS P_NAME2, 
@@ -351,7 +345,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, Patr.IsFinished, Filer.Id
                     HAVING Patr.IsFinished = 1;
                 COMMIT;"
-        Return ModifyView
     End Function
 #End Region
 
@@ -365,7 +358,7 @@ Partial Public Class QueryBuilder
         ' ifnull turns a NULL PaymentDate into an empty string, so readers get text rather
         ' than NULL for forms without a date. State and local amounts come in numbered pairs
         ' (1 and 2) matching the two state filing flags.
-        Dim ModifyView As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 Drop View viewForm1099rPerRecipientPerFiler;
                 CREATE VIEW viewForm1099rPerRecipientPerFiler AS
                   SELECT Filer.Id AS COMPFEDID,
@@ -409,7 +402,6 @@ Partial Public Class QueryBuilder
                  WHERE r99.IsFinished = 1 
                  ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
             COMMIT;"
-        Return ModifyView
     End Function
 
 #End Region

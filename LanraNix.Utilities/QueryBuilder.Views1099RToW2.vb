@@ -16,13 +16,15 @@ Partial Public Class QueryBuilder
 		' splits each filer's forms into finished and unfinished groups, and HAVING keeps only the
 		' finished group, so unfinished amounts never enter the sums. Recipients with no form row
 		' get a NULL IsFinished and are also dropped by HAVING, so the LEFT JOIN adds no rows. The
-		' filer name, location and tax id columns are not grouped, but they come from the single
+		' filer name and location columns are not grouped, but they come from the single
 		' FilerEntity behind each Filer.Id, so they are constant within a group. FormCount counts
 		' joined rows whose filer Phone is not NULL. A filer with three finished forms and a phone
 		' gets 3; the same filer with a NULL phone gets 0. Printf returns text, so the amount
 		' columns sort and compare as strings. DROP VIEW has no IF EXISTS, so the view must
 		' already exist or that statement errors.
-		Dim sql As String = "BEGIN TRANSACTION;
+		' This only returns the script; the caller runs it. The drop and the re-create take effect
+		' together only when the whole batch reaches COMMIT.
+		Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099rTotals;
                 CREATE VIEW IrsForm1099rTotals AS
                     SELECT Filer.Id,
@@ -60,11 +62,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, r99.IsFinished, Filer.Id
                     HAVING r99.IsFinished = 1;
                 COMMIT;"
-
-
-		' This only returns the script; the caller runs it. The drop and the re-create take effect
-		' together only when the whole batch reaches COMMIT.
-		Return sql
 	End Function
 
 	''' <summary>
@@ -79,7 +76,7 @@ Partial Public Class QueryBuilder
 		' EntityName1. FilerZip and RecZip are the country code, a comma, two spaces and the
 		' postal code, so 'US' and '12345' give 'US,  12345'. ifnull turns missing dates into ''
 		' so readers always get text.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 				DROP VIEW viewForm1099sPerRecipientPerFiler;
                 CREATE VIEW viewForm1099sPerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID,
@@ -115,8 +112,6 @@ Partial Public Class QueryBuilder
                      WHERE s99.IsFinished = 1
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                 COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -127,7 +122,7 @@ Partial Public Class QueryBuilder
 		' Uses the same grouping, HAVING and FormCount rules as the 1099-R totals: one row per
 		' filer with finished 1099-S forms. DigitalAssetNumber is summed like the amounts but
 		' formatted with Decimal10String. The view must exist before the DROP runs.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                 DROP VIEW IrsForm1099sTotals;
                 CREATE VIEW IrsForm1099sTotals AS
                     SELECT Filer.Id,
@@ -149,8 +144,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, s99.IsFinished, Filer.Id
                     HAVING s99.IsFinished = 1;		           
                 COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -161,7 +154,7 @@ Partial Public Class QueryBuilder
 		' Builds one row per finished 5498 form. The join, name and zip rules match the 1099-S
 		' details: recipients with an unknown country code are left out, and P_NAME is NULL when a
 		' filer name part is NULL. A NULL DateRMD is returned as ''.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 				DROP VIEW viewForm5498PerRecipientPerFiler;
                 CREATE VIEW viewForm5498PerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID,
@@ -207,8 +200,6 @@ Partial Public Class QueryBuilder
                      WHERE f98.IsFinished = 1 
                      ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                 COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -220,7 +211,7 @@ Partial Public Class QueryBuilder
 		' rules as the 1099-R totals. Here the count column is named CountOfCOMPFEDID, not
 		' FormCount, and anything reading it by name depends on that. It still counts rows whose
 		' filer Phone is not NULL.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm5498Totals;;
                 CREATE VIEW IrsForm5498Totals AS
                     SELECT Filer.Id,
@@ -251,8 +242,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, f5498.IsFinished, Filer.Id
                     HAVING f5498.IsFinished = 1;
                COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -263,7 +252,7 @@ Partial Public Class QueryBuilder
 		' Builds one row per finished W-2G form. Recipients whose country code is not in
 		' lkupCountry are left out. DateWon is returned as '' when NULL. P_NAME follows the
 		' first-plus-last rule, so it is NULL when either part is NULL.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                     DROP VIEW viewFormW2gPerRecipientPerFiler;
                     CREATE VIEW viewFormW2gPerRecipientPerFiler AS
                         SELECT Filer.Id AS COMPFEDID, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME,
@@ -304,8 +293,6 @@ Partial Public Class QueryBuilder
                     WHERE w2g.IsFinished = 1 
                     ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;
                COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -316,7 +303,7 @@ Partial Public Class QueryBuilder
 		' Builds one row per filer with finished W-2G forms, using the same grouping, HAVING and
 		' text-formatted sums as the other totals views. The count column is CountOfCOMPFEDID,
 		' counted over rows with a non-NULL filer Phone.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsFormW2gTotals;;
                 CREATE VIEW IrsFormW2gTotals AS
                     SELECT Filer.Id,
@@ -343,8 +330,6 @@ Partial Public Class QueryBuilder
                     GROUP BY FilerEntity.TaxId, w2g.IsFinished, Filer.Id
                     HAVING w2g.IsFinished = 1;
                COMMIT;"
-
-		Return sql
 	End Function
 
 	''' <summary>
@@ -356,7 +341,7 @@ Partial Public Class QueryBuilder
 		' EntityName1, and there is no P_NAME2 or R_NAME2, so the ordering uses only three keys.
 		' Readers expecting a first-plus-last filer name get the entity name instead. Recipients
 		' whose country code is not in lkupCountry are left out, as in the other detail views.
-		Dim sql As String = "BEGIN TRANSACTION;
+		Return "BEGIN TRANSACTION;
                     Drop View viewFormW2PerRecipientPerFiler;
                     CREATE VIEW viewFormW2PerRecipientPerFiler AS
                     SELECT Filer.Id AS COMPFEDID, FilerEntity.EntityName1 AS P_NAME,
@@ -406,8 +391,6 @@ Partial Public Class QueryBuilder
                           R_SSN,
                           R_FNAME;
             COMMIT;"
-
-		Return sql
 	End Function
 
 #End Region

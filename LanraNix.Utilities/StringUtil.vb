@@ -26,7 +26,7 @@ Public Module StringUtil
         ' 999,999,999.
         Dim unFormattedTaxId As String = GetLeft(If(taxId, String.Empty).Replace("-", ""), 9)
         Dim num As Integer
-        If Integer.TryParse(unFormattedTaxId.ToString(), num) Then
+        If Integer.TryParse(unFormattedTaxId, num) Then
             ' Shorter digit runs are returned without hyphens.
             If unFormattedTaxId.Length < 9 Then
                 formattedTaxId = unFormattedTaxId
@@ -90,8 +90,7 @@ Public Module StringUtil
         If length > value.Length Then
             length = value.Length
         End If
-        Dim retString As String = value.Substring(0, length)
-        Return retString
+        Return value.Substring(0, length)
     End Function
     Public Function GetLeft(value As Object, length As Integer) As String
         Dim strWork As String
@@ -156,7 +155,7 @@ Public Module StringUtil
         ' Appends a hyphen only at exactly five characters: "12345" becomes "12345-". Other
         ' lengths pass through, and null throws.
         If strIn.Length = 5 Then
-            strIn = strIn.ToString & "-"
+            strIn = strIn & "-"
         End If
         Return strIn
     End Function
@@ -166,9 +165,9 @@ Public Module StringUtil
     Public Function FormatDate(ByVal strIn As String) As String
         ' "12" becomes "12/", and "12/31" becomes "12/31/".
         If strIn.Length = 2 Then
-            strIn = strIn.ToString & "/"
+            strIn = strIn & "/"
         ElseIf strIn.Length = 5 Then
-            strIn = strIn.ToString & "/"
+            strIn = strIn & "/"
         End If
         Return strIn
     End Function
@@ -178,9 +177,9 @@ Public Module StringUtil
     Public Function FormatSsn(ByVal strIn As String) As String
         ' "123" becomes "123-", and "123-45" becomes "123-45-".
         If strIn.Length = 3 Then
-            strIn = strIn.ToString & "-"
+            strIn = strIn & "-"
         ElseIf strIn.Length = 6 Then
-            strIn = strIn.ToString & "-"
+            strIn = strIn & "-"
         End If
         Return strIn
     End Function
@@ -212,7 +211,7 @@ Public Module StringUtil
     Public Function FormatFedId(ByVal strIn As String) As String
         ' "12" becomes "12-".
         If strIn.Length = 2 Then
-            strIn = strIn.ToString & "-"
+            strIn = strIn & "-"
         End If
         Return strIn
     End Function
@@ -230,16 +229,14 @@ Public Module StringUtil
     ''' Remove Non Alphanumeric Characters
     ''' ---------------------------------------------------
     Public Function AlphaNumericOnly(ByVal strIn As String) As String
-        Dim strPattern As String = "[^0-9a-zA-Z]"
-        Return Regex.Replace(strIn, strPattern, "")
+        Return Regex.Replace(strIn, "[^0-9a-zA-Z]", "")
     End Function
 
     ''' ---------------------------------------------------
     ''' Remove all characters except numbers
     ''' ---------------------------------------------------
     Public Function NumericOnly(ByVal strIn As String) As String
-        Dim strPattern As String = "[^0-9]"
-        Return Regex.Replace(strIn, strPattern, "")
+        Return Regex.Replace(strIn, "[^0-9]", "")
     End Function
 
     ''' <summary>
@@ -270,8 +267,7 @@ Public Module StringUtil
     Public Function ShowFedId(ByVal strIn As String) As String
         ' Takes the first two and last seven characters, so "123456789" and "12-3456789" both give
         ' "12-3456789". Input shorter than seven characters throws.
-        Dim strOut As String = strIn.Substring(0, 2) & "-" & strIn.Substring(strIn.Length - 7, 7)
-        Return strOut
+        Return strIn.Substring(0, 2) & "-" & strIn.Substring(strIn.Length - 7, 7)
     End Function
     ''' ---------------------------------------------------
     ''' Format TaxId to SSS-SS-SSSS
@@ -279,8 +275,7 @@ Public Module StringUtil
     Public Function ShowSsn(ByVal strIn As String) As String
         ' The middle pair comes from positions 3 and 4, so input must be unhyphenated: "123456789"
         ' becomes "123-45-6789". At least five characters are required.
-        Dim strOut As String = strIn.Substring(0, 3) & "-" & strIn.Substring(3, 2) & "-" & strIn.Substring(strIn.Length - 4, 4)
-        Return strOut
+        Return strIn.Substring(0, 3) & "-" & strIn.Substring(3, 2) & "-" & strIn.Substring(strIn.Length - 4, 4)
     End Function
     ''' ---------------------------------------------------
     ''' Remove non alphanumeric for IRS
@@ -357,9 +352,7 @@ Public Module StringUtil
     ''' TrimComma
     ''' ---------------------------------------------------
     Public Function TrimComma(ByVal text As String) As String
-        Dim strReplace As String = ","
-
-        TrimComma = Replace(text, strReplace, "")
+        TrimComma = Replace(text, ",", "")
 
     End Function
     ''' ---------------------------------------------------
@@ -450,23 +443,23 @@ Public Module StringUtil
         ' untouched prefix, e.g. "ab9" leaves "a". Empty input returns "1".
         Dim bRollOver As Boolean
         Dim strChar As String
-        Dim strIn As String
+        Dim result As String
 
-        strIn = ""
+        result = ""
         bRollOver = True
         While bRollOver And Len(inString) > 0
             strChar = Right(inString, 1)
             inString = Left(inString, Len(inString) - 1)
-            strIn = IncChr(strChar, bRollOver) & strIn
+            result = IncChr(strChar, bRollOver) & result
         End While
 
         If bRollOver Then
-            strIn = "1" & strIn
+            result = "1" & result
         Else
-            strIn = inString & strIn
+            result = inString & result
         End If
 
-        IncString = strIn
+        IncString = result
     End Function
 
     ''' /----------------------------------------------------
