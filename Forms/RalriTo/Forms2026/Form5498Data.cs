@@ -10,9 +10,9 @@ using FireFormInterfaces.Forms2026;
 namespace RalriTo.Forms2026
 {
 	/// <summary>
-	/// Form data for one 5498 record. Each string property truncates to a fixed width on set and on
-	/// get, Validate() collects every rule failure into a JSON summary, and ToFieldData() lists the
-	/// values for the printable form.
+	/// Form data for one 5498 record. Each stored string property except specified_asset_codes_
+	/// truncates to a fixed width on set and on get, Validate() collects every rule failure into a
+	/// JSON summary, and ToFieldData() lists the values for the printable form.
 	/// </summary>
 	[FormYear(FormYears.Year2026), FormType("5498"), DataObject, DataOperationClass(typeof(_5498_DatabaseOperations))]
 	public class Form5498Data : IForm5498, IId, IFormValidation, IFireFormPayer, IFireFormPayerContact, IFireFormPayerNames, IFireFormRecipient, IFireFormRecipientBusinessName
@@ -1304,8 +1304,8 @@ public System.Collections.Generic.List<string> StateFilingList()
 					PayerToField("Email"));
 
 			// Each form type has its own wording for the missing-phone message. This record
-			// implements IForm5498, so the check at 1165 is the one that applies here. A form
-			// matching several tests would get one message for each.
+			// implements IForm5498, so the IForm5498 check below is the one that applies here. A
+			// form matching several tests would get one message for each.
 			if (this is I_1099_MISC || this is I_1099_NEC || this is I_1099_B || this is I_1099_DIV || this is I_1099_INT || this is I_1099_R || this is I_1099_G)
 			{
 				ValidateTrue(payer.PhoneNumber.IsEmpty(), "Please enter a valid Payer Telephone no.", PayerToField("PhoneNumber"));

@@ -641,7 +641,8 @@ namespace RalriTo.Forms2026
 				Value = Prev_suff_
 			});
 			// The combined city/state/zip fields are sent alongside the separate city, state and
-			// code fields. Both sets reach the form, and neither is derived from the other here.
+			// code fields. Both sets reach the form; the combined fields are computed from the
+			// separate ones (see W_2C.cs).
 			fields.Add(new FieldDataString()
 			{
 				Name = "Employers_City_State_Zip_#",

@@ -1483,17 +1483,17 @@ using FireFormInterfaces.Forms2026;
 					"Field f 'Employee's previously reported SSN' must be in SSN (xxx-xx-xxxx) or Unknown (xxxxxxxxx) format.",
 						nameof(Employees_prev_SSN_));
 
-			// FV00034 & FV00095: Must be between 20 characters
+			// FV00034 & FV00095: Must be at most 20 characters
 			ValidateTrue(!(Employees_prev_last_.IsEmpty()) && (Employees_prev_last_.Length > 20),
 					"You can only enter up to 20 characters in Field g 'Employee's previously reported last name'.",
 						nameof(Employees_prev_last_));
 
-			// FV00033 & FV00097: Must be between 15 characters
+			// FV00033 & FV00097: Must be at most 15 characters
 			ValidateTrue(!(Prev_Initiat_.IsEmpty()) && (Prev_Initiat_.Length > 15),
 					"You can only enter up to 15 characters in Field g 'Employee's previously reported middle initial'.",
 						nameof(Prev_Initiat_));
 
-			// FV00032 & FV00096: Must be between 15 characters
+			// FV00032 & FV00096: Must be at most 15 characters
 			ValidateTrue(!(Employees_prev_name_.IsEmpty()) && (Employees_prev_name_.Length > 15),
 					"You can only enter up to 15 characters in Field g 'Employee's previously reported first name'.",
 						nameof(Employees_prev_name_));
@@ -1517,7 +1517,7 @@ using FireFormInterfaces.Forms2026;
 			ValidateTrue((Employers_email_.IsEmpty()), "Employer contact email is required.",
 					nameof(Employers_email_));
 
-			// Email must be less than 40 characters
+			// Email must be at most 40 characters
 			ValidateTrue(!(Employers_email_.IsEmpty()) && (Employers_email_.Length > 40), "Employer contact email must be 40 characters or less.",
 					nameof(Employers_email_));
  			}

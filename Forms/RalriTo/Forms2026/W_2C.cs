@@ -185,36 +185,36 @@ public partial class W_2C : IW_2C, IId, IFormValidation, IFireFormPayer, IFireFo
 		var isRecipientValid = true;
 		var payloadParts = new List<string>();
 
-		var allValidators = new HashSet<string>();
+		var allMessages = new HashSet<string>();
 		// Group the messages by the field
-		foreach (var gr in _formErrors.Where(x => x.Failed).GroupBy(x => x.Field, (field, validators) => new { field, validators = validators.ToList() }))
+		foreach (var fieldGroup in _formErrors.Where(x => x.Failed).GroupBy(x => x.Field, (field, validators) => new { field, validators = validators.ToList() }))
 		{
 			// build the message for the form body
 			isValid = false;
-			var fieldValidators = new List<string>();
-			foreach (var validator in gr.validators.Distinct())
+			var fieldMessages = new List<string>();
+			foreach (var validator in fieldGroup.validators.Distinct())
 			{
 				// Duplicate messages on one field are dropped while keeping their first-seen
 				// order, e.g. two "required" results on Employees_SSN_ give "required" once.
-				if (!fieldValidators.Contains(validator.Message)) fieldValidators.Add(validator.Message);
+				if (!fieldMessages.Contains(validator.Message)) fieldMessages.Add(validator.Message);
 				// The set gathers every distinct message across all fields for the summary "form"
 				// entry.
-				allValidators.Add(validator.Message);
+				allMessages.Add(validator.Message);
 			}
-			var allMessagesForField = string.Join("|", fieldValidators);
+			var allMessagesForField = string.Join("|", fieldMessages);
 			// A field can sit in both lists, so one failure can mark both the payer and the
 			// recipient as invalid.
-			if (_payerFields.Contains(gr.field)) isPayerValid = false;
-			if (_recipientFields.Contains(gr.field)) isRecipientValid = false;
-			payloadParts.Add($"\"{gr.field}\":\"{allMessagesForField}\"");
+			if (_payerFields.Contains(fieldGroup.field)) isPayerValid = false;
+			if (_recipientFields.Contains(fieldGroup.field)) isRecipientValid = false;
+			payloadParts.Add($"\"{fieldGroup.field}\":\"{allMessagesForField}\"");
 		}
 
 		if (!isPayerValid) payloadParts.Add($"\"{nameof(isPayerValid)}\":\"false\"");
 		if (!isRecipientValid) payloadParts.Add($"\"{nameof(isRecipientValid)}\":\"false\"");
-		var allAllMessages = string.Join("|", allValidators);
+		var formMessage = string.Join("|", allMessages);
 		// The "form" entry is added only when at least one message exists, so a valid form yields
 		// "{  }".
-		if (allAllMessages.Length > 0) payloadParts.Add($"\"form\":\"{allAllMessages}\"");
+		if (formMessage.Length > 0) payloadParts.Add($"\"form\":\"{formMessage}\"");
 		// Messages are inserted without escaping, so a quote in a message ends up unescaped inside
 		// the payload text.
 		var payload = "{ " + string.Join(", ", payloadParts) + " }";

@@ -10,7 +10,7 @@ using System.Collections.Generic;
 namespace RalriTo.Forms2026
 {
 
-	[FormYear((short)2026)]
+	[FormYear(2026)]
 	[FormType("W-2C")]
 	[DataObject]
 	[DataOperationClass(typeof(W_2C_DatabaseOperations))]

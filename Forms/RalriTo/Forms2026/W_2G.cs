@@ -449,21 +449,21 @@ namespace RalriTo.Forms2026
             foreach (var errorField in errorsByField)
             {
                 isValidForm = false;
-                var validators = new List<string>();
+                var fieldMessages = new List<string>();
                 // The same message can reach a field more than once, for example from two rules
                 // with identical text. The Contains check keeps each message once per field, in
                 // first-seen order.
                 foreach (var item in errorField.validators.Distinct())
                 {
-                    if (!validators.Contains(item.Message))
+                    if (!fieldMessages.Contains(item.Message))
                     {
-                        validators.Add(item.Message);
+                        fieldMessages.Add(item.Message);
                     }
                     // formStatuses is a set, so the form-wide summary lists each distinct message
                     // once across all fields.
                     formStatuses.Add(item.Message);
                 }
-                var message = string.Join("|", validators);
+                var message = string.Join("|", fieldMessages);
                 // A field counts toward the payer or recipient flag only if its name was
                 // registered in the matching set. A field in neither set still fails the form but
                 // raises neither flag.
@@ -718,14 +718,11 @@ namespace RalriTo.Forms2026
 
         private string PayerToField(string payerFieldName)
         {
-            var name = payerFieldName;
-
             return "";
         }
 
         private string RecipientToField(string recipientFieldName)
         {
-            var name = recipientFieldName;
             return "";
         }
 

@@ -12,7 +12,7 @@ using FireFormInterfaces.Forms2026;
 
 namespace RalriTo.Forms2026
 {
-    [FormYear((Int16)2026)]
+    [FormYear(2026)]
     [FormType("W-3C")]
     [DataObject]
     [DataOperationClass(typeof(W_3C_DatabaseOperations))]
@@ -46,10 +46,10 @@ namespace RalriTo.Forms2026
 
         private String _Payer_phone_;
         public String Payer_phone_ {
-            // Every string property cuts its value to a fixed length both when it is set and when
-            // it is read, so the stored value never exceeds that length whatever path wrote it.
-            // Null passes through as null. For example, a 20-character phone becomes its first 14
-            // characters.
+            // Each string property with a backing field cuts its value to a fixed length both when
+            // it is set and when it is read, so the stored value never exceeds that length whatever
+            // path wrote it. Null passes through as null. For example, a 20-character phone becomes
+            // its first 14 characters.
             get => _Payer_phone_?.Truncate( 14 );
             set => _Payer_phone_ = value?.Truncate( 14 );
         }
@@ -305,14 +305,10 @@ namespace RalriTo.Forms2026
 
 
         private String PayerToField( String payerFieldName ) {
-            String fn;
-            fn = $@"{payerFieldName}";
             return "";
         }
 
         private String RecipientToField( String recipientFieldName ) {
-            String fn;
-            fn = $@"{recipientFieldName}";
             return "";
         }
 
@@ -327,11 +323,11 @@ namespace RalriTo.Forms2026
 
             // Payer and recipient checks run only when this instance also implements the matching
             // interface; otherwise they are skipped and only FormValidation runs.
-            if( this is IFireFormPayer pays ) {
-                PayerValidation( pays );
+            if( this is IFireFormPayer payer ) {
+                PayerValidation( payer );
             }
-            if( this is IFireFormRecipient recs ) {
-                RecipientValidation( recs );
+            if( this is IFireFormRecipient recipient ) {
+                RecipientValidation( recipient );
             }
             FormValidation();
 
@@ -339,18 +335,18 @@ namespace RalriTo.Forms2026
             Boolean payerValid = true;
             Boolean recValid = true;
             var resultsList = new List<String>();
-            var validatorsList = new HashSet<String>();
+            var allMessages = new HashSet<String>();
 
             // Only failing results are kept, then grouped by field, so a field that broke three
             // rules yields one entry holding all three messages.
-            var comboErrors = _formErrors
+            var errorsByField = _formErrors
                 .Where( q => !q.IsValid )
                 .GroupBy( q => q.Field, ( key, g ) => new {
                     field = key,
                     validators = g.ToList()
                 } );
 
-            foreach( var item in comboErrors ) {
+            foreach( var item in errorsByField ) {
                 validForm = false;
                 List<String> messageList = new List<String>();
                 // Distinct on the results plus the Contains check keeps each message once per
@@ -361,9 +357,9 @@ namespace RalriTo.Forms2026
                     }
                     // The set gathers every distinct message across all fields; it feeds the
                     // "form" entry built after the loop.
-                    validatorsList.Add( q.Message );
+                    allMessages.Add( q.Message );
                 }
-                String combo = String.Join( "|", messageList );
+                String fieldMessages = String.Join( "|", messageList );
                 // A field can be in both the payer and the recipient sets, in which case one
                 // failure clears both flags.
                 if( _payerFields.Contains( item.field ) ) {
@@ -376,7 +372,7 @@ namespace RalriTo.Forms2026
                 // escaping, so a quote or backslash inside a message would end up in the output
                 // text unchanged. For example, field "City" with two messages gives "City":"This
                 // field is required.|Please enter a valid City.".
-                resultsList.Add( $"\"{item.field}\":\"{combo}\"" );
+                resultsList.Add( $"\"{item.field}\":\"{fieldMessages}\"" );
             }
             if( !payerValid ) {
                 resultsList.Add( $"\"{"isPayerValid"}\":\"{"false"}\"" );
@@ -387,9 +383,9 @@ namespace RalriTo.Forms2026
 
             // For example, messages "A" and "B" spread over any number of fields give
             // "form":"A|B". When nothing failed the string is empty and no "form" key is written.
-            var formList = String.Join( "|", validatorsList );
-            if( formList.Length > 0 ) {
-                resultsList.Add( $"\"{"form"}\":\"{formList}\"" );
+            var formMessages = String.Join( "|", allMessages );
+            if( formMessages.Length > 0 ) {
+                resultsList.Add( $"\"{"form"}\":\"{formMessages}\"" );
             }
 
             // With no errors this yields "{  }", and validForm stays true.
@@ -403,14 +399,14 @@ namespace RalriTo.Forms2026
         void PayerValidation( IFireFormPayer payer ) {
             ValidateTrue( payer.TinNumber.IsEmpty(), "This field is required.", PayerToField( "TinNumber" ) );
 
-            if( this is IFireFormPayerNames pays ) {
+            if( this is IFireFormPayerNames payerNames ) {
                 // A TIN shaped like 12-3456789 counts as an EIN and one shaped like 123-45-6789 as
                 // an SSN. The business name is required for the EIN shape, and also when the TIN
                 // fits neither shape, while the SSN shape needs first and last names instead.
                 ValidateTrue( payer.Name.IsEmpty() && payer.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ), "Payer's business or entity name is required when TIN type is EIN.", PayerToField( "Name" ) );
                 ValidateTrue( payer.Name.IsEmpty() && !payer.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ) && !payer.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Payer's business or entity name is required.", PayerToField( "Name" ) );
-                ValidateTrue( pays.FirstName.IsEmpty() && payer.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Payer's first name is required if TIN type is SSN.", PayerToField( "FirstName" ) );
-                ValidateTrue( pays.LastName.IsEmpty() && payer.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Payer’s last name is required if TIN type is SSN.", PayerToField( "LastName" ) );
+                ValidateTrue( payerNames.FirstName.IsEmpty() && payer.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Payer's first name is required if TIN type is SSN.", PayerToField( "FirstName" ) );
+                ValidateTrue( payerNames.LastName.IsEmpty() && payer.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Payer’s last name is required if TIN type is SSN.", PayerToField( "LastName" ) );
             }
             else {
                 ValidateTrue( payer.Name.IsEmpty(), "Payer's name is required.", PayerToField( "Name" ) );
@@ -489,14 +485,14 @@ namespace RalriTo.Forms2026
 
             ValidateTrue( !recipient.FirstName.IsEmpty() && !recipient.FirstName.IsMatch( @"^[a-zA-Z0-9,.&'\- ]*$|^$" ), "Recipient first name may only contain A-Z, 0-9, hyphens, apostrophes, period, comma, and ampersand.", RecipientToField( "FirstName" ) );
 
-            if( this is IFireFormRecipientBusinessName rbn ) {
-                ValidateTrue( rbn.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ), "Recipient's business or entity name is required when TIN type is EIN.", RecipientToField( "BusinessName" ) );
+            if( this is IFireFormRecipientBusinessName businessRecipient ) {
+                ValidateTrue( businessRecipient.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ), "Recipient's business or entity name is required when TIN type is EIN.", RecipientToField( "BusinessName" ) );
                 ValidateTrue( recipient.FirstName.IsEmpty() && recipient.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Recipient's first name is required if TIN type is SSN.", RecipientToField( "FirstName" ) );
                 ValidateTrue( recipient.LastName.IsEmpty() && recipient.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ), "Recipient's last name is required if TIN type is SSN.", RecipientToField( "LastName" ) );
                 // With a TIN of neither shape, the rule is met by either both personal names or a
                 // business name; when it fails, all three fields are flagged with the same
                 // message.
-                ValidateTrue( rbn.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ) && !recipient.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ), "You must enter either both first and last name or business or entity name.", RecipientToField( "FirstName" ), RecipientToField( "LastName" ), RecipientToField( "BusinessName" ) );
+                ValidateTrue( businessRecipient.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch( @"^\d{3}-\d{2}-\d{4}$" ) && !recipient.TinNumber.IsMatch( @"^\d{2}-\d{7}$" ), "You must enter either both first and last name or business or entity name.", RecipientToField( "FirstName" ), RecipientToField( "LastName" ), RecipientToField( "BusinessName" ) );
             }
             else {
                 // Without a business-name field only the last name is mandatory.

@@ -415,13 +415,13 @@ namespace RalriTo.Forms2026
             
             // The class implements IFireFormPayer and IFireFormRecipient, so both casts always
             // succeed and both validations always run before the form rules.
-            var f1099Pay = this as IFireFormPayer;
-            if (f1099Pay != null)
-                PayerValidation(f1099Pay);
+            var payer = this as IFireFormPayer;
+            if (payer != null)
+                PayerValidation(payer);
 
-            var f1099Rec = this as IFireFormRecipient;
-            if (f1099Rec != null)
-                RecipientValidation(f1099Rec);
+            var recipient = this as IFireFormRecipient;
+            if (recipient != null)
+                RecipientValidation(recipient);
 
             FormValidation();
 
@@ -654,8 +654,7 @@ namespace RalriTo.Forms2026
 
 
             // Forms implementing I_1042_S skip the ZIP format check.
-            var formType = this as I_1042_S;
-            if(formType is null)
+            if(!(this is I_1042_S))
             {
                 // Accepted ZIP forms are 12345, 123456789 and 12345-6789. "1234" and "12345-678"
                 // are rejected.
@@ -773,13 +772,13 @@ namespace RalriTo.Forms2026
 
         // Because the class implements IFireFormRecipientBusinessName, the name rules depend on
         // TIN shape, the same way as for the payer.
-        var bizNamedrec = this as IFireFormRecipientBusinessName;
-        if(bizNamedrec != null)
+        var businessRecipient = this as IFireFormRecipientBusinessName;
+        if(businessRecipient != null)
         {
             ValidateTrue(
-                bizNamedrec.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"),
+                businessRecipient.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"),
                     "Recipient's business or entity name is required when TIN type is EIN.",
-                    RecipientToField(nameof(bizNamedrec.BusinessName)));
+                    RecipientToField(nameof(businessRecipient.BusinessName)));
 
             ValidateTrue(
                  recipient.FirstName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"),
@@ -795,9 +794,9 @@ namespace RalriTo.Forms2026
             // must be present. The error is attached to all three fields, so each one is
             // highlighted.
             ValidateTrue(
-                 bizNamedrec.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$") && !recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"),
+                 businessRecipient.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$") && !recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"),
                     "You must enter either both first and last name or business or entity name.",
-                    RecipientToField(nameof(recipient.FirstName)), RecipientToField(nameof(recipient.LastName)), RecipientToField(nameof(bizNamedrec.BusinessName)));
+                    RecipientToField(nameof(recipient.FirstName)), RecipientToField(nameof(recipient.LastName)), RecipientToField(nameof(businessRecipient.BusinessName)));
         }
         else
         {
@@ -876,8 +875,7 @@ namespace RalriTo.Forms2026
                 "This field is required.",
                 RecipientToField(nameof(recipient.PostalCode)));
 
-        var formType = this as I_1042_S;
-        if (formType is null)
+        if (!(this is I_1042_S))
         {
             // The ZIP format is enforced only when the recipient country is US.
             ValidateTrue(

@@ -135,9 +135,7 @@ namespace RalriTo.Forms2026
         private string PayerToField(string payerFieldName)
         {
             // The mapping is currently one-to-one: the input name is returned as it is.
-            string Payer_Field = new string("");
-            Payer_Field = payerFieldName;
-            return Payer_Field;
+            return payerFieldName;
         }
         /// <summary>
         /// Returns the field name for the recipient since it can be named differently.
@@ -146,11 +144,7 @@ namespace RalriTo.Forms2026
         /// <returns></returns>
         private string RecipientToField(string recipientFieldName)
         {
-           string Recipient_Field = new string("");
-
-            Recipient_Field=recipientFieldName;
-          
-            return Recipient_Field;
+            return recipientFieldName;
         }
 
         /// <summary>
@@ -187,8 +181,8 @@ namespace RalriTo.Forms2026
             HashSet<string> allMessages = new HashSet<string>();
             // Failed results are grouped by field name, so one field that broke several rules
             // yields a single JSON entry whose messages are joined with "|".
-            var groupedFeilds = _formErrors.Where(q => !q.IsValid).GroupBy(q => q.Field, (key, g) => new { field = key, validators = g.ToList() });
-            foreach (var fieldGroup in groupedFeilds)
+            var groupedFields = _formErrors.Where(q => !q.IsValid).GroupBy(q => q.Field, (key, g) => new { field = key, validators = g.ToList() });
+            foreach (var fieldGroup in groupedFields)
             {
                 // Any failed field makes the whole form invalid, whichever section it came from.
                 Valid = false;

@@ -296,7 +296,7 @@ namespace RalriTo.Forms2026
             ValidateTrue(payer.TinNumber.IsEmpty(), "This field is required.", PayerToField("TinNumber"));
             if (this as IFireFormPayerNames != null)
             {
-                var IFPNames = (this as IFireFormPayerNames);
+                var payerNames = (this as IFireFormPayerNames);
                 // The TIN format decides which name is required: "12-3456789" counts as an EIN and
                 // needs a business name, while "123-45-6789" counts as an SSN and needs first and
                 // last names.
@@ -304,8 +304,8 @@ namespace RalriTo.Forms2026
                 // A TIN matching neither pattern, including an empty one, still needs a business
                 // name.
                 ValidateTrue(payer.Name.IsEmpty() && !payer.TinNumber.IsMatch(@"^\d{2}-\d{7}$") && !payer.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Payer\'s business or entity name is required.", PayerToField("Name"));
-                ValidateTrue(IFPNames.FirstName.IsEmpty() && payer.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Payer\'s first name is required if TIN type is SSN.", PayerToField("FirstName"));
-                ValidateTrue(IFPNames.LastName.IsEmpty() && payer.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Payer’s last name is required if TIN type is SSN.", PayerToField("LastName"));
+                ValidateTrue(payerNames.FirstName.IsEmpty() && payer.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Payer\'s first name is required if TIN type is SSN.", PayerToField("FirstName"));
+                ValidateTrue(payerNames.LastName.IsEmpty() && payer.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Payer’s last name is required if TIN type is SSN.", PayerToField("LastName"));
             }
             else
             {
@@ -392,16 +392,16 @@ namespace RalriTo.Forms2026
             ValidateTrue(!recipient.FirstName.IsEmpty() && !recipient.FirstName.IsMatch(@"^[a-zA-Z0-9,.&\'\- ]*$|^$"), "Recipient first name may only contain A-Z, 0-9, hyphens, apostrophes, period, comma, and ampersand.", RecipientToField("FirstName"));
             if (this as IFireFormRecipientBusinessName != null)
             {
-                var IFRBusinessName = (this as IFireFormRecipientBusinessName);
+                var businessRecipient = (this as IFireFormRecipientBusinessName);
                 // Same TIN-driven rule as for the payer: an EIN-shaped TIN needs a business name,
                 // and an SSN-shaped TIN needs first and last names.
-                ValidateTrue(IFRBusinessName.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"), "Recipient's business or entity name is required when TIN type is EIN.", RecipientToField("BusinessName"));
+                ValidateTrue(businessRecipient.BusinessName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"), "Recipient's business or entity name is required when TIN type is EIN.", RecipientToField("BusinessName"));
                 ValidateTrue(recipient.FirstName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Recipient's first name is required if TIN type is SSN.", RecipientToField("FirstName"));
                 ValidateTrue(recipient.LastName.IsEmpty() && recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$"), "Recipient's last name is required if TIN type is SSN.", RecipientToField("LastName"));
                 // With a TIN matching neither pattern, either a business name or both first and
                 // last names must be present. A failure is recorded once for each of the three
                 // fields, so the message shows up under each of them.
-                ValidateTrue(IFRBusinessName.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$") && !recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"), "You must enter either both first and last name or business or entity name.", RecipientToField("FirstName"), RecipientToField("LastName"), RecipientToField("BusinessName"));
+                ValidateTrue(businessRecipient.BusinessName.IsEmpty() && (recipient.FirstName.IsEmpty() || recipient.LastName.IsEmpty()) && !recipient.TinNumber.IsMatch(@"^\d{3}-\d{2}-\d{4}$") && !recipient.TinNumber.IsMatch(@"^\d{2}-\d{7}$"), "You must enter either both first and last name or business or entity name.", RecipientToField("FirstName"), RecipientToField("LastName"), RecipientToField("BusinessName"));
             }
             else
             {
