@@ -1,3 +1,5 @@
+using System.Data;
+
 namespace RalriTo
 {
     public static class StringExtensions
@@ -18,6 +20,26 @@ namespace RalriTo
             {
                 yield return source.GetRange(start, Math.Min(chunkSize, source.Count - start));
             }
+        }
+    }
+
+    public static class TableValueColumns
+    {
+        /// <summary>
+        /// The type of a table-valued parameter's column: decimal or DateTime where the form's property of that name
+        /// holds one, so the server gets the value itself and not text in the user's culture; string otherwise.
+        /// </summary>
+        public static Type ColumnType(Type form, string column)
+        {
+            var type = form.GetProperty(column)?.PropertyType;
+            var valueType = type == null ? null : Nullable.GetUnderlyingType(type) ?? type;
+            return valueType == typeof(decimal) || valueType == typeof(DateTime) ? valueType : typeof(string);
+        }
+
+        /// <summary>Lets a typed column take null, as a string column does: an empty amount or date is stored as DBNull.</summary>
+        public static void NullAsDBNull(object sender, DataColumnChangeEventArgs e)
+        {
+            e.ProposedValue ??= DBNull.Value;
         }
     }
 

@@ -509,11 +509,12 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
     private System.Data.DataTable GetDataIntoTableValue(List<FireFormInterfaces.Forms2026.I_1099_PATR> dataItems)
     {
         var dt = new System.Data.DataTable();
+        dt.ColumnChanging += TableValueColumns.NullAsDBNull;
         var tableColumnNames = GetTableParameterColumnNames("Forms2026", "1099-PATR_tbl");
         HashSet<string> tableColumnNameHashSet = new();
         foreach (var tableColumnName in tableColumnNames)
         {
-            dt.Columns.Add(tableColumnName);
+            dt.Columns.Add(tableColumnName, TableValueColumns.ColumnType(typeof(FireFormInterfaces.Forms2026.I_1099_PATR), tableColumnName));
             tableColumnNameHashSet.Add(tableColumnName);
         }
 
