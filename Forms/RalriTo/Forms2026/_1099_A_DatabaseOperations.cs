@@ -359,10 +359,10 @@ namespace RalriTo.Forms2026
 
             foreach (var item in tableColumns)
             {
-                // Columns are added untyped, as strings, in the table type's own order. Any column
-                // not set below stays DBNull. The first column listed must be "Id", because Id is
-                // always written.
-                table.Columns.Add(item);
+                // Columns are added in the table type's own order; dates and amounts are typed,
+                // the rest are strings. Any column not set below stays DBNull. The first column
+                // listed must be "Id", because Id is always written.
+                table.Columns.Add(item, GetColumnType(item));
                 tableColumnsSet.Add(item);
             }
 
@@ -374,9 +374,8 @@ namespace RalriTo.Forms2026
                 // therefore have an "Id" column, or NewRow indexing throws.
                 row["Id"] = item.Id;
 
-                // Nullable value types are written as DBNull explicitly when empty. Strings and
-                // Date_closing_ are assigned directly, so a null reference leaves the column at
-                // its default DBNull.
+                // Nullable value types are written as DBNull explicitly when empty. Strings are
+                // assigned directly, so a null reference leaves the column at its default DBNull.
                 if (tableColumnsSet.Contains("VOID_"))
                 {
                     if (item.VOID_.HasValue) row["VOID_"] = item.VOID_;
@@ -387,7 +386,7 @@ namespace RalriTo.Forms2026
                     if (item.CORRECTED_.HasValue) row["CORRECTED_"] = item.CORRECTED_;
                     else row["CORRECTED_"] = DBNull.Value;
                 }
-                if (tableColumnsSet.Contains("Date_closing_")) row["Date_closing_"] = item.Date_closing_;
+                if (tableColumnsSet.Contains("Date_closing_")) row["Date_closing_"] = (object)item.Date_closing_ ?? DBNull.Value;
                 if (tableColumnsSet.Contains("Account_number_")) row["Account_number_"] = item.Account_number_;
                 if (tableColumnsSet.Contains("Gross_proceeds_"))
                 {
@@ -435,6 +434,13 @@ namespace RalriTo.Forms2026
             return (table);
         }
 
+
+        private static Type GetColumnType(string columnName)
+        {
+            if (columnName == "Date_closing_") return typeof(DateTime);
+            if (columnName == "Gross_proceeds_" || columnName == "Balance_principal_") return typeof(decimal);
+            return typeof(string);
+        }
 
         delegate void SetSqlParameters(SqlParameterCollection parameters, I_1099_A data);
 
