@@ -531,13 +531,14 @@ public class W_2G_DatabaseOperations : IDatabaseOperations
     private DataTable GetDataIntoTableValue(List<IW_2G> dataItems)
     {
         DataTable dataTable = new();
+        dataTable.ColumnChanging += TableValueColumns.NullAsDBNull;
         List<string> columnNames = GetTableParameterColumnNames("Forms2026", "W-2G_tbl");
         HashSet<string> columnNamesHash = new();
         foreach (string columnName in columnNames)
         {
-            // Columns are added without a type, so each one is a string column. Numbers, dates and
+            // Amounts and dates get typed columns; the others are string columns. Numbers and
             // flags pass through their string form and are converted back by SQL Server.
-            dataTable.Columns.Add(columnName);
+            dataTable.Columns.Add(columnName, TableValueColumns.ColumnType(typeof(IW_2G), columnName));
             columnNamesHash.Add(columnName);
         }
         foreach (IW_2G data in dataItems)
