@@ -12,7 +12,7 @@ Partial Public Class QueryBuilder
 			' The drop and the create run between BEGIN and COMMIT, so other connections do not
 			' see the view missing in between.
 			Return "BEGIN TRANSACTION;
-				DROP VIEW viewForm1094CPerRecipientPerFiler;
+				DROP VIEW IF EXISTS viewForm1094CPerRecipientPerFiler;
 				CREATE VIEW viewForm1094CPerRecipientPerFiler AS
                 SELECT Filer.Id AS COMPFEDID,
                        FilerEntity.EntityName1 AS P_NAME, FilerEntity.EntityName2 AS P_NAME2, FilerEntity.TaxId AS FEDERALID,
@@ -221,7 +221,7 @@ Partial Public Class QueryBuilder
 		If formType <> "W-2" Then
             retVal = retVal & " and frm.IsCorrected = 0 "
         Else 'For W-2 form validate AmtWages from record
-            retVal = retVal & " and (frm.AmtWages NOT NULL OR frm.AmtWages <> '') "
+            retVal = retVal & " and (frm.AmtWages NOT NULL AND frm.AmtWages <> '') "
         End If
         ' An isEfile of 0 or 1 filters on the e-file flag. Any other value lists payers whatever
         ' their flag.
