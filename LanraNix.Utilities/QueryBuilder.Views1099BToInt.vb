@@ -76,8 +76,8 @@ Partial Public Class QueryBuilder
 		' appear. Grouping on IsFinished gives the bare FINISHED column a single value per group.
 		' Printf returns text, so every amount column is a string and needs a CAST before
 		' arithmetic or numeric sorting. CountOfCOMPFEDID counts finished forms, not recipients,
-		' and only where the filer phone is non-NULL. For example, three forms give 3 with a phone
-		' on file and 0 without one. This view has no lkupCountry join, so its totals can include
+		' whether or not the filer has a phone on file. For example, three forms give 3.
+		' This view has no lkupCountry join, so its totals can include
 		' forms that the details view leaves out.
 		Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099bTotals;
@@ -99,7 +99,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(b99.AmtBartering) ) AS Bartering,
                            Printf(" & DecimalString & ", SUM(b99.StateTaxWithheld1) ) AS StateTax1,
                            Printf(" & DecimalString & ", SUM(b99.StateTaxWithheld2) ) AS StateTax2,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID,
+                           COUNT(b99.Id) AS CountOfCOMPFEDID,
                            b99.IsFinished AS FINISHED
                       FROM Filer
                            INNER JOIN
@@ -160,7 +160,7 @@ Partial Public Class QueryBuilder
 	End Function
 	''' <summary>
 	''' Returns a script that replaces IrsForm1099cTotals with summed cancelled-debt amounts per
-	''' filer. The grouping, HAVING filter, text output and phone-dependent count follow the
+	''' filer. The grouping, HAVING filter, text output and form count follow the
 	''' brokerage totals.
 	''' </summary>
 	Public Shared Function ModifyViewTotals1099C() As String
@@ -179,7 +179,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(c99.AmtDebt) ) AS Debt,
                            Printf(" & DecimalString & ", SUM(c99.AmtInterest) ) AS Interest,
                            Printf(" & DecimalString & ", SUM(c99.AmtFairMarket) ) AS FairMarket,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(c99.Id) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -250,8 +250,8 @@ Partial Public Class QueryBuilder
 	''' </summary>
 	Public Shared Function ModifyViewTotals1099Div() As String
 		' The rules match the brokerage totals. The LEFT JOIN rows without a form are removed by
-		' HAVING, every sum is Printf text, and CountOfCOMPFEDID is 0 for a filer whose phone is
-		' NULL. The output column names are shortened, so AmtCashLiquidation becomes Cash and
+		' HAVING, every sum is Printf text, and CountOfCOMPFEDID counts the filer's finished
+		' forms. The output column names are shortened, so AmtCashLiquidation becomes Cash and
 		' AmtNonCashLiquidation becomes NonCash.
 		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099DivTotals;
@@ -268,7 +268,7 @@ Partial Public Class QueryBuilder
                     Printf(" & DecimalString & ", SUM(div.AmtNonCashLiquidation)) AS NonCash, Printf(" & DecimalString & ", SUM(div.AmtExemptInterest)) AS ExemptInterest, 
                     Printf(" & DecimalString & ", SUM(div.AmtBondInterest)) AS BondInterest, Printf(" & DecimalString & ", SUM(div.StateTaxWithheld1)) AS StateTax1, 
                     Printf(" & DecimalString & ", SUM(div.StateTaxWithheld2)) AS StateTax2, 
-                    COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID 
+                    COUNT(div.Id) AS CountOfCOMPFEDID 
                     FROM Filer INNER JOIN Recipient ON Filer.Id = Recipient.FilerId 
                     INNER JOIN BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id 
                     LEFT OUTER JOIN IrsFormData1099Div AS div ON Recipient.Id = div.RecipientId 
@@ -318,7 +318,7 @@ Partial Public Class QueryBuilder
 	''' filer. The view must already exist.
 	''' </summary>
 	Public Shared Function ModifyViewTotals1099G() As String
-		' The grouping, HAVING filter and phone-dependent count follow the brokerage totals. The
+		' The grouping, HAVING filter and form count follow the brokerage totals. The
 		' state columns keep the names StateTaxWithheld1 and StateTaxWithheld2, not the StateTax1
 		' and StateTax2 used by the brokerage and dividend totals.
 		Return "BEGIN TRANSACTION;
@@ -340,7 +340,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(g99.AmtFamilyLeave)) AS FamilyLeave,
                            Printf(" & DecimalString & ", SUM(g99.StateTaxWithheld1)) AS StateTaxWithheld1,
                            Printf(" & DecimalString & ", SUM(g99.StateTaxWithheld2)) AS StateTaxWithheld2,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(g99.Id) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
