@@ -13,9 +13,8 @@ Partial Public Class QueryBuilder
     ''' </summary>
     Public Shared Function ModifyViewTotals1099Int() As String
         ' Every amount column is Printf output and therefore text, so sorting or comparing it
-        ' as a number needs a cast. COUNT(FilerEntity.Phone) counts the joined form rows in
-        ' the group only when the filer phone is not NULL. A filer without a phone shows 0
-        ' however many forms it has. The script opens its own BEGIN, and SQLite does not nest
+        ' as a number needs a cast. COUNT(*) counts the joined form rows in the group. The
+        ' script opens its own BEGIN, and SQLite does not nest
         ' transactions, so it must run on a connection with no transaction already open. DROP
         ' VIEW has no IF EXISTS, so the view must already exist.
         Return "BEGIN TRANSACTION;
@@ -40,7 +39,7 @@ Partial Public Class QueryBuilder
                            Printf(" + DecimalString + ", SUM(int99.BondPremiumOnTaxExempt) ) AS TaxExemptBond,
                            Printf(" + DecimalString + ", SUM(int99.StateTaxWithheld1) ) AS StateTax1,
                            Printf(" + DecimalString + ", SUM(int99.StateTaxWithheld2) ) AS StateTax2,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -153,7 +152,7 @@ Partial Public Class QueryBuilder
                            Printf(" + DecimalString + ", SUM(Misc.AmtTaxWithheldState02)) AS STATETX2,
                            Printf(" + DecimalString + ", SUM(Misc.AmtIncomeState01)) AS STATEINC1,
                            Printf(" + DecimalString + ", SUM(Misc.AmtIncomeState02)) AS STATEINC2,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -228,8 +227,8 @@ Partial Public Class QueryBuilder
 
     ''' <summary>
     ''' Builds the script that replaces the 1099-NEC totals view, one row per filer with
-    ''' finished forms. Amounts are text from Printf. CountOfCOMPFEDID counts form rows only
-    ''' when the filer phone is not NULL, as in the INT totals view.
+    ''' finished forms. Amounts are text from Printf. CountOfCOMPFEDID counts the grouped
+    ''' form rows, as in the INT totals view.
     ''' </summary>
     Public Shared Function ModifyViewTotals1099Nec() As String
         Return "BEGIN TRANSACTION;
@@ -249,7 +248,7 @@ Partial Public Class QueryBuilder
                            Printf(" + DecimalString + ", SUM(Nec.AmtTaxWithheldState02) ) AS STATETX2,
                            Printf(" + DecimalString + ", SUM(Nec.AmtIncomeState01) ) AS STATEINC1,
                            Printf(" + DecimalString + ", SUM(Nec.AmtIncomeState02) ) AS STATEINC2,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -337,7 +336,7 @@ Partial Public Class QueryBuilder
                             Printf(" + DecimalString + ", SUM(Patr.AmtAdjustment)) AS Adjustment, 
                             Printf(" + DecimalString + ", SUM(Patr.AmtOtherCredits)) AS OtherCredits, 
                             Printf(" + DecimalString + ", SUM(Patr.AmtNonqualified)) AS AmtNonqualified, 
-                            COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                            COUNT(*) AS CountOfCOMPFEDID
                     FROM Filer INNER JOIN
                              Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                              BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
