@@ -74,7 +74,7 @@ Public Module StringUtil
 
         Dim strWork As String = ""
 
-        If length <= 1 Then Return strWork
+        If length < 1 Then Return strWork
 
         strWork = value.Substring(value.Length - length)
 
@@ -188,9 +188,9 @@ Public Module StringUtil
     ''' ---------------------------------------------------
     Public Function CorrectFormatSsn(ByVal strIn As String) As String
         ' To fix problem with ssn changing to day of month after upgrade from SQLite vs Access
-        Dim retSsn As String = String.Empty
+        Dim retSsn As String = strIn
         Dim newDel As String = "-"
-        Dim oldDel As String = ""
+        Dim oldDel As String = If(InStr(strIn, "/") > 0, "/", If(InStr(strIn, ".") > 0, ".", ""))
 
         CorrectFormatSsn = strIn
 
