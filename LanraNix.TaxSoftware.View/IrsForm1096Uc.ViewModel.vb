@@ -150,11 +150,13 @@ Partial Public Class IrsForm1096Uc
             ' Added additional contact phone number
             If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm
             ' A Boolean column reads back as "True" or "False". Only one of the two tax ID fields
-            ' is filled here; the other keeps whatever it held.
+            ' is filled here; the other is cleared.
             If DtFiler.Rows(0)("IsTaxIdSSN").ToString = "True" Then
                 txtSSN.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
+                txtTaxpayerNo.Text = String.Empty
             Else
                 txtTaxpayerNo.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
+                txtSSN.Text = String.Empty
             End If
             Vm.CurrRecipientVm.ParentFilerVm.Phone.Number = DtFiler.Rows(0)("Phone").ToString
             txtPhone.Text = DtFiler.Rows(0)("Phone").ToString
@@ -256,12 +258,11 @@ Partial Public Class IrsForm1096Uc
             If DtTax.Rows.Count > 0 Then
                 formDetail.btnSave.Enabled = True
                 If DtTax.Rows.Count > 1 Then
-                    ' Only the first two rows are summed; any further rows are ignored. CInt
-                    ' rounds to the nearest whole number, ties to even, so 1200.40 + 300.35 gives
-                    ' 1501.
+                    ' Only the first two rows are summed; any further rows are ignored. The form
+                    ' count goes through CInt; the amounts keep their cents.
                     Dim totalform As Integer = CInt(DtTax.Rows(0)("totalForms") + DtTax.Rows(1)("totalForms"))
-                    Dim totalFedTaxWithheld As integer = CInt(DtTax.Rows(0)("FederalIncomeTaxWithheld") + DtTax.Rows(1)("FederalIncomeTaxWithheld"))
-                    Dim totalAmount As Integer = CInt(DtTax.Rows(0)("TotalAmount") + DtTax.Rows(1)("TotalAmount"))
+                    Dim totalFedTaxWithheld As Decimal = CDec(DtTax.Rows(0)("FederalIncomeTaxWithheld") + DtTax.Rows(1)("FederalIncomeTaxWithheld"))
+                    Dim totalAmount As Decimal = CDec(DtTax.Rows(0)("TotalAmount") + DtTax.Rows(1)("TotalAmount"))
                     txtTotalForm.Text = totalform
                     txtFederal.Text = totalFedTaxWithheld
                     txtTotalAmout.Text = totalAmount
