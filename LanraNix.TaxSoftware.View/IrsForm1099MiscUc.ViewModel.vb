@@ -94,8 +94,10 @@ Partial Public Class IrsForm1099MiscUc
         Else
             If errors.Count = 0 Then
                 errors = Vm.UpdateTaxData()
-                ' Cleared after the UpdateTaxData call even if it returns errors.
-                BChange = False
+                ' Cleared after the UpdateTaxData call only when it returns no errors.
+                If errors Is Nothing OrElse errors.Count = 0 Then
+                    BChange = False
+                End If
             End If
             Return errors
         End If
@@ -154,10 +156,10 @@ Partial Public Class IrsForm1099MiscUc
         If Not String.IsNullOrEmpty(lbId.Text) Then _
             Vm.RecipientId = CInt(lbId.Text)
         Vm.AccountNumber = txtAccountNumber.Text.ToUpper.Trim()
-        ' Rents, Royalties and OtherIncome are copied as typed, without TrimCommaSeparator.
-        Vm.Rents = txtRents.Text
-        Vm.Royalties = txtRoyalties.Text
-        Vm.OtherIncome = txtOtherIncome.Text
+        ' Rents, Royalties and OtherIncome are copied through TrimCommaSeparator like the other amounts.
+        Vm.Rents = ValidationList.TrimCommaSeparator(txtRents.Text)
+        Vm.Royalties = ValidationList.TrimCommaSeparator(txtRoyalties.Text)
+        Vm.OtherIncome = ValidationList.TrimCommaSeparator(txtOtherIncome.Text)
         Vm.CropInsuranceProceeds = ValidationList.TrimCommaSeparator(txtCropInsuranceProceeds.Text)
         Vm.FederalTaxWithheld = ValidationList.TrimCommaSeparator(txtFederalTaxWithheld.Text)
         Vm.FishingBoatProceeds = ValidationList.TrimCommaSeparator(txtFishingBoatProceeds.Text)
