@@ -13,8 +13,8 @@ Partial Public Class QueryBuilder
         ' separate groups, and HAVING keeps only the finished one. Recipients with no 1099-B row
         ' join to a NULL IsFinished and are dropped too, so the LEFT OUTER JOIN acts like an inner
         ' join here. printf returns text, so every amount column comes back as a string formatted
-        ' by DecimalString, not as a number. CountOfCOMPFEDID counts joined form rows whose filer
-        ' Phone is not NULL; it does not count distinct tax IDs.
+        ' by DecimalString, not as a number. CountOfCOMPFEDID counts the joined form rows; it does
+        ' not count distinct tax IDs.
         Return "BEGIN TRANSACTION;
 			DROP VIEW IrsForm1099bTotals;
             CREATE VIEW IrsForm1099bTotals AS
@@ -29,7 +29,7 @@ Partial Public Class QueryBuilder
                          Printf(" & DecimalString & ", SUM(b99.AmtAggregateProfit)) AS AggregateProfit, 
                          Printf(" & DecimalString & ", SUM(b99.AmtBartering)) AS Bartering, 
                          Printf(" & DecimalString & ", SUM(b99.StateTaxWithheld1)) AS StateTax1, Printf(" & DecimalString & ", SUM(b99.StateTaxWithheld2)) AS StateTax2, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM            Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -78,7 +78,7 @@ Partial Public Class QueryBuilder
                     FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                     Printf(" & DecimalString & ", SUM(c99.AmtDebt)) AS Debt, Printf(" & DecimalString & ", SUM(c99.AmtInterest)) AS Interest, 
                     Printf(" & DecimalString & ", SUM(c99.AmtFairMarket)) AS FairMarket, 
-                    COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                    COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -177,7 +177,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(g99.AmtMarketGain)) AS MarketGain, Printf(" & DecimalString & ", SUM(g99.AmtFamilyLeave)) AS FamilyLeave, 
                         Printf(" & DecimalString & ", SUM(g99.StateTaxWithheld1)) AS StateTaxWithheld1, 
                         Printf(" & DecimalString & ", SUM(g99.StateTaxWithheld2)) AS StateTaxWithheld2, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -319,7 +319,7 @@ Partial Public Class QueryBuilder
                  Printf(" & DecimalString & ", SUM(int99.MarketDiscount)) AS Market, Printf(" & DecimalString & ", SUM(int99.BondPremium)) AS BondPremium, 
                  Printf(" & DecimalString & ", SUM(int99.BondPremiumOnTreasury)) AS Treasury, Printf(" & DecimalString & ", SUM(int99.BondPremiumOnTaxExempt)) AS TaxExemptBond, 
                  Printf(" & DecimalString & ", SUM(int99.StateTaxWithheld1)) AS StateTax1, Printf(" & DecimalString & ", SUM(int99.StateTaxWithheld2)) AS StateTax2, 
-                 COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                 COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN

@@ -146,7 +146,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(r99.LocalTaxWithheld2)) AS LocalTax2, 
                         Printf(" & DecimalString & ", SUM(r99.LocalDistribution1)) AS LocalDistrib1, 
                         Printf(" & DecimalString & ", SUM(r99.LocalDistribution2)) AS LocalDistrib2, 
-                        COUNT(FilerEntity.Phone) AS FormCount
+                        COUNT(*) AS FormCount
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -304,8 +304,7 @@ Partial Public Class QueryBuilder
     ''' <returns>SQL string</returns>
     Public Shared Function ModifyView5498Totals() As String
         ' This follows the same rule as the 1099R view. Only finished forms survive the HAVING
-        ' filter, and recipients without a 5498 are dropped. CountOfCOMPFEDID counts rows where
-        ' the filer Phone is not NULL.
+        ' filter, and recipients without a 5498 are dropped. CountOfCOMPFEDID counts the form rows.
         Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm5498Totals;
                 CREATE VIEW IrsForm5498Totals AS
@@ -320,7 +319,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(f5498.AmtSIMPLE)) AS AmtSIMPLE, Printf(" & DecimalString & ", SUM(f5498.AmtRothIRA)) AS RothIRA, 
                         Printf(" & DecimalString & ", SUM(f5498.AmtRMD)) AS AmtRMD, Printf(" & DecimalString & ", SUM(f5498.AmtPostponed)) AS Postponed, 
                         Printf(" & DecimalString & ", SUM(f5498.AmtRepayments)) AS Repayments, 
-                        Printf(" & DecimalString & ", SUM(f5498.AmtAssetFairMarket)) AS AssetFairMarket, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        Printf(" & DecimalString & ", SUM(f5498.AmtAssetFairMarket)) AS AssetFairMarket, COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -366,8 +365,8 @@ Partial Public Class QueryBuilder
     ''' <returns>SQL string</returns>
     Public Shared Function ModifyViewW2GTotals() As String
         ' Only finished W-2G forms are kept. SQLite table names are case-insensitive, so
-        ' IrsFormDataW2g here is the same table as IrsFormDataW2G. CountOfCOMPFEDID counts rows
-        ' where the filer Phone is not NULL.
+        ' IrsFormDataW2g here is the same table as IrsFormDataW2G. CountOfCOMPFEDID counts the form
+        ' rows.
         Return "BEGIN TRANSACTION;
 				DROP VIEW IrsFormW2gTotals;
                 CREATE VIEW IrsFormW2gTotals AS
@@ -380,7 +379,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(w2g.StateTaxWithheld)) AS StateTaxWithheld, 
                         Printf(" & DecimalString & ", SUM(w2g.LocalWinnings)) AS LocalWinnings, 
                         Printf(" & DecimalString & ", SUM(w2g.LocalTaxWithheld)) AS LocalTaxWithheld, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN

@@ -250,9 +250,7 @@ Partial Public Class QueryBuilder
         ' groups. HAVING keeps only the finished ones, so recipients without a form, whose left
         ' join gives NULL, drop out. The money columns are Printf text, not numbers, so they sort
         ' and compare as strings. A NULL NumberOfMortgage counts as 1; for example, forms with 2,
-        ' NULL and 1 add up to 4. CountOfCOMPFEDID counts the joined form rows only while the
-        ' filer's Phone is non-NULL, because that same value repeats on every row of the group;
-        ' with no phone it is 0.
+        ' NULL and 1 add up to 4. CountOfCOMPFEDID counts the joined form rows.
         Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1098Totals;
                 CREATE VIEW IrsForm1098Totals AS
@@ -264,7 +262,7 @@ Partial Public Class QueryBuilder
                        Printf(" & DecimalString & ", SUM(t1098.AmtInsurance)) AS INSURANCE,
                        Printf(" & DecimalString & ", SUM(t1098.AmtPointPaid)) AS POINTPAID,
                        SUM(IfNull(t1098.NumberOfMortgage, 1)) AS NumberMortgage,
-                       COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                       COUNT(*) AS CountOfCOMPFEDID
                     FROM Filer
                        INNER JOIN
                        Recipient ON Filer.Id = Recipient.FilerId
@@ -320,14 +318,14 @@ Partial Public Class QueryBuilder
     End Function
     Public Shared Function ModifyViewTotals1098E() As String
         ' Same grouping as the 1098 totals. Only filers with finished 1098-E forms remain,
-        ' INTEREST is formatted text, and CountOfCOMPFEDID is 0 when the filer has no phone.
+        ' INTEREST is formatted text, and CountOfCOMPFEDID counts the forms.
         Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1098eTotals;
                 CREATE VIEW IrsForm1098eTotals AS
                     SELECT Filer.Id, FilerEntity.PersNameFirst || ' ' || FilerEntity.PersNameLast AS P_NAME, 
                        FilerEntity.EntityName1 AS P_NAME2, FilerEntity.CompOfficeCode AS Location, t1098.IsFinished AS FINISHED, FilerEntity.TaxId AS FEDERALID,
                        Printf(" & DecimalString & ", SUM(t1098.AmtLoanInterest)) AS INTEREST,
-                       COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                       COUNT(*) AS CountOfCOMPFEDID
                     FROM Filer
                        INNER JOIN
                        Recipient ON Filer.Id = Recipient.FilerId
@@ -387,7 +385,7 @@ Partial Public Class QueryBuilder
     Public Shared Function ModifyViewTotals1098T() As String
         ' Each total is the Printf text of a SUM over finished 1098-T forms only. Grouping by
         ' IsFinished together with the HAVING clause removes unfinished and missing forms.
-        ' CountOfCOMPFEDID counts rows only while the filer's Phone is non-NULL.
+        ' CountOfCOMPFEDID counts the form rows.
         Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1098tTotals;
                 CREATE VIEW IrsForm1098tTotals AS
@@ -403,7 +401,7 @@ Partial Public Class QueryBuilder
                    Printf(" & DecimalString & ", SUM(t1098t.AmtGrants) ) AS Grants,
                    Printf(" & DecimalString & ", SUM(t1098t.AmtAdjustPriorYear) ) AS AdjustPriorYear,
                    Printf(" & DecimalString & ", SUM(t1098t.AmtRefund) ) AS Refunds,
-                   COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                   COUNT(*) AS CountOfCOMPFEDID
                   FROM Filer
                        INNER JOIN
                        Recipient ON Filer.Id = Recipient.FilerId
@@ -459,8 +457,8 @@ Partial Public Class QueryBuilder
     End Function
     Public Shared Function ModifyViewTotals1099A() As String
         ' Balance and FairMarket are Printf text of sums over finished 1099-A forms. The HAVING
-        ' clause removes unfinished forms and recipients without a form. CountOfCOMPFEDID is 0
-        ' whenever the filer's Phone is NULL.
+        ' clause removes unfinished forms and recipients without a form. CountOfCOMPFEDID counts
+        ' the forms.
         Return "BEGIN TRANSACTION;
 			    DROP VIEW IrsForm1099aTotals;
                 CREATE VIEW IrsForm1099aTotals AS
@@ -472,7 +470,7 @@ Partial Public Class QueryBuilder
                            a99.IsFinished AS FINISHED,
                            Printf(" & DecimalString & ", SUM(a99.AmtBalance)) AS Balance,
                            Printf(" & DecimalString & ", SUM(a99.AmtFairMarket)) AS FairMarket,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId

@@ -18,10 +18,9 @@ Partial Public Class QueryBuilder
 		' get a NULL IsFinished and are also dropped by HAVING, so the LEFT JOIN adds no rows. The
 		' filer name and location columns are not grouped, but they come from the single
 		' FilerEntity behind each Filer.Id, so they are constant within a group. FormCount counts
-		' joined rows whose filer Phone is not NULL. A filer with three finished forms and a phone
-		' gets 3; the same filer with a NULL phone gets 0. Printf returns text, so the amount
-		' columns sort and compare as strings. DROP VIEW has no IF EXISTS, so the view must
-		' already exist or that statement errors.
+		' the joined form rows, so a filer with three finished forms gets 3. Printf returns text,
+		' so the amount columns sort and compare as strings. DROP VIEW has no IF EXISTS, so the
+		' view must already exist or that statement errors.
 		' This only returns the script; the caller runs it. The drop and the re-create take effect
 		' together only when the whole batch reaches COMMIT.
 		Return "BEGIN TRANSACTION;
@@ -51,7 +50,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(r99.LocalTaxWithheld2)) AS LocalTax2,
                            Printf(" & DecimalString & ", SUM(r99.LocalDistribution1)) AS LocalDistrib1,
                            Printf(" & DecimalString & ", SUM(r99.LocalDistribution2)) AS LocalDistrib2,
-                           COUNT(FilerEntity.Phone) AS FormCount
+                           COUNT(*) AS FormCount
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -136,7 +135,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(s99.AmtDigitalProceeds) ) AS DigitalProceeds,
                            Printf(" & DecimalString & ", SUM(s99.AmtRealEstateTax) ) AS RealEstate,
                            Printf(" & Decimal10String & ", SUM(s99.DigitalAssetNumber) ) AS DigitalAssetNumber,
-                           COUNT(FilerEntity.Phone) AS FormCount
+                           COUNT(*) AS FormCount
                       FROM Filer
                            INNER JOIN Recipient ON Filer.Id = Recipient.FilerId
                            INNER JOIN BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id
@@ -209,8 +208,8 @@ Partial Public Class QueryBuilder
 	Public Shared Function ModifyViewTotals5498() As String
 		' Builds one row per filer with finished 5498 forms, using the same grouping and HAVING
 		' rules as the 1099-R totals. Here the count column is named CountOfCOMPFEDID, not
-		' FormCount, and anything reading it by name depends on that. It still counts rows whose
-		' filer Phone is not NULL.
+		' FormCount, and anything reading it by name depends on that. It still counts the form
+		' rows.
 		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm5498Totals;;
                 CREATE VIEW IrsForm5498Totals AS
@@ -231,7 +230,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(f5498.AmtPostponed) ) AS Postponed,
                            Printf(" & DecimalString & ", SUM(f5498.AmtRepayments) ) AS Repayments,
                            Printf(" & DecimalString & ", SUM(f5498.AmtAssetFairMarket) ) AS AssetFairMarket,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
@@ -302,7 +301,7 @@ Partial Public Class QueryBuilder
 	Public Shared Function ModifyViewTotalsW2G() As String
 		' Builds one row per filer with finished W-2G forms, using the same grouping, HAVING and
 		' text-formatted sums as the other totals views. The count column is CountOfCOMPFEDID,
-		' counted over rows with a non-NULL filer Phone.
+		' counted over the form rows.
 		Return "BEGIN TRANSACTION;
 				DROP VIEW IrsFormW2gTotals;;
                 CREATE VIEW IrsFormW2gTotals AS
@@ -319,7 +318,7 @@ Partial Public Class QueryBuilder
                            Printf(" & DecimalString & ", SUM(w2g.StateTaxWithheld) ) AS StateTaxWithheld,
                            Printf(" & DecimalString & ", SUM(w2g.LocalWinnings) ) AS LocalWinnings,
                            Printf(" & DecimalString & ", SUM(w2g.LocalTaxWithheld) ) AS LocalTaxWithheld,
-                           COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                           COUNT(*) AS CountOfCOMPFEDID
                       FROM Filer
                            INNER JOIN
                            Recipient ON Filer.Id = Recipient.FilerId
