@@ -185,7 +185,7 @@ Partial Public Class IrsForm1096Uc
 
     ''' <summary>
     ''' Validation errors come back before any update. Otherwise UpdateTaxData's result is returned
-    ''' and the dirty flag is cleared whatever that result holds.
+    ''' and the dirty flag is cleared when that result holds no errors.
     ''' </summary>
     Public Function Save() As Dictionary(Of String, String)
         'Save
@@ -201,7 +201,7 @@ Partial Public Class IrsForm1096Uc
             ' Update data only checkbox changes
             validResult = Vm.UpdateTaxData(_selectedFormType)
             'All data are saved successfully.
-            BChange = False
+            If validResult.Count = 0 Then BChange = False
             ' Return empty collection
             Return validResult
         End If

@@ -131,9 +131,9 @@ Partial Public Class IrsForm1099Suc
             Return result
         End If
         If result.Count = 0 Then result = Vm.UpdateTaxData
-        ' The changed flag is only cleared once the data has gone through UpdateTaxData. A failed
-        ' validation leaves the edits marked as unsaved.
-        BChange = False
+        ' The changed flag is only cleared once UpdateTaxData has stored the data. A failed
+        ' validation or update leaves the edits marked as unsaved.
+        If result.Count = 0 Then BChange = False
         Return result
 
     End Function
