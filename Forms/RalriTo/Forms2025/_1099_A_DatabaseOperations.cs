@@ -387,10 +387,11 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 	private DataTable GetDataIntoTableValue(List<I_1099_A> dataItems)
 	{
 		DataTable dataTable = new DataTable();
+		dataTable.ColumnChanging += TableValueColumns.NullAsDBNull;
 
-		// Columns are added by name only, so each one holds strings. Assigned values are converted
-		// to strings on assignment, and the server then converts them to the table type's column
-		// types.
+		// Amounts and dates get typed columns, so the server gets their values and not text in the
+		// user's culture. The other columns hold strings, and the server converts them to the table
+		// type's column types.
 		List<string> availableColumns = GetTableParameterColumnNames("Forms2025", "1099-A_tbl");
 		HashSet<string> availableColumnSet = new();
 		foreach (string col in availableColumns)
@@ -398,7 +399,7 @@ public class _1099_A_DatabaseOperations : IDatabaseOperations
 			// SQL Server matches a structured parameter's columns to the table type by position,
 			// not by name. The DataTable must therefore keep the column_id order returned by the
 			// lookup. The names only decide which fields receive a value.
-			dataTable.Columns.Add(col);
+			dataTable.Columns.Add(col, TableValueColumns.ColumnType(typeof(I_1099_A), col));
 			availableColumnSet.Add(col);
 		}
 

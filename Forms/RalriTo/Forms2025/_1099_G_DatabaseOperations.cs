@@ -497,19 +497,20 @@ namespace RalriTo.Forms2025
             return result;
         }
         /// <summary>
-        /// Columns are added untyped as strings and SQL Server converts each value to the table
-        /// type's column type; a value that cannot convert fails the whole command.
+        /// Amounts and dates go in typed columns, the rest as strings that SQL Server converts to the
+        /// table type's column type; a value that cannot convert fails the whole command.
         /// </summary>
         private DataTable GetDataIntoTableValue(List<I_1099_G> dataItems)
         {
             DataTable dataTable = new DataTable();
+            dataTable.ColumnChanging += TableValueColumns.NullAsDBNull;
             List<string> tableColumns = GetTableParameterColumnNames("Forms2025", "1099-G_tbl");
             HashSet<string> propNames = new HashSet<string>();
             foreach (string column in tableColumns)
             {
                 // The DataTable takes its column order from the table type's column_id order, so
                 // it lines up with the structured parameter by position.
-                dataTable.Columns.Add(column);
+                dataTable.Columns.Add(column, TableValueColumns.ColumnType(typeof(I_1099_G), column));
                 propNames.Add(column);
             }
             foreach (var dataItem in dataItems)

@@ -480,14 +480,15 @@ namespace RalriTo.Forms2025
 		private DataTable GetDataIntoTableValue(List<IForm> dataItems)
 		{
 			// DataTable columns are added in the order the type's columns come back, sorted by
-			// column_id, because a table-valued parameter is matched by position. Columns are
-			// created untyped, and any not set below stay null.
+			// column_id, because a table-valued parameter is matched by position. Amounts and
+			// dates get typed columns, the rest strings, and any not set below stay null.
 			var dataTable = new DataTable();
+			dataTable.ColumnChanging += TableValueColumns.NullAsDBNull;
 			var dbColumns = GetTableParameterColumnNames("Forms2025", "5498_tbl");
 
 			var dbColumnTable = new HashSet<string>();
 			foreach(var item in dbColumns) {
-				dataTable.Columns.Add(item);
+				dataTable.Columns.Add(item, TableValueColumns.ColumnType(typeof(IForm), item));
 				dbColumnTable.Add(item);
 			}
 			foreach(var dataItem in dataItems) {

@@ -593,17 +593,18 @@ namespace RalriTo.Forms2026
         private DataTable GetDataIntoTableValue(List<IW_2C> dataItems)
         {
             var dataTable = new DataTable();
+            dataTable.ColumnChanging += TableValueColumns.NullAsDBNull;
 
             // Get the column names for the table type assume all columns are needed
             var colNames = GetTableParameterColumnNames("Forms2026", "W-2C_tbl");
             var colNameHash = new HashSet<string>();
 
-            // Columns are added without a type, so each DataColumn defaults to string. Numbers,
-            // booleans and nulls stored here are converted when the parameter is sent to the
+            // Amounts and dates get typed columns; the others default to string. Numbers,
+            // booleans and nulls stored as text are converted when the parameter is sent to the
             // server.
             foreach (var col in colNames)
             {
-                dataTable.Columns.Add(col);
+                dataTable.Columns.Add(col, TableValueColumns.ColumnType(typeof(IW_2C), col));
                 colNameHash.Add(col);
             }
 

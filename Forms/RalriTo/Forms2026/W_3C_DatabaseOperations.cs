@@ -574,13 +574,14 @@ namespace RalriTo.Forms2026
         private DataTable GetDataIntoTableValue(List<IW_3C> dataItems)
         {
             DataTable tbl = new DataTable();
+            tbl.ColumnChanging += TableValueColumns.NullAsDBNull;
             List<string> columnNames = GetTableParameterColumnNames("Forms2026", "W-3C_tbl");
             HashSet<string> columnNameSet = new HashSet<string>();
             foreach (string columnName in columnNames)
             {
-                // Columns are added without a data type, so the DataTable types them as string.
-                // The values set below are converted to string when they are stored in the row.
-                tbl.Columns.Add(columnName);
+                // Amounts and dates get typed columns; the DataTable types the others as string,
+                // and their values are converted to string when they are stored in the row.
+                tbl.Columns.Add(columnName, TableValueColumns.ColumnType(typeof(IW_3C), columnName));
                 columnNameSet.Add(columnName);
             }
 

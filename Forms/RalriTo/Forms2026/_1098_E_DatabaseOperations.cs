@@ -481,19 +481,20 @@ namespace RalriTo.Forms2026
         }
 
         /// <summary>
-        /// Builds the table-valued parameter. Columns are created untyped, in the table type's
-        /// order, and the server converts the values. Every type column exists in the table even
+        /// Builds the table-valued parameter. Columns are created in the table type's order, typed
+        /// for amounts and dates and strings otherwise, and the server converts the values. Every type column exists in the table even
         /// when no value is set, so unset columns go as NULL.
         /// </summary>
         private DataTable GetDataIntoTableValue(List<FireFormInterfaces.Forms2026.I_1098_E> dataItems)
         {
             var rowTable = new DataTable();
+            rowTable.ColumnChanging += TableValueColumns.NullAsDBNull;
             var tableParameterColumns = GetTableParameterColumnNames("Forms2026", "1098-E_tbl");
             HashSet<string> tableParameterColumnsHash = new HashSet<string>();
 
             foreach (var col in tableParameterColumns)
             {
-                rowTable.Columns.Add(col);
+                rowTable.Columns.Add(col, TableValueColumns.ColumnType(typeof(FireFormInterfaces.Forms2026.I_1098_E), col));
                 tableParameterColumnsHash.Add(col);
             }
             foreach (var dataObj in dataItems)

@@ -718,6 +718,7 @@ namespace RalriTo.Forms2026
 		private DataTable GetDataIntoTableValue(List<IForm5498> dataItems)
 		{
 			DataTable table = new DataTable();
+			table.ColumnChanging += TableValueColumns.NullAsDBNull;
 
 			// Get Table Column List using a function call to GetTableParameterColumnNames
 			List<string> columnNames = GetTableParameterColumnNames("Forms2026", "5498_tbl");
@@ -726,9 +727,9 @@ namespace RalriTo.Forms2026
 
 			foreach (string columnName in columnNames)
 			{
-				// Columns added by name only have type string. The values are held as text in the
-				// DataTable and converted when they are sent to the table type.
-				table.Columns.Add(columnName);
+				// Amounts and dates get typed columns, the others type string. Their values are held
+				// as text in the DataTable and converted when they are sent to the table type.
+				table.Columns.Add(columnName, TableValueColumns.ColumnType(typeof(IForm5498), columnName));
 
 				columnHash.Add(columnName);
 			}
