@@ -3,6 +3,7 @@
 // declared type of its column, and the SQL reads that table where it names the parameter; the T-SQL forms
 // "UPDATE a SET … FROM t a INNER JOIN s b ON …" and "DELETE a FROM t a INNER JOIN s b ON …" are written the way
 // SQLite says the same thing; any other SQL runs as it is.
+using System.Globalization;
 using System.Text.RegularExpressions;
 using Microsoft.Data.Sqlite;
 
@@ -143,7 +144,7 @@ namespace System.Data.SqlClient
             {
                 // Columns are matched by position, as SQL Server matches the columns of a table-valued parameter.
                 for (int i = 0; i < columns.Count; i++)
-                    values[i].Value = SqlTypes.ToColumnValue(row[i], columns[i].DeclaredType, columns[i].Name, data.Locale);
+                    values[i].Value = SqlTypes.ToColumnValue(row[i], columns[i].DeclaredType, columns[i].Name, CultureInfo.InvariantCulture);
                 insert.ExecuteNonQuery();
             }
         }

@@ -78,7 +78,7 @@ namespace System.Data.SqlClient
 
         /// <summary>
         /// Converts a value of a table-valued parameter to the declared type of its column, as SQL Server does when it
-        /// receives the rows; strings are read in the culture of the DataTable that holds them.
+        /// receives the rows; strings are read in the given culture, since the server does not know the client's.
         /// </summary>
         internal static object ToColumnValue(object value, string declaredType, string column, CultureInfo culture)
         {

@@ -1,5 +1,6 @@
 using System.Data;
 using System.Data.SqlClient;
+using System.Globalization;
 using System.Reflection;
 using FireFormInterfaces;
 using FormHost;
@@ -100,6 +101,39 @@ namespace Forms.Tests
 
             Assert.True(DatabaseCommands.Execute("delete", dataClass, new List<object> { Record(dataClass, 1, 0) }, _database).Success);
             Assert.Equal(Json(new[] { Record(dataClass, 1, 0), changed[0] }), Json(Select(dataClass, 1, 2)));
+        }
+
+        /// <summary>
+        /// Amounts and dates go to the server as it reads them, also where the user's culture writes
+        /// decimal commas and day-first dates.
+        /// </summary>
+        [Theory]
+        [InlineData("1099-PATR", 2026)]
+        [InlineData("5498", 2026)]
+        [InlineData("1099-G", 2025)]
+        [InlineData("1099-A", 2026)]
+        [InlineData("1098-E", 2026)]
+        [InlineData("W-3C", 2026)]
+        [InlineData("W-2G", 2026)]
+        [InlineData("W-2C", 2026)]
+        [InlineData("5498", 2025)]
+        [InlineData("1099-A", 2025)]
+        [InlineData("W-2C", 2025)]
+        public void RecordsAreStoredUnderACultureWithDecimalCommas(string formType, short year)
+        {
+            var dataClass = DataClass(formType, year);
+            var written = new List<object> { Record(dataClass, 1, 1, Columns(formType, year)), Record(dataClass, 2, 0) };
+            var culture = CultureInfo.CurrentCulture;
+            CultureInfo.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                Assert.True(DatabaseCommands.Execute("insert", dataClass, written, _database).Success);
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = culture;
+            }
+            Assert.Equal(Json(written), Json(Select(dataClass, 1, 2)));
         }
 
         [Fact]
