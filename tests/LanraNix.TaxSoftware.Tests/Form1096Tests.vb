@@ -84,6 +84,14 @@ Public Class Form1096Tests
         Assert.Equal("499.50", Box(Of TextBox)("txtTotalAmout").Text)
     End Sub
 
+    <Fact>
+    Public Sub TotalsOfPaperAndEFiledFormsKeepTheirCents()
+        AddMiscForm("Dee", 0.25D, 0.1D, isEFile:=True, isVoid:=False)
+        Box(Of CheckBox)("IrsFormData1099Misc").Checked = True
+        Assert.Equal("150.10", Box(Of TextBox)("txtFederal").Text)
+        Assert.Equal("1,500.25", Box(Of TextBox)("txtTotalAmout").Text)
+    End Sub
+
     <Theory>
     <InlineData("IrsFormData1099K")>
     Public Sub AnUnsupportedFormTypeUnticksItself(formType As String)

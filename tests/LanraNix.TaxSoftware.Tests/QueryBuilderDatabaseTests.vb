@@ -140,7 +140,9 @@ Public Class QueryBuilderDatabaseTests
     <InlineData("IrsForm5498Totals", "IrsFormData5498", 1)>
     <InlineData("IrsFormW2gTotals", "IrsFormDataW2G", 1)>
     Public Sub ViewScriptsCreateViewsOfTheStoredFinishedForms(view As String, table As String, expectedRows As Integer)
-        ' Two finished forms and an unfinished one; tables without forms get rows of the payer.
+        ' Two finished forms and an unfinished one; tables without forms get rows of the payer,
+        ' here one without a phone on file.
+        Execute(Db, "UPDATE BusinessEntity SET Phone = NULL;")
         If table = "TempFiler" Then
             Insert(Db, "TempFiler", "Id", FilerId, "FilerEntityId", Insert(Db, "TempBusinessEntity", "TaxId", "98-7654321"))
         ElseIf table <> "" AndAlso HasColumn(table, "RecipientId") Then
@@ -154,6 +156,7 @@ Public Class QueryBuilderDatabaseTests
         Dim found = Rows(Db, "SELECT * FROM " & view & ";")
         Assert.Equal(expectedRows, found.Count)
         Assert.All(found, Sub(r) Assert.Equal(CLng(FilerId), CLng(r.Values.First())))
+        If view.EndsWith("Totals") Then Assert.Equal(2L, CLng(found.Single().First(Function(c) c.Key = "CountOfCOMPFEDID" OrElse c.Key = "FormCount").Value))
     End Sub
 
     <Fact>
