@@ -79,11 +79,11 @@ public class PrintW2C_2026_Copy2_FrVwng : IPrint, IPhysicalPrint
             // Write the result to a file in stream.
             var tempFile = System.IO.Path.GetTempFileName();
             generator.Save(tempFile);
-            var ms1 = new System.IO.MemoryStream(System.IO.File.ReadAllBytes(tempFile));
+            var memoryStream = new System.IO.MemoryStream(System.IO.File.ReadAllBytes(tempFile));
             // Rewinds so callers read from the start without seeking.
-            ms1.Position = 0;
+            memoryStream.Position = 0;
             System.IO.File.Delete(tempFile);
-            return ms1;
+            return memoryStream;
         }
     
         public void Print(List<object> forms, PrintParameters parameters)

@@ -107,8 +107,8 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
 
             // When every chunk succeeded, any one success result stands for the whole insert. The
             // bag holds one result per chunk and is never empty here.
-            results.TryTake(out var res_);
-            return res_!;
+            results.TryTake(out var successResult);
+            return successResult!;
         }
     }
 
@@ -522,20 +522,20 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
         // nothing and still succeed.
         foreach (var dataItem in dataItems)
         {
-            var dr_ = dt.NewRow();
+            var row = dt.NewRow();
             // Id is written without checking the column set, so the table type must have an Id
             // column. Without it, the indexer throws ArgumentException.
-            dr_["Id"] = dataItem.Id;
+            row["Id"] = dataItem.Id;
             if (tableColumnNameHashSet.Contains("VOID_"))
             {
                 // Nullable values are written as DBNull.Value explicitly when they have no value.
                 if (dataItem.VOID_ != null)
                 {
-                    dr_["VOID_"] = dataItem.VOID_;
+                    row["VOID_"] = dataItem.VOID_;
                 }
                 else
                 {
-                    dr_["VOID_"] = DBNull.Value;
+                    row["VOID_"] = DBNull.Value;
                 }
             }
 
@@ -543,11 +543,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.CORRECTED_ != null)
                 {
-                    dr_["CORRECTED_"] = dataItem.CORRECTED_;
+                    row["CORRECTED_"] = dataItem.CORRECTED_;
                 }
                 else
                 {
-                    dr_["CORRECTED_"] = DBNull.Value;
+                    row["CORRECTED_"] = DBNull.Value;
                 }
             }
 
@@ -555,103 +555,103 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 // String properties are assigned directly, without the DBNull branch used for
                 // nullable value types.
-                dr_["PAYERS_Name1_"] = dataItem.PAYERS_Name1_;
+                row["PAYERS_Name1_"] = dataItem.PAYERS_Name1_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_address1_"))
             {
-                dr_["PAYERS_address1_"] = dataItem.PAYERS_address1_;
+                row["PAYERS_address1_"] = dataItem.PAYERS_address1_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_address2_"))
             {
-                dr_["PAYERS_address2_"] = dataItem.PAYERS_address2_;
+                row["PAYERS_address2_"] = dataItem.PAYERS_address2_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_city_"))
             {
-                dr_["PAYERS_city_"] = dataItem.PAYERS_city_;
+                row["PAYERS_city_"] = dataItem.PAYERS_city_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_state_"))
             {
-                dr_["PAYERS_state_"] = dataItem.PAYERS_state_;
+                row["PAYERS_state_"] = dataItem.PAYERS_state_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_country_code_"))
             {
-                dr_["PAYERS_country_code_"] = dataItem.PAYERS_country_code_;
+                row["PAYERS_country_code_"] = dataItem.PAYERS_country_code_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_ZIP_code_"))
             {
-                dr_["PAYERS_ZIP_code_"] = dataItem.PAYERS_ZIP_code_;
+                row["PAYERS_ZIP_code_"] = dataItem.PAYERS_ZIP_code_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_telephone_number_"))
             {
-                dr_["PAYERS_telephone_number_"] = dataItem.PAYERS_telephone_number_;
+                row["PAYERS_telephone_number_"] = dataItem.PAYERS_telephone_number_;
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_TIN_"))
             {
-                dr_["PAYERS_TIN_"] = dataItem.PAYERS_TIN_;
+                row["PAYERS_TIN_"] = dataItem.PAYERS_TIN_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_"))
             {
-                dr_["RECIPIENTS_"] = dataItem.RECIPIENTS_;
+                row["RECIPIENTS_"] = dataItem.RECIPIENTS_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_Name1_"))
             {
-                dr_["RECIPIENTS_Name1_"] = dataItem.RECIPIENTS_Name1_;
+                row["RECIPIENTS_Name1_"] = dataItem.RECIPIENTS_Name1_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_Name2_"))
             {
-                dr_["RECIPIENTS_Name2_"] = dataItem.RECIPIENTS_Name2_;
+                row["RECIPIENTS_Name2_"] = dataItem.RECIPIENTS_Name2_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_city_"))
             {
-                dr_["RECIPIENTS_city_"] = dataItem.RECIPIENTS_city_;
+                row["RECIPIENTS_city_"] = dataItem.RECIPIENTS_city_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_state_"))
             {
-                dr_["RECIPIENTS_state_"] = dataItem.RECIPIENTS_state_;
+                row["RECIPIENTS_state_"] = dataItem.RECIPIENTS_state_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_country_"))
             {
-                dr_["RECIPIENTS_country_"] = dataItem.RECIPIENTS_country_;
+                row["RECIPIENTS_country_"] = dataItem.RECIPIENTS_country_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_ZIP_"))
             {
-                dr_["RECIPIENTS_ZIP_"] = dataItem.RECIPIENTS_ZIP_;
+                row["RECIPIENTS_ZIP_"] = dataItem.RECIPIENTS_ZIP_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_Address1_"))
             {
-                dr_["RECIPIENTS_Address1_"] = dataItem.RECIPIENTS_Address1_;
+                row["RECIPIENTS_Address1_"] = dataItem.RECIPIENTS_Address1_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_Address2_"))
             {
-                dr_["RECIPIENTS_Address2_"] = dataItem.RECIPIENTS_Address2_;
+                row["RECIPIENTS_Address2_"] = dataItem.RECIPIENTS_Address2_;
             }
 
             if (tableColumnNameHashSet.Contains("Fed_incometax_withheld_"))
             {
                 if (dataItem.Fed_incometax_withheld_ != null)
                 {
-                    dr_["Fed_incometax_withheld_"] = dataItem.Fed_incometax_withheld_;
+                    row["Fed_incometax_withheld_"] = dataItem.Fed_incometax_withheld_;
                 }
                 else
                 {
-                    dr_["Fed_incometax_withheld_"] = DBNull.Value;
+                    row["Fed_incometax_withheld_"] = DBNull.Value;
                 }
             }
 
@@ -659,11 +659,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Patronage_dividends_ != null)
                 {
-                    dr_["Patronage_dividends_"] = dataItem.Patronage_dividends_;
+                    row["Patronage_dividends_"] = dataItem.Patronage_dividends_;
                 }
                 else
                 {
-                    dr_["Patronage_dividends_"] = DBNull.Value;
+                    row["Patronage_dividends_"] = DBNull.Value;
                 }
             }
 
@@ -671,11 +671,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Nonpatronage_distributions_ != null)
                 {
-                    dr_["Nonpatronage_distributions_"] = dataItem.Nonpatronage_distributions_;
+                    row["Nonpatronage_distributions_"] = dataItem.Nonpatronage_distributions_;
                 }
                 else
                 {
-                    dr_["Nonpatronage_distributions_"] = DBNull.Value;
+                    row["Nonpatronage_distributions_"] = DBNull.Value;
                 }
             }
 
@@ -683,11 +683,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.retain_allocations_ != null)
                 {
-                    dr_["retain_allocations_"] = dataItem.retain_allocations_;
+                    row["retain_allocations_"] = dataItem.retain_allocations_;
                 }
                 else
                 {
-                    dr_["retain_allocations_"] = DBNull.Value;
+                    row["retain_allocations_"] = DBNull.Value;
                 }
             }
 
@@ -695,28 +695,28 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Redemption_nonqualified_notices_ != null)
                 {
-                    dr_["Redemption_nonqualified_notices_"] = dataItem.Redemption_nonqualified_notices_;
+                    row["Redemption_nonqualified_notices_"] = dataItem.Redemption_nonqualified_notices_;
                 }
                 else
                 {
-                    dr_["Redemption_nonqualified_notices_"] = DBNull.Value;
+                    row["Redemption_nonqualified_notices_"] = DBNull.Value;
                 }
             }
 
             if (tableColumnNameHashSet.Contains("Account_number_"))
             {
-                dr_["Account_number_"] = dataItem.Account_number_;
+                row["Account_number_"] = dataItem.Account_number_;
             }
 
             if (tableColumnNameHashSet.Contains("Work_credit_"))
             {
                 if (dataItem.Work_credit_ != null)
                 {
-                    dr_["Work_credit_"] = dataItem.Work_credit_;
+                    row["Work_credit_"] = dataItem.Work_credit_;
                 }
                 else
                 {
-                    dr_["Work_credit_"] = DBNull.Value;
+                    row["Work_credit_"] = DBNull.Value;
                 }
             }
 
@@ -724,11 +724,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem._10a_Other_credits_ != null)
                 {
-                    dr_["_10a_Other_credits_"] = dataItem._10a_Other_credits_;
+                    row["_10a_Other_credits_"] = dataItem._10a_Other_credits_;
                 }
                 else
                 {
-                    dr_["_10a_Other_credits_"] = DBNull.Value;
+                    row["_10a_Other_credits_"] = DBNull.Value;
                 }
             }
 
@@ -736,11 +736,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Investment_credit_ != null)
                 {
-                    dr_["Investment_credit_"] = dataItem.Investment_credit_;
+                    row["Investment_credit_"] = dataItem.Investment_credit_;
                 }
                 else
                 {
-                    dr_["Investment_credit_"] = DBNull.Value;
+                    row["Investment_credit_"] = DBNull.Value;
                 }
             }
 
@@ -748,11 +748,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem._2nd_TIN_not_ != null)
                 {
-                    dr_["_2nd_TIN_not_"] = dataItem._2nd_TIN_not_;
+                    row["_2nd_TIN_not_"] = dataItem._2nd_TIN_not_;
                 }
                 else
                 {
-                    dr_["_2nd_TIN_not_"] = DBNull.Value;
+                    row["_2nd_TIN_not_"] = DBNull.Value;
                 }
             }
 
@@ -760,11 +760,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.deduction_ != null)
                 {
-                    dr_["deduction_"] = dataItem.deduction_;
+                    row["deduction_"] = dataItem.deduction_;
                 }
                 else
                 {
-                    dr_["deduction_"] = DBNull.Value;
+                    row["deduction_"] = DBNull.Value;
                 }
             }
 
@@ -772,11 +772,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Qualified_payments_ != null)
                 {
-                    dr_["Qualified_payments_"] = dataItem.Qualified_payments_;
+                    row["Qualified_payments_"] = dataItem.Qualified_payments_;
                 }
                 else
                 {
-                    dr_["Qualified_payments_"] = DBNull.Value;
+                    row["Qualified_payments_"] = DBNull.Value;
                 }
             }
 
@@ -784,11 +784,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Qualified_items_ != null)
                 {
-                    dr_["Qualified_items_"] = dataItem.Qualified_items_;
+                    row["Qualified_items_"] = dataItem.Qualified_items_;
                 }
                 else
                 {
-                    dr_["Qualified_items_"] = DBNull.Value;
+                    row["Qualified_items_"] = DBNull.Value;
                 }
             }
 
@@ -796,11 +796,11 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.SSTB_items_ != null)
                 {
-                    dr_["SSTB_items_"] = dataItem.SSTB_items_;
+                    row["SSTB_items_"] = dataItem.SSTB_items_;
                 }
                 else
                 {
-                    dr_["SSTB_items_"] = DBNull.Value;
+                    row["SSTB_items_"] = DBNull.Value;
                 }
             }
 
@@ -808,37 +808,37 @@ public class _1099_PATR_DatabaseOperations : IDatabaseOperations
             {
                 if (dataItem.Specified_Coop_ != null)
                 {
-                    dr_["Specified_Coop_"] = dataItem.Specified_Coop_;
+                    row["Specified_Coop_"] = dataItem.Specified_Coop_;
                 }
                 else
                 {
-                    dr_["Specified_Coop_"] = DBNull.Value;
+                    row["Specified_Coop_"] = DBNull.Value;
                 }
             }
 
             if (tableColumnNameHashSet.Contains("PAYERS_email_"))
             {
-                dr_["PAYERS_email_"] = dataItem.PAYERS_email_;
+                row["PAYERS_email_"] = dataItem.PAYERS_email_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_email_"))
             {
-                dr_["RECIPIENTS_email_"] = dataItem.RECIPIENTS_email_;
+                row["RECIPIENTS_email_"] = dataItem.RECIPIENTS_email_;
             }
 
             if (tableColumnNameHashSet.Contains("RECIPIENTS_phone_"))
             {
-                dr_["RECIPIENTS_phone_"] = dataItem.RECIPIENTS_phone_;
+                row["RECIPIENTS_phone_"] = dataItem.RECIPIENTS_phone_;
             }
 
             // Payer_phone_ is written last here, but DataTable columns are reached by name, so the
             // order of these blocks does not change the row.
             if (tableColumnNameHashSet.Contains("Payer_phone_"))
             {
-                dr_["Payer_phone_"] = dataItem.Payer_phone_;
+                row["Payer_phone_"] = dataItem.Payer_phone_;
             }
 
-            dt.Rows.Add(dr_);
+            dt.Rows.Add(row);
         }
 
         return dt;
