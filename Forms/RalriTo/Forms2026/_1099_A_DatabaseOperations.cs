@@ -362,7 +362,7 @@ namespace RalriTo.Forms2026
                 // Columns are added in the table type's own order; dates and amounts are typed,
                 // the rest are strings. Any column not set below stays DBNull. The first column
                 // listed must be "Id", because Id is always written.
-                table.Columns.Add(item, GetColumnType(item));
+                table.Columns.Add(item, TableValueColumns.ColumnType(typeof(I_1099_A), item));
                 tableColumnsSet.Add(item);
             }
 
@@ -434,13 +434,6 @@ namespace RalriTo.Forms2026
             return (table);
         }
 
-
-        private static Type GetColumnType(string columnName)
-        {
-            if (columnName == "Date_closing_") return typeof(DateTime);
-            if (columnName == "Gross_proceeds_" || columnName == "Balance_principal_") return typeof(decimal);
-            return typeof(string);
-        }
 
         delegate void SetSqlParameters(SqlParameterCollection parameters, I_1099_A data);
 
