@@ -74,18 +74,15 @@ namespace Forms.Tests
             return records;
         }
 
+        /// <summary>The form types and years that have a storage class.</summary>
+        public static TheoryData<string, short> StoredForms => new()
+        {
+            { "1099-PATR", 2026 }, { "5498", 2026 }, { "1099-G", 2025 }, { "1099-A", 2026 }, { "1098-E", 2026 }, { "W-3C", 2026 },
+            { "W-2G", 2026 }, { "W-2C", 2026 }, { "5498", 2025 }, { "1099-A", 2025 }, { "W-2C", 2025 },
+        };
+
         [Theory]
-        [InlineData("1099-PATR", 2026)]
-        [InlineData("5498", 2026)]
-        [InlineData("1099-G", 2025)]
-        [InlineData("1099-A", 2026)]
-        [InlineData("1098-E", 2026)]
-        [InlineData("W-3C", 2026)]
-        [InlineData("W-2G", 2026)]
-        [InlineData("W-2C", 2026)]
-        [InlineData("5498", 2025)]
-        [InlineData("1099-A", 2025)]
-        [InlineData("W-2C", 2025)]
+        [MemberData(nameof(StoredForms))]
         public void RecordsAreInsertedSelectedUpdatedAndDeleted(string formType, short year)
         {
             var dataClass = DataClass(formType, year);
@@ -108,17 +105,7 @@ namespace Forms.Tests
         /// decimal commas and day-first dates.
         /// </summary>
         [Theory]
-        [InlineData("1099-PATR", 2026)]
-        [InlineData("5498", 2026)]
-        [InlineData("1099-G", 2025)]
-        [InlineData("1099-A", 2026)]
-        [InlineData("1098-E", 2026)]
-        [InlineData("W-3C", 2026)]
-        [InlineData("W-2G", 2026)]
-        [InlineData("W-2C", 2026)]
-        [InlineData("5498", 2025)]
-        [InlineData("1099-A", 2025)]
-        [InlineData("W-2C", 2025)]
+        [MemberData(nameof(StoredForms))]
         public void RecordsAreStoredUnderACultureWithDecimalCommas(string formType, short year)
         {
             var dataClass = DataClass(formType, year);
