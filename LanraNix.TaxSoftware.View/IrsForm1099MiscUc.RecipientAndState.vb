@@ -159,8 +159,8 @@ Partial Public Class IrsForm1099MiscUc
         Dim mainForm As DataList = TryCast(ParentForm, DataList)
        
         If Not String.IsNullOrEmpty(Vm.TransId) Then
-            ' The row index is kept so the same row can be selected again after the editor closes.
-            _readyRowIndex = mainForm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            ' The row is found again by the form's ids after the editor closes.
+            _readyRowIndex = If(mainForm.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing, 0, mainForm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex)
         Else
             ' With no current cell, row 0 is remembered.
             _notReadyRowIndex = If(mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing, 0, mainForm.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex)
@@ -226,8 +226,11 @@ Partial Public Class IrsForm1099MiscUc
             If Not String.IsNullOrEmpty(Vm.TransId) Then
                 Dim recipientIdValue As Object
 
-                ' The row index saved at the start is selected again, and the recipient is
+                ' The new name can move the form's row, and the filing method shown can leave it
+                ' out, so the row is found by the form's recipient and ClientId. The recipient is
                 ' reloaded by the id in column 0 of that row.
+                _readyRowIndex = mainForm.dgvRecipFormsReadyForFiling.Rows.Cast(Of DataGridViewRow)().ToList().FindIndex(Function(row) CInt(row.Cells(0).Value) = Vm.RecipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = Vm.TransId)
+                If _readyRowIndex < 0 Then Exit Sub
                 mainForm.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
                 mainForm.dgvRecipFormsReadyForFiling.CurrentCell = mainForm.dgvRecipFormsReadyForFiling(1, _readyRowIndex)
 

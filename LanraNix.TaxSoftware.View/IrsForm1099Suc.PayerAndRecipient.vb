@@ -104,7 +104,7 @@ Partial Public Class IrsForm1099Suc
     ''' <summary>
     ''' Remembers the selected row index before the dialog, because CollectingRecipients rebuilds
     ''' the grids and loses the selection. An empty TransId means the form is in the not-ready list;
-    ''' otherwise it is in the ready list.
+    ''' otherwise it is in the ready list, where its row is found again by its ids after the refresh.
     ''' </summary>
     Private Sub Recipient_Click(sender As Object, e As EventArgs) Handles txtFederalNum.Click
         Dim dl As DataList = TryCast(ParentForm, DataList)
@@ -115,7 +115,7 @@ Partial Public Class IrsForm1099Suc
                 _notReadyRowIndex = dl.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            _readyRowIndex = dl.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            _readyRowIndex = If(dl.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing, 0, dl.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex)
         End If
 
         ' An empty last name and city/state/zip means no recipient is loaded yet, so the dialog
@@ -156,8 +156,10 @@ Partial Public Class IrsForm1099Suc
             FillData()
             dl.CollectingRecipients()
             If Not String.IsNullOrEmpty(Vm.TransId) Then
-                ' Reselects by position, so this relies on the form keeping the same row index
-                ' after the refresh.
+                ' The new name can move the form's row, and the filing method shown can leave it
+                ' out, so the row is found by the form's recipient and ClientId.
+                _readyRowIndex = dl.dgvRecipFormsReadyForFiling.Rows.Cast(Of DataGridViewRow)().ToList().FindIndex(Function(row) CInt(row.Cells(0).Value) = Vm.RecipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = Vm.TransId)
+                If _readyRowIndex < 0 Then Exit Sub
                 dl.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
                 dl.dgvRecipFormsReadyForFiling.CurrentCell = dl.dgvRecipFormsReadyForFiling(1, _readyRowIndex)
                 Dim recipientIdValue As Object = dl.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value

@@ -209,6 +209,36 @@ Public Class Form1099Tests
         Assert.Equal(Not deleted, FormControl().Enabled)
     End Sub
 
+    ''' <summary>
+    ''' Editing the recipient from a saved form keeps the form with its recipient: when the new name
+    ''' moves it in the ready list, and when the filing method shown does not list the form.
+    ''' </summary>
+    <Theory>
+    <InlineData(IrsFormEnum.Form1099Misc, "All")>
+    <InlineData(IrsFormEnum.Form1099Misc, "E-File")>
+    <InlineData(IrsFormEnum.Form1099S, "All")>
+    <InlineData(IrsFormEnum.Form1099S, "E-File")>
+    Public Sub EditingTheRecipientOfASavedFormKeepsItsRecipient(form As IrsFormEnum, filingMethod As String)
+        Dim other As New RecipientVm(Host, Payer, 0) With {.TaxId = "987-65-4321", .IsTaxIdSsn = True, .PersonNameFirst = "Bo",
+                                                           .PersonNameLast = "Lee", .AddressLine1 = "3 Elm St", .City = "Austin",
+                                                           .StateOrProvince = "TX", .PostalCode = "78703", .CountryCode = "US"}
+        Assert.Empty(other.Save())
+        AddSavedForm(form, "1")
+        AddSavedForm(form, "2", recipientId:=other.Id)
+        Open(form, "1")
+        List.cbGetEfile.Text = filingMethod
+        Dim ready = List.dgvRecipFormsReadyForFiling
+        If ready.Rows.Count > 0 Then ready.CurrentCell = ready(1, 1)
+        Answering(Sub() Raise(Box(If(form = IrsFormEnum.Form1099S, "txtFederalNum", "txtRecipientNameLast")), "OnClick"),
+                  Sub(dialog As Form)
+                      CType(dialog, Filer).txtLastName.Text = "Able"
+                      CType(dialog, Filer).btnSave.PerformClick()
+                  End Sub)
+        Assert.Equal("Able", Box("txtRecipientNameLast").Text)
+        Assert.Empty(List.SaveForm())
+        Assert.Equal({Recipient.Id.ToString(), "700"}, Row("SELECT RecipientId, " & If(form = IrsFormEnum.Form1099S, "AmtGrossProceeds", "AmtRent") & " FROM " & FormTable(form) & " WHERE ClientId = '1';"))
+    End Sub
+
     <Theory>
     <InlineData("Rents", "12a", "Rents")>
     <InlineData("TTOC2", "12", "TTOC2")>
@@ -282,12 +312,12 @@ Public Class Form1099Tests
         Return If(form = IrsFormEnum.Form1099S, "IrsFormData1099S", "IrsFormData1099Misc")
     End Function
 
-    ''' <summary>A finished form of the recipient with an amount of 700 and the flag column set.</summary>
-    Private Sub AddSavedForm(form As IrsFormEnum, clientId As String, Optional flag As String = "")
+    ''' <summary>A finished form of the recipient (or of recipientId) with an amount of 700 and the flag column set.</summary>
+    Private Sub AddSavedForm(form As IrsFormEnum, clientId As String, Optional flag As String = "", Optional recipientId As Integer = 0)
         BaseVm.ExecuteNonQuery("INSERT INTO " & FormTable(form) & " (RecipientId, ClientId, " & If(form = IrsFormEnum.Form1099S, "ClosingDate, AmtGrossProceeds", "AmtRent") &
                                If(flag = String.Empty, String.Empty, ", " & flag) & ", IsFinished) VALUES (@RecipientId, @ClientId, " &
                                If(form = IrsFormEnum.Form1099S, "'2026-03-07', ", String.Empty) & "700" & If(flag = String.Empty, String.Empty, ", 1") & ", 1);",
-                               "@RecipientId", Recipient.Id, "@ClientId", clientId)
+                               "@RecipientId", If(recipientId = 0, Recipient.Id, recipientId), "@ClientId", clientId)
     End Sub
 
     Private Function Row(sql As String) As String()
