@@ -152,14 +152,19 @@ Public Class DataList
 
     Private Sub ShowSavedForm(recipientId As Integer, clientId As String)
         CollectingRecipients()
-        For Each row As DataGridViewRow In dgvRecipFormsReadyForFiling.Rows
-            If CInt(row.Cells("RecipientId").Value) = recipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = clientId Then
-                row.Selected = True
-                dgvRecipFormsReadyForFiling.CurrentCell = row.Cells(1)
-            End If
-        Next
+        Dim rowIndex As Integer = ReadyRowIndex(recipientId, clientId)
+        If rowIndex >= 0 Then
+            dgvRecipFormsReadyForFiling.Rows(rowIndex).Selected = True
+            dgvRecipFormsReadyForFiling.CurrentCell = dgvRecipFormsReadyForFiling(1, rowIndex)
+        End If
         OpenForm(recipientId, clientId)
     End Sub
+
+    ''' <summary>The ready grid's row of the recipient's form clientId, or -1 when the grid does not list it.</summary>
+    Public Function ReadyRowIndex(recipientId As Integer, clientId As String) As Integer
+        Return dgvRecipFormsReadyForFiling.Rows.Cast(Of DataGridViewRow)().ToList().FindIndex(
+            Function(row) CInt(row.Cells("RecipientId").Value) = recipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = clientId)
+    End Function
 
     ''' <summary>
     ''' True when the form shown has no unsaved changes, or the user saved them or gave them up.

@@ -229,7 +229,7 @@ Partial Public Class IrsForm1099MiscUc
                 ' The new name can move the form's row, and the filing method shown can leave it
                 ' out, so the row is found by the form's recipient and ClientId. The recipient is
                 ' reloaded by the id in column 0 of that row.
-                _readyRowIndex = mainForm.dgvRecipFormsReadyForFiling.Rows.Cast(Of DataGridViewRow)().ToList().FindIndex(Function(row) CInt(row.Cells(0).Value) = Vm.RecipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = Vm.TransId)
+                _readyRowIndex = mainForm.ReadyRowIndex(Vm.RecipientId, Vm.TransId)
                 If _readyRowIndex < 0 Then Exit Sub
                 mainForm.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
                 mainForm.dgvRecipFormsReadyForFiling.CurrentCell = mainForm.dgvRecipFormsReadyForFiling(1, _readyRowIndex)

@@ -158,7 +158,7 @@ Partial Public Class IrsForm1099Suc
             If Not String.IsNullOrEmpty(Vm.TransId) Then
                 ' The new name can move the form's row, and the filing method shown can leave it
                 ' out, so the row is found by the form's recipient and ClientId.
-                _readyRowIndex = dl.dgvRecipFormsReadyForFiling.Rows.Cast(Of DataGridViewRow)().ToList().FindIndex(Function(row) CInt(row.Cells(0).Value) = Vm.RecipientId AndAlso row.Cells("ClientId").Value.ToString().Trim() = Vm.TransId)
+                _readyRowIndex = dl.ReadyRowIndex(Vm.RecipientId, Vm.TransId)
                 If _readyRowIndex < 0 Then Exit Sub
                 dl.dgvRecipFormsReadyForFiling.Rows(_readyRowIndex).Selected = True
                 dl.dgvRecipFormsReadyForFiling.CurrentCell = dl.dgvRecipFormsReadyForFiling(1, _readyRowIndex)
